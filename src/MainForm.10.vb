@@ -1,0 +1,364 @@
+Imports System.Xml
+Imports System.IO
+Imports ComponentFactory.Krypton.Toolkit
+
+Partial Friend Class MainForm
+    Inherits KryptonForm
+
+    ''' <summary>
+    ''' This sets a hover hint; ClearLabelMessage clears it when the mouse leaves the label.
+    ''' </summary>
+    Private Sub ShowLabelMessage(e As Object, o As EventArgs)
+        YouTubeLabel.Text = StringTable.GetString(2612)
+    End Sub
+    Private Sub ClearLabelMessage(e As Object, o As EventArgs) Handles YouTubeLabel.MouseLeave
+        YouTubeLabel.Text = String.Empty
+    End Sub
+
+    ''' <summary>
+    ''' Load Channels
+    ''' </summary>
+    Private Sub UpdateLoadChannelsMenu(e As Object, o As EventArgs) Handles TsLoadChannelsTrue.Click
+        ' The toolbar and tray menus are kept in step, and each change is saved at once. This menu
+        ' pair is stored in ChatOnline.
+        TsLoadChannelsTrue.Checked = True
+        TsLoadChannelsFalse.Checked = False
+        SysTryLoadChannelsTrue.Checked = True
+        SysTryLoadChannelsFalse.Checked = False
+        Me.ChatOnline = True
+        SaveSettings()
+    End Sub
+    Private Sub ClearLoadChannelsMenu(e As Object, o As EventArgs) Handles SysTryLoadChannelsFalse.Click
+        TsLoadChannelsTrue.Checked = False
+        TsLoadChannelsFalse.Checked = True
+        SysTryLoadChannelsTrue.Checked = False
+        SysTryLoadChannelsFalse.Checked = True
+        Me.ChatOnline = False
+        SaveSettings()
+    End Sub
+
+    ''' <summary>
+    ''' Load Chat
+    ''' </summary>
+    Private Sub UpdateLoadChatMenu(e As Object, o As EventArgs) Handles TsLoadChatTrue.Click
+        ' The toolbar and tray items are kept in step, and the choice is saved immediately.
+        TsLoadChatTrue.Checked = True
+        TsLoadChatFalse.Checked = False
+        SysTryLoadChatTrue.Checked = True
+        SysTryLoadChatFalse.Checked = False
+        Me.LoadChat = True
+        SaveSettings()
+    End Sub
+    Private Sub ClearLoadChatMenu(e As Object, o As EventArgs)
+        TsLoadChatTrue.Checked = False
+        TsLoadChatFalse.Checked = True
+        SysTryLoadChatTrue.Checked = False
+        SysTryLoadChatFalse.Checked = True
+        Me.LoadChat = False
+        SaveSettings()
+    End Sub
+
+    ''' <summary>
+    ''' Try on systray
+    ''' </summary>
+    Private Sub UpdateTryCloseMenu(e As Object, o As EventArgs) Handles TsTry.Click
+        ' This tray choice is stored in CheckUpdates, and both menus are kept in step.
+        TsTry.Checked = True
+        TsClose.Checked = False
+        SysTryToTry.Checked = True
+        SysTryClose.Checked = False
+        Me.CheckUpdates = True
+        SaveSettings()
+    End Sub
+
+    ''' <summary>
+    ''' Close on Systray
+    ''' </summary>
+    Private Sub ClearTryCloseMenu(e As Object, o As EventArgs) Handles TsClose.Click, SysTryClose.Click
+        TsTry.Checked = False
+        TsClose.Checked = True
+        SysTryToTry.Checked = False
+        SysTryClose.Checked = True
+        Me.CheckUpdates = False
+        SaveSettings()
+    End Sub
+
+    ''' <summary>
+    ''' Process.Start with a web address opens it in the default browser.
+    ''' </summary>
+    Private Sub OpenHomePage(e As Object, o As EventArgs)
+        Process.Start(StringTable.GetString(18080))
+    End Sub
+
+    ''' <summary>
+    ''' Twitter
+    ''' </summary>
+    Private Sub OpenDocumentation(e As Object, o As EventArgs) Handles LblTwitter.Click
+        Process.Start(StringTable.GetString(18154))
+    End Sub
+
+    Private Sub OpenDownloads(e As Object, o As EventArgs)
+        Process.Start(StringTable.GetString(18224))
+    End Sub
+
+    Private Sub OpenFeedback(e As Object, o As EventArgs)
+        Process.Start(StringTable.GetString(18332))
+    End Sub
+
+    ''' <summary>
+    ''' Homepage
+    ''' </summary>
+    Private Sub OpenReleaseNotes(e As Object, o As EventArgs) Handles SysTryHomePage.Click
+        Process.Start(StringTable.GetString(18410))
+    End Sub
+
+    ''' <summary>
+    ''' Contact
+    ''' </summary>
+    Private Sub OpenTutorial(e As Object, o As EventArgs) Handles SysTryContact.Click
+        Process.Start(StringTable.GetString(3272))
+    End Sub
+
+    ''' <summary>
+    ''' Support
+    ''' </summary>
+    Private Sub OpenSupportPage(e As Object, o As EventArgs) Handles TsSupport.Click, SysTrySupport.Click
+        Process.Start(StringTable.GetString(18458))
+    End Sub
+
+    ''' <summary>
+    ''' Close application
+    ''' </summary>
+    Private Sub StopRelatedProcesses(e As Object, o As EventArgs)
+        Dim prcTmp() As Process
+        Dim prcTmp2 As Process
+
+        ' Any exception here is swallowed and skips every later step, including the End statement
+        ' that stops the application, so a failed Kill leaves the app running.
+        Try
+            ApplyViewState(Nothing, Nothing, Nothing)
+            SetupChatBrowser(Nothing)
+            UpdateBrowserTab(Nothing)
+            ' CancelAsync only requests cancellation, and End follows without waiting, so workers
+            ' must not rely on finishing their current step.
+            GetBackupWorker().CancelAsync()
+            GetLiveWorker().CancelAsync()
+            GetLoadWorker().CancelAsync()
+            GetPrimaryWorker().CancelAsync()
+            ' The icon is hidden before it is disposed so it does not stay in the notification
+            ' area after exit.
+            GetTrayIcon().Visible = False
+            GetTrayIcon().Dispose()
+            ' Kills every process with this name, including ones this app did not start. The End
+            ' statement after the loop terminates at once, so nothing placed after it runs.
+            prcTmp = Process.GetProcessesByName(StringTable.GetString(12892))
+            Dim arrayCount As Integer = 0
+            While arrayCount < prcTmp.Length
+                prcTmp2 = prcTmp(arrayCount)
+                prcTmp2.Kill()
+                arrayCount = arrayCount + 1
+            End While
+            End
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The window is shown before its state is restored, so a window hidden to the tray reappears
+    ''' and returns to the taskbar.
+    ''' </summary>
+    Private Sub RestoreFromTray(e As Object, o As MouseEventArgs)
+        Me.Show()
+        Me.WindowState = FormWindowState.Normal
+        Me.ShowInTaskbar = True
+        Me.Focus()
+    End Sub
+
+    ''' <summary>
+    ''' Show About Form
+    ''' </summary>
+    Private Sub ShowAboutDialog(e As Object, o As EventArgs) Handles TsAbout.Click
+        FrmAbout.ShowDialog(Me)
+    End Sub
+
+    ''' <summary>
+    ''' Check updates
+    ''' </summary>
+    Private Sub RunWorkerIfIdle(e As Object, o As EventArgs) Handles TsCheckUpdates.Click, SysTryCheckUpdate.Click
+        ' RunWorkerAsync throws if the worker is already running, so a repeat click while a check
+        ' is in progress is ignored. The pending flag is still set either way.
+        If GetLoadWorker().IsBusy = False Then
+            GetLoadWorker().RunWorkerAsync()
+        End If
+        Me._backgroundWorkPending = True
+    End Sub
+
+    Private Sub ShowMainWindow(e As Object, o As EventArgs) Handles SysTryShow.Click
+        Me.ShowInTaskbar = True
+        Me.Show()
+    End Sub
+
+    Private Sub ToggleFavoriteChannel(e As Object, o As EventArgs)
+        Dim localChannelName As String
+        Dim favoritesNode As XmlNode
+        Dim favoritesDocument As XmlDocument
+        Dim channelNode As XmlNode
+        Dim channelElement As XmlNode
+        localChannelName = kryptonHeaderGroupRightTop.ValuesPrimary.Heading
+        ' A checked header button means add the heading channel, and an unchecked one means remove
+        ' it. A name already in ExcludedNames is reported instead of added twice.
+        If GetSpecHeaderGroupSecondary().Checked = ButtonCheckState.Checked Then
+            If ExcludedNames.Contains(localChannelName) Then
+                ' This comparison chooses between the built-in message text and text read through
+                ' ReadXmlValue, including its MessageBoxOptions.
+                If _selectedChannel = StringTable.GetString(0) Then
+                    MessageBox.Show(localChannelName & StringTable.GetString(18624),
+                                    localChannelName & StringTable.GetString(18704),
+                                    MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+                Else
+                    MessageBox.Show(CStr(localChannelName & StringTable.GetString(490) & ReadXmlValue(StringTable.GetString(18532))),
+                                    CStr(localChannelName & StringTable.GetString(490) & ReadXmlValue(StringTable.GetString(18578))),
+                                    MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1,
+                                    CType(ReadXmlValue(StringTable.GetString(110)), MessageBoxOptions))
+                End If
+            Else
+                If File.Exists(ChannelsUrl) Then
+                    favoritesDocument = New XmlDocument()
+                    favoritesDocument.Load(ChannelsUrl)
+                    favoritesNode = favoritesDocument.SelectSingleNode(StringTable.GetString(18754))
+                    channelNode = favoritesDocument.CreateElement(StringTable.GetString(17436))
+                    ' The file must contain the node selected above; if it is missing,
+                    ' favoritesNode is Nothing and this call throws before anything is saved.
+                    favoritesNode.AppendChild(channelNode)
+                    channelElement = favoritesDocument.CreateElement(StringTable.GetString(4914))
+                    channelNode.AppendChild(channelElement)
+                    channelElement.AppendChild(favoritesDocument.CreateCDataSection(localChannelName))
+                    ' favoritesNode already belongs to this document, so this moves it to the end
+                    ' of the root element rather than copying it.
+                    favoritesDocument.DocumentElement.AppendChild(favoritesNode)
+                    favoritesDocument.Save(ChannelsUrl)
+                    ' ExcludedNames mirrors the favourites file and is updated only after Save
+                    ' succeeds, so a failed load or save leaves it unchanged.
+                    ExcludedNames.Add(localChannelName)
+                Else
+                    WriteFavoritesFile(localChannelName)
+                    ExcludedNames.Add(localChannelName)
+                End If
+            End If
+        Else
+            If File.Exists(ChannelsUrl) Then
+                ' This reloads the shared ChannelsDocument from disk, replacing whatever it held.
+                ChannelsDocument.Load(ChannelsUrl)
+                _categoryNodes2 = ChannelsDocument.SelectNodes(StringTable.GetString(4860))
+                For Each favoriteElement As XmlElement In _categoryNodes2
+                    ' Every matching entry in the file is removed, but ExcludedNames.Remove drops
+                    ' only the first occurrence, and does nothing if the name is absent.
+                    If favoriteElement(StringTable.GetString(4914)).InnerText = localChannelName Then
+                        favoriteElement.ParentNode.RemoveChild(favoriteElement)
+                    End If
+                Next
+                ChannelsDocument.Save(ChannelsUrl)
+                ExcludedNames.Remove(localChannelName)
+            End If
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Always writes a fresh file with a single favourite, nested four elements deep. The name goes
+    ''' in CDATA so characters like &amp; and &lt; are kept verbatim.
+    ''' </summary>
+    Private Sub WriteFavoritesFile(channelName As String)
+        Dim settings As XmlWriterSettings
+        If File.Exists(ChannelsUrl) Then
+            File.Delete(ChannelsUrl)
+        End If
+        settings = New XmlWriterSettings()
+        settings.Indent = True
+        Using writer As XmlWriter = XmlWriter.Create(ChannelsUrl, settings)
+            writer.WriteStartDocument()
+            writer.WriteStartElement(StringTable.GetString(16038))
+            writer.WriteStartElement(StringTable.GetString(18792))
+            writer.WriteStartElement(StringTable.GetString(17436))
+            writer.WriteStartElement(StringTable.GetString(4914))
+            ' WriteCData throws ArgumentException if the name contains "]]>".
+            writer.WriteCData(channelName)
+            writer.WriteEndElement()
+            writer.WriteEndElement()
+            writer.WriteEndElement()
+            writer.WriteEndElement()
+            writer.WriteEndDocument()
+            writer.Close()
+        End Using
+    End Sub
+
+    Private Sub AddSelectedFavorite(e As Object, o As EventArgs) Handles TsmFav.Click
+        Dim localChannelName As String
+        Dim favoritesNode As XmlNode
+        Dim favoritesDocument As XmlDocument
+        Dim channelNode As XmlNode
+        Dim channelElement As XmlNode
+        localChannelName = Nothing
+        ' Nothing happens when no channel is selected.
+        If Not LstChannels.SelectedItem = Nothing Then
+            localChannelName = LstChannels.SelectedItem.ToString()
+            If ExcludedNames.Contains(localChannelName) Then
+                If _selectedChannel = StringTable.GetString(0) Then
+                    MessageBox.Show(localChannelName & StringTable.GetString(18624),
+                                    localChannelName & StringTable.GetString(18704),
+                                    MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+                Else
+                    MessageBox.Show(CStr(localChannelName & StringTable.GetString(490) & ReadXmlValue(StringTable.GetString(18532))),
+                                    CStr(localChannelName & StringTable.GetString(490) & ReadXmlValue(StringTable.GetString(18578))),
+                                    MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1,
+                                    CType(ReadXmlValue(StringTable.GetString(110)), MessageBoxOptions))
+                End If
+            Else
+                If File.Exists(ChannelsUrl) Then
+                    favoritesDocument = New XmlDocument()
+                    favoritesDocument.Load(ChannelsUrl)
+                    favoritesNode = favoritesDocument.SelectSingleNode(StringTable.GetString(18754))
+                    channelNode = favoritesDocument.CreateElement(StringTable.GetString(17436))
+                    favoritesNode.AppendChild(channelNode)
+                    channelElement = favoritesDocument.CreateElement(StringTable.GetString(4914))
+                    channelNode.AppendChild(channelElement)
+                    channelElement.AppendChild(favoritesDocument.CreateCDataSection(localChannelName))
+                    favoritesDocument.DocumentElement.AppendChild(favoritesNode)
+                    favoritesDocument.Save(ChannelsUrl)
+                    ExcludedNames.Add(localChannelName)
+                Else
+                    WriteFavoritesFile(localChannelName)
+                    ExcludedNames.Add(localChannelName)
+                End If
+            End If
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Edit Favorites
+    ''' </summary>
+    Private Sub OpenFavoritesEditor(e As Object, o As EventArgs) Handles TsEditFavorites.Click
+        If ExcludedNames.Count > 0 Then
+            FrmEditFav.LstChannels.Items.Clear()
+            ' The editor list is rebuilt from ExcludedNames on every open, so it always shows the
+            ' current favourites.
+            FrmEditFav.LstChannels.Items.AddRange(ExcludedNames.ToArray)
+            FrmEditFav.ShowDialog(Me)
+            ' ShowDialog is modal, so this runs only after the editor closes.
+            FrmEditFav.Focus()
+        ElseIf _selectedChannel = StringTable.GetString(0) Then
+            MessageBox.Show(StringTable.GetString(18906), StringTable.GetString(18968),
+                            MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+        Else
+            MessageBox.Show(CStr(ReadXmlValue(StringTable.GetString(18814))),
+                            CStr(ReadXmlValue(StringTable.GetString(18860))),
+                            MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1,
+                            CType(ReadXmlValue(StringTable.GetString(110)), MessageBoxOptions))
+        End If
+    End Sub
+
+    Private Sub ResetSplitterDistance(e As Object, o As EventArgs)
+        ' Collapses the top panel to its smallest allowed height.
+        kryptonSplitContainerHorizontal.SplitterDistance = kryptonSplitContainerHorizontal.Panel1MinSize
+    End Sub
+
+End Class

@@ -1,0 +1,88 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class PasswordForm
+    Inherits ComponentFactory.Krypton.Toolkit.KryptonForm
+
+    'Component overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.BtnCancel = New ComponentFactory.Krypton.Toolkit.KryptonButton
+        Me.BtnOK = New ComponentFactory.Krypton.Toolkit.KryptonButton
+        Me.TxtPassword = New System.Windows.Forms.TextBox
+        Me.Label1 = New System.Windows.Forms.Label
+        Me.SuspendLayout()
+        '
+        'BtnCancel
+        '
+        Me.BtnCancel.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.BtnCancel.Location = New System.Drawing.Point(318, 42)
+        Me.BtnCancel.Name = StringTable.aqd(4928)
+        Me.BtnCancel.Size = New System.Drawing.Size(66, 25)
+        Me.BtnCancel.TabIndex = 2
+        Me.BtnCancel.Values.Text = StringTable.aqd(4950)
+        '
+        'BtnOK
+        '
+        Me.BtnOK.Location = New System.Drawing.Point(318, 11)
+        Me.BtnOK.Name = StringTable.aqd(1592)
+        Me.BtnOK.Size = New System.Drawing.Size(66, 25)
+        Me.BtnOK.TabIndex = 1
+        Me.BtnOK.Values.Text = StringTable.aqd(4966)
+        '
+        'TxtPassword
+        '
+        Me.TxtPassword.Location = New System.Drawing.Point(16, 105)
+        Me.TxtPassword.Name = StringTable.aqd(4974)
+        Me.TxtPassword.PasswordChar = Global.Microsoft.VisualBasic.ChrW(8226)
+        Me.TxtPassword.Size = New System.Drawing.Size(368, 20)
+        Me.TxtPassword.TabIndex = 0
+        '
+        'Label1
+        '
+        Me.Label1.Font = New System.Drawing.Font(StringTable.aqd(5000), 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label1.Location = New System.Drawing.Point(13, 13)
+        Me.Label1.Name = StringTable.aqd(1684)
+        Me.Label1.Size = New System.Drawing.Size(274, 72)
+        Me.Label1.TabIndex = 4
+        Me.Label1.Text = StringTable.aqd(5016)
+        '
+        'PasswordForm
+        '
+        Me.AcceptButton = Me.BtnOK
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.CancelButton = Me.BtnCancel
+        Me.ClientSize = New System.Drawing.Size(396, 137)
+        Me.Controls.Add(Me.BtnCancel)
+        Me.Controls.Add(Me.BtnOK)
+        Me.Controls.Add(Me.TxtPassword)
+        Me.Controls.Add(Me.Label1)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = StringTable.aqd(5154)
+        Me.ShowInTaskbar = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = StringTable.aqd(5178)
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents BtnCancel As ComponentFactory.Krypton.Toolkit.KryptonButton
+    Friend WithEvents BtnOK As ComponentFactory.Krypton.Toolkit.KryptonButton
+    Friend WithEvents TxtPassword As System.Windows.Forms.TextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+End Class
