@@ -141,14 +141,14 @@ Partial Friend Class MainForm
             UpdateBrowserTab(Nothing)
             ' CancelAsync only requests cancellation, and End follows without waiting, so workers
             ' must not rely on finishing their current step.
-            GetBackupWorker().CancelAsync()
-            GetLiveWorker().CancelAsync()
-            GetLoadWorker().CancelAsync()
-            GetPrimaryWorker().CancelAsync()
+            BgwXml.CancelAsync()
+            BgwLive.CancelAsync()
+            BacUpdate.CancelAsync()
+            BgwList.CancelAsync()
             ' The icon is hidden before it is disposed so it does not stay in the notification
             ' area after exit.
-            GetTrayIcon().Visible = False
-            GetTrayIcon().Dispose()
+            SysTry.Visible = False
+            SysTry.Dispose()
             ' Kills every process with this name, including ones this app did not start. The End
             ' statement after the loop terminates at once, so nothing placed after it runs.
             prcTmp = Process.GetProcessesByName(StringTable.GetString(12892))
@@ -187,8 +187,8 @@ Partial Friend Class MainForm
     Private Sub RunWorkerIfIdle(e As Object, o As EventArgs) Handles TsCheckUpdates.Click, SysTryCheckUpdate.Click
         ' RunWorkerAsync throws if the worker is already running, so a repeat click while a check
         ' is in progress is ignored. The pending flag is still set either way.
-        If GetLoadWorker().IsBusy = False Then
-            GetLoadWorker().RunWorkerAsync()
+        If BacUpdate.IsBusy = False Then
+            BacUpdate.RunWorkerAsync()
         End If
         Me._backgroundWorkPending = True
     End Sub
@@ -207,7 +207,7 @@ Partial Friend Class MainForm
         localChannelName = kryptonHeaderGroupRightTop.ValuesPrimary.Heading
         ' A checked header button means add the heading channel, and an unchecked one means remove
         ' it. A name already in ExcludedNames is reported instead of added twice.
-        If GetSpecHeaderGroupSecondary().Checked = ButtonCheckState.Checked Then
+        If BtnFavAdd.Checked = ButtonCheckState.Checked Then
             If ExcludedNames.Contains(localChannelName) Then
                 ' This comparison chooses between the built-in message text and text read through
                 ' ReadXmlValue, including its MessageBoxOptions.

@@ -17,10 +17,10 @@ Partial Class MainForm
 
         ProgLoad.Visible = True
 
-        ' VB "/" divides as Double and CInt rounds half to even, so D = 320 gives 10 and D = 336
-        ' (10.5) also gives 10. H is scaled the same way.
-        Dim dayValue As Integer = CInt(My.Settings.D / 32)
-        Dim hourValue As Integer = CInt(My.Settings.H / 32)
+        ' VB "/" divides as Double and CInt rounds half to even, so Depth = 320 gives 10 and Depth = 336
+        ' (10.5) also gives 10. Height is scaled the same way.
+        Dim dayValue As Integer = CInt(My.Settings.Depth / 32)
+        Dim hourValue As Integer = CInt(My.Settings.Height / 32)
 
         ' Only the day of the month is compared, so the same day number in a different month also
         ' takes this branch.
@@ -53,21 +53,21 @@ Partial Class MainForm
             ProgLoad.Visible = True
             ' RunWorkerAsync throws InvalidOperationException while the worker is still running,
             ' so it is started only when idle.
-            If Not GetBackupWorker().IsBusy Then
-                GetBackupWorker().RunWorkerAsync()
+            If Not BgwXml.IsBusy Then
+                BgwXml.RunWorkerAsync()
             End If
 
             If _isLoading2 Then
-                KryptonHeaderGroup1.ValuesPrimary.Image = GetImageList().Images(1)
+                KryptonHeaderGroup1.ValuesPrimary.Image = ImageList1.Images(1)
                 ' Repaints now, because this method runs on the UI thread before the worker
                 ' starts.
                 Me.KryptonHeaderGroup1.Refresh()
                 ProgLoad.Visible = True
-                If Not GetLiveWorker().IsBusy Then
-                    GetLiveWorker().RunWorkerAsync()
+                If Not BgwLive.IsBusy Then
+                    BgwLive.RunWorkerAsync()
                 End If
             Else
-                KryptonHeaderGroup1.ValuesPrimary.Image = GetImageList().Images(0)
+                KryptonHeaderGroup1.ValuesPrimary.Image = ImageList1.Images(0)
                 Me.KryptonHeaderGroup1.Refresh()
                 KryptonSplitContainer1.SuspendLayout()
                 ' Fixing Panel2 keeps its collapsed size when the form resizes, and the splitter

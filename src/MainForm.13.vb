@@ -12,10 +12,10 @@ Partial Friend Class MainForm
     Private Sub ApplyThemeColors2(ByVal sender As Object, ByVal e As EventArgs) Handles TsThemeCustom.Click
         ' Reset clears the color left from the previous pick, so the dialog does not start from
         ' the last custom color.
-        GetColorDialog().Reset()
+        ColorDialog1.Reset()
         ' Cancel leaves every window, the menu checks and the saved setting unchanged. Any other
         ' result applies the color.
-        Select Case GetColorDialog().ShowDialog(Me)
+        Select Case ColorDialog1.ShowDialog(Me)
             Case Windows.Forms.DialogResult.Cancel
             Case Else
                 ' Every window gets the same base palette, so the StateCommon and StateTracking
@@ -34,20 +34,20 @@ Partial Friend Class MainForm
 
                 ' Color1 and Color2 receive the same value so that the background, border and
                 ' header paint as one flat color instead of a gradient.
-                My.Forms.FrmNewWindows.StateCommon.Back.Color1 = GetColorDialog().Color
-                My.Forms.FrmNewWindows.StateCommon.Back.Color2 = GetColorDialog().Color
-                My.Forms.FrmNewWindows.StateCommon.Border.Color1 = GetColorDialog().Color
-                My.Forms.FrmNewWindows.StateCommon.Border.Color2 = GetColorDialog().Color
-                My.Forms.FrmNewWindows.StateCommon.Header.Back.Color1 = GetColorDialog().Color
-                My.Forms.FrmNewWindows.StateCommon.Header.Back.Color2 = GetColorDialog().Color
-                My.Forms.FrmNewWindows.StateCommon.Header.Border.Color1 = GetColorDialog().Color
-                My.Forms.FrmNewWindows.StateCommon.Header.Border.Color2 = GetColorDialog().Color
+                My.Forms.FrmNewWindows.StateCommon.Back.Color1 = ColorDialog1.Color
+                My.Forms.FrmNewWindows.StateCommon.Back.Color2 = ColorDialog1.Color
+                My.Forms.FrmNewWindows.StateCommon.Border.Color1 = ColorDialog1.Color
+                My.Forms.FrmNewWindows.StateCommon.Border.Color2 = ColorDialog1.Color
+                My.Forms.FrmNewWindows.StateCommon.Header.Back.Color1 = ColorDialog1.Color
+                My.Forms.FrmNewWindows.StateCommon.Header.Back.Color2 = ColorDialog1.Color
+                My.Forms.FrmNewWindows.StateCommon.Header.Border.Color1 = ColorDialog1.Color
+                My.Forms.FrmNewWindows.StateCommon.Header.Border.Color2 = ColorDialog1.Color
 
                 ' This value is 0 for white and 1 for black, because it subtracts the weighted
                 ' luminance (0.299 R + 0.587 G + 0.114 B, out of 255) from 1. For example, white
                 ' (255,255,255) gives 0, pure blue (0,0,255) gives 1 - 29.07/255 ≈ 0.886, and mid
                 ' grey (128,128,128) gives about 0.498.
-                Dim colorBrightness As Double = 1 - ((0.299 * GetColorDialog().Color.R) + (0.587 * GetColorDialog().Color.G) + (0.114 * GetColorDialog().Color.B)) / 255
+                Dim colorBrightness As Double = 1 - ((0.299 * ColorDialog1.Color.R) + (0.587 * ColorDialog1.Color.G) + (0.114 * ColorDialog1.Color.B)) / 255
                 ' Below 0.5 the chosen color is light, so header and highlight text turns black.
                 ' Otherwise it turns white, which keeps text readable on the new background.
                 If colorBrightness < 0.5 Then
@@ -105,80 +105,80 @@ Partial Friend Class MainForm
                     ComboCategories.StateTracking.Item.Content.ShortText.Color2 = Color.White
                 End If
 
-                My.Forms.FrmChat.StateCommon.Back.Color1 = GetColorDialog().Color
-                My.Forms.FrmChat.StateCommon.Back.Color2 = GetColorDialog().Color
-                My.Forms.FrmChat.StateCommon.Border.Color1 = GetColorDialog().Color
-                My.Forms.FrmChat.StateCommon.Border.Color2 = GetColorDialog().Color
-                My.Forms.FrmChat.StateCommon.Header.Back.Color1 = GetColorDialog().Color
-                My.Forms.FrmChat.StateCommon.Header.Back.Color2 = GetColorDialog().Color
-                My.Forms.FrmChat.StateCommon.Header.Border.Color1 = GetColorDialog().Color
-                My.Forms.FrmChat.StateCommon.Header.Border.Color2 = GetColorDialog().Color
-                My.Forms.FrmEditFav.StateCommon.Back.Color1 = GetColorDialog().Color
-                My.Forms.FrmEditFav.StateCommon.Back.Color2 = GetColorDialog().Color
-                My.Forms.FrmEditFav.StateCommon.Border.Color1 = GetColorDialog().Color
-                My.Forms.FrmEditFav.StateCommon.Border.Color2 = GetColorDialog().Color
-                My.Forms.FrmEditFav.StateCommon.Header.Back.Color1 = GetColorDialog().Color
-                My.Forms.FrmEditFav.StateCommon.Header.Back.Color2 = GetColorDialog().Color
-                My.Forms.FrmEditFav.StateCommon.Header.Border.Color1 = GetColorDialog().Color
-                My.Forms.FrmEditFav.StateCommon.Header.Border.Color2 = GetColorDialog().Color
-                My.Forms.FrmEditFav.LstChannels.StateTracking.Item.Back.Color1 = GetColorDialog().Color
-                My.Forms.FrmEditFav.LstChannels.StateTracking.Item.Back.Color2 = GetColorDialog().Color
-                My.Forms.FrmEditFav.LstChannels.StateTracking.Item.Border.Color1 = GetColorDialog().Color
-                My.Forms.FrmEditFav.LstChannels.StateTracking.Item.Border.Color2 = GetColorDialog().Color
-                My.Forms.FrmAbout.StateCommon.Back.Color1 = GetColorDialog().Color
-                My.Forms.FrmAbout.StateCommon.Back.Color2 = GetColorDialog().Color
-                My.Forms.FrmAbout.StateCommon.Border.Color1 = GetColorDialog().Color
-                My.Forms.FrmAbout.StateCommon.Border.Color2 = GetColorDialog().Color
-                My.Forms.FrmAbout.StateCommon.Header.Back.Color1 = GetColorDialog().Color
-                My.Forms.FrmAbout.StateCommon.Header.Back.Color2 = GetColorDialog().Color
-                My.Forms.FrmAbout.StateCommon.Header.Border.Color1 = GetColorDialog().Color
-                My.Forms.FrmAbout.StateCommon.Header.Border.Color2 = GetColorDialog().Color
-                My.Forms.FrmNewLst.StateCommon.Back.Color1 = GetColorDialog().Color
-                My.Forms.FrmNewLst.StateCommon.Back.Color2 = GetColorDialog().Color
-                My.Forms.FrmNewLst.StateCommon.Border.Color1 = GetColorDialog().Color
-                My.Forms.FrmNewLst.StateCommon.Border.Color2 = GetColorDialog().Color
-                My.Forms.FrmNewLst.StateCommon.Header.Back.Color1 = GetColorDialog().Color
-                My.Forms.FrmNewLst.StateCommon.Header.Back.Color2 = GetColorDialog().Color
-                My.Forms.FrmNewLst.StateCommon.Header.Border.Color1 = GetColorDialog().Color
-                My.Forms.FrmNewLst.StateCommon.Header.Border.Color2 = GetColorDialog().Color
-                My.Forms.FrmLstPass.StateCommon.Back.Color1 = GetColorDialog().Color
-                My.Forms.FrmLstPass.StateCommon.Back.Color2 = GetColorDialog().Color
-                My.Forms.FrmLstPass.StateCommon.Border.Color1 = GetColorDialog().Color
-                My.Forms.FrmLstPass.StateCommon.Border.Color2 = GetColorDialog().Color
-                My.Forms.FrmLstPass.StateCommon.Header.Back.Color1 = GetColorDialog().Color
-                My.Forms.FrmLstPass.StateCommon.Header.Back.Color2 = GetColorDialog().Color
-                My.Forms.FrmLstPass.StateCommon.Header.Border.Color1 = GetColorDialog().Color
-                My.Forms.FrmLstPass.StateCommon.Header.Border.Color2 = GetColorDialog().Color
-                My.Forms.FrmUrl.StateCommon.Back.Color1 = GetColorDialog().Color
-                My.Forms.FrmUrl.StateCommon.Back.Color2 = GetColorDialog().Color
-                My.Forms.FrmUrl.StateCommon.Border.Color1 = GetColorDialog().Color
-                My.Forms.FrmUrl.StateCommon.Border.Color2 = GetColorDialog().Color
-                My.Forms.FrmUrl.StateCommon.Header.Back.Color1 = GetColorDialog().Color
-                My.Forms.FrmUrl.StateCommon.Header.Back.Color2 = GetColorDialog().Color
-                My.Forms.FrmUrl.StateCommon.Header.Border.Color1 = GetColorDialog().Color
-                My.Forms.FrmUrl.StateCommon.Header.Border.Color2 = GetColorDialog().Color
+                My.Forms.FrmChat.StateCommon.Back.Color1 = ColorDialog1.Color
+                My.Forms.FrmChat.StateCommon.Back.Color2 = ColorDialog1.Color
+                My.Forms.FrmChat.StateCommon.Border.Color1 = ColorDialog1.Color
+                My.Forms.FrmChat.StateCommon.Border.Color2 = ColorDialog1.Color
+                My.Forms.FrmChat.StateCommon.Header.Back.Color1 = ColorDialog1.Color
+                My.Forms.FrmChat.StateCommon.Header.Back.Color2 = ColorDialog1.Color
+                My.Forms.FrmChat.StateCommon.Header.Border.Color1 = ColorDialog1.Color
+                My.Forms.FrmChat.StateCommon.Header.Border.Color2 = ColorDialog1.Color
+                My.Forms.FrmEditFav.StateCommon.Back.Color1 = ColorDialog1.Color
+                My.Forms.FrmEditFav.StateCommon.Back.Color2 = ColorDialog1.Color
+                My.Forms.FrmEditFav.StateCommon.Border.Color1 = ColorDialog1.Color
+                My.Forms.FrmEditFav.StateCommon.Border.Color2 = ColorDialog1.Color
+                My.Forms.FrmEditFav.StateCommon.Header.Back.Color1 = ColorDialog1.Color
+                My.Forms.FrmEditFav.StateCommon.Header.Back.Color2 = ColorDialog1.Color
+                My.Forms.FrmEditFav.StateCommon.Header.Border.Color1 = ColorDialog1.Color
+                My.Forms.FrmEditFav.StateCommon.Header.Border.Color2 = ColorDialog1.Color
+                My.Forms.FrmEditFav.LstChannels.StateTracking.Item.Back.Color1 = ColorDialog1.Color
+                My.Forms.FrmEditFav.LstChannels.StateTracking.Item.Back.Color2 = ColorDialog1.Color
+                My.Forms.FrmEditFav.LstChannels.StateTracking.Item.Border.Color1 = ColorDialog1.Color
+                My.Forms.FrmEditFav.LstChannels.StateTracking.Item.Border.Color2 = ColorDialog1.Color
+                My.Forms.FrmAbout.StateCommon.Back.Color1 = ColorDialog1.Color
+                My.Forms.FrmAbout.StateCommon.Back.Color2 = ColorDialog1.Color
+                My.Forms.FrmAbout.StateCommon.Border.Color1 = ColorDialog1.Color
+                My.Forms.FrmAbout.StateCommon.Border.Color2 = ColorDialog1.Color
+                My.Forms.FrmAbout.StateCommon.Header.Back.Color1 = ColorDialog1.Color
+                My.Forms.FrmAbout.StateCommon.Header.Back.Color2 = ColorDialog1.Color
+                My.Forms.FrmAbout.StateCommon.Header.Border.Color1 = ColorDialog1.Color
+                My.Forms.FrmAbout.StateCommon.Header.Border.Color2 = ColorDialog1.Color
+                My.Forms.FrmNewLst.StateCommon.Back.Color1 = ColorDialog1.Color
+                My.Forms.FrmNewLst.StateCommon.Back.Color2 = ColorDialog1.Color
+                My.Forms.FrmNewLst.StateCommon.Border.Color1 = ColorDialog1.Color
+                My.Forms.FrmNewLst.StateCommon.Border.Color2 = ColorDialog1.Color
+                My.Forms.FrmNewLst.StateCommon.Header.Back.Color1 = ColorDialog1.Color
+                My.Forms.FrmNewLst.StateCommon.Header.Back.Color2 = ColorDialog1.Color
+                My.Forms.FrmNewLst.StateCommon.Header.Border.Color1 = ColorDialog1.Color
+                My.Forms.FrmNewLst.StateCommon.Header.Border.Color2 = ColorDialog1.Color
+                My.Forms.FrmLstPass.StateCommon.Back.Color1 = ColorDialog1.Color
+                My.Forms.FrmLstPass.StateCommon.Back.Color2 = ColorDialog1.Color
+                My.Forms.FrmLstPass.StateCommon.Border.Color1 = ColorDialog1.Color
+                My.Forms.FrmLstPass.StateCommon.Border.Color2 = ColorDialog1.Color
+                My.Forms.FrmLstPass.StateCommon.Header.Back.Color1 = ColorDialog1.Color
+                My.Forms.FrmLstPass.StateCommon.Header.Back.Color2 = ColorDialog1.Color
+                My.Forms.FrmLstPass.StateCommon.Header.Border.Color1 = ColorDialog1.Color
+                My.Forms.FrmLstPass.StateCommon.Header.Border.Color2 = ColorDialog1.Color
+                My.Forms.FrmUrl.StateCommon.Back.Color1 = ColorDialog1.Color
+                My.Forms.FrmUrl.StateCommon.Back.Color2 = ColorDialog1.Color
+                My.Forms.FrmUrl.StateCommon.Border.Color1 = ColorDialog1.Color
+                My.Forms.FrmUrl.StateCommon.Border.Color2 = ColorDialog1.Color
+                My.Forms.FrmUrl.StateCommon.Header.Back.Color1 = ColorDialog1.Color
+                My.Forms.FrmUrl.StateCommon.Header.Back.Color2 = ColorDialog1.Color
+                My.Forms.FrmUrl.StateCommon.Header.Border.Color1 = ColorDialog1.Color
+                My.Forms.FrmUrl.StateCommon.Header.Border.Color2 = ColorDialog1.Color
 
                 ' These lines color the main window itself and its list and combo highlights.
-                StateCommon.Back.Color1 = GetColorDialog().Color
-                StateCommon.Back.Color2 = GetColorDialog().Color
-                StateCommon.Border.Color1 = GetColorDialog().Color
-                StateCommon.Border.Color2 = GetColorDialog().Color
-                StateCommon.Header.Back.Color1 = GetColorDialog().Color
-                StateCommon.Header.Back.Color2 = GetColorDialog().Color
-                StateCommon.Header.Border.Color1 = GetColorDialog().Color
-                StateCommon.Header.Border.Color2 = GetColorDialog().Color
-                LstChannels.StateTracking.Item.Back.Color1 = GetColorDialog().Color
-                LstChannels.StateTracking.Item.Back.Color2 = GetColorDialog().Color
-                LstChannels.StateTracking.Item.Border.Color1 = GetColorDialog().Color
-                LstChannels.StateTracking.Item.Border.Color2 = GetColorDialog().Color
-                LstLive.StateTracking.Item.Back.Color1 = GetColorDialog().Color
-                LstLive.StateTracking.Item.Back.Color2 = GetColorDialog().Color
-                LstLive.StateTracking.Item.Border.Color1 = GetColorDialog().Color
-                LstLive.StateTracking.Item.Border.Color2 = GetColorDialog().Color
-                ComboCategories.StateTracking.Item.Back.Color1 = GetColorDialog().Color
-                ComboCategories.StateTracking.Item.Back.Color2 = GetColorDialog().Color
-                ComboCategories.StateTracking.Item.Border.Color1 = GetColorDialog().Color
-                ComboCategories.StateTracking.Item.Border.Color2 = GetColorDialog().Color
+                StateCommon.Back.Color1 = ColorDialog1.Color
+                StateCommon.Back.Color2 = ColorDialog1.Color
+                StateCommon.Border.Color1 = ColorDialog1.Color
+                StateCommon.Border.Color2 = ColorDialog1.Color
+                StateCommon.Header.Back.Color1 = ColorDialog1.Color
+                StateCommon.Header.Back.Color2 = ColorDialog1.Color
+                StateCommon.Header.Border.Color1 = ColorDialog1.Color
+                StateCommon.Header.Border.Color2 = ColorDialog1.Color
+                LstChannels.StateTracking.Item.Back.Color1 = ColorDialog1.Color
+                LstChannels.StateTracking.Item.Back.Color2 = ColorDialog1.Color
+                LstChannels.StateTracking.Item.Border.Color1 = ColorDialog1.Color
+                LstChannels.StateTracking.Item.Border.Color2 = ColorDialog1.Color
+                LstLive.StateTracking.Item.Back.Color1 = ColorDialog1.Color
+                LstLive.StateTracking.Item.Back.Color2 = ColorDialog1.Color
+                LstLive.StateTracking.Item.Border.Color1 = ColorDialog1.Color
+                LstLive.StateTracking.Item.Border.Color2 = ColorDialog1.Color
+                ComboCategories.StateTracking.Item.Back.Color1 = ColorDialog1.Color
+                ComboCategories.StateTracking.Item.Back.Color2 = ColorDialog1.Color
+                ComboCategories.StateTracking.Item.Border.Color1 = ColorDialog1.Color
+                ComboCategories.StateTracking.Item.Border.Color2 = ColorDialog1.Color
 
                 ' Only the custom entry stays checked, so the theme menu marks exactly one choice.
                 TsThemeSilver.Checked = False
@@ -189,7 +189,7 @@ Partial Friend Class MainForm
                 ' The color is stored as the signed 32-bit ARGB value in decimal, so it can be
                 ' negative. For example, opaque white (FFFFFFFF) becomes "-1". It must be assigned
                 ' before SaveSettings so that the new color is what gets saved.
-                ArgbText = GetColorDialog().Color.ToArgb().ToString()
+                ArgbText = ColorDialog1.Color.ToArgb().ToString()
                 SaveSettings()
                 ' This repaints the main window so the new palette values show at once.
                 Me.Refresh()

@@ -39,7 +39,7 @@ Partial Friend Class MainForm
 
             If _channelXml.SelectSingleNode("//reference/password/p1").InnerText.Trim <> String.Empty And _channelXml.SelectSingleNode("//reference/password/p1").InnerText.Trim <> "Null" Then
 
-                AppGlobals.Forms.FrmLstPass.lpass = _channelXml.SelectSingleNode("//reference/password/p1").InnerText.Trim
+                AppGlobals.Forms.FrmLstPass.ExpectedPassword = _channelXml.SelectSingleNode("//reference/password/p1").InnerText.Trim
 
 
                 If _selectedChannel <> "en" Then
@@ -187,7 +187,7 @@ Partial Friend Class MainForm
         AppGlobals.Forms.FrmUrl.ShowDialog(Me)
         If AppGlobals.Forms.FrmUrl.DialogResult = DialogResult.OK Then
             ProgLoad.Visible = True
-            GetPrimaryWorker().RunWorkerAsync()
+            BgwList.RunWorkerAsync()
         End If
 
     End Sub
@@ -250,7 +250,7 @@ Partial Friend Class MainForm
         Try
             If _channelXml.SelectSingleNode("//reference/password/p1").InnerText.Trim <> String.Empty And _channelXml.SelectSingleNode("//reference/password/p1").InnerText.Trim <> "Null" Then
 
-                AppGlobals.Forms.FrmLstPass.lpass = _channelXml.SelectSingleNode("//reference/password/p1").InnerText.Trim
+                AppGlobals.Forms.FrmLstPass.ExpectedPassword = _channelXml.SelectSingleNode("//reference/password/p1").InnerText.Trim
 
 
                 If _selectedChannel <> "en" Then

@@ -55,7 +55,7 @@ Partial Friend Class MainForm
         Refresh()
         ' The live list is reloaded only when the panel has just been expanded.
         If KryptonSplitContainer1.FixedPanel = FixedPanel.None Then
-            GetRefreshLiveButton().PerformClick()
+            BtnRefreshLive.PerformClick()
         End If
     End Sub
 
@@ -123,28 +123,28 @@ Partial Friend Class MainForm
         ' Without a network the secondary worker is not started, and _isLoading2 keeps whatever
         ' value it had.
         If My.Computer.Network.IsAvailable Then
-            If GetSecondaryWorker().IsBusy = False Then
+            If BgwGetSettings.IsBusy = False Then
                 ProgLoad.Visible = True
-                GetSecondaryWorker().RunWorkerAsync()
+                BgwGetSettings.RunWorkerAsync()
             End If
             ' Pumps messages until the secondary worker ends, so the check below runs only after
             ' it has finished.
-            Do While GetSecondaryWorker().IsBusy
+            Do While BgwGetSettings.IsBusy
                 Application.DoEvents()
             Loop
         End If
 
         ' Image 1 marks the loading state and image 0 the idle state, as in OnRefreshCompleted.
         If _isLoading2 Then
-            KryptonHeaderGroup1.ValuesPrimary.Image = GetImageList().Images(1)
+            KryptonHeaderGroup1.ValuesPrimary.Image = ImageList1.Images(1)
             KryptonHeaderGroup1.Refresh()
-            If GetLiveWorker().IsBusy = False Then
+            If BgwLive.IsBusy = False Then
                 LstLive.Items.Clear()
                 ProgLoad.Visible = True
-                GetLiveWorker().RunWorkerAsync()
+                BgwLive.RunWorkerAsync()
             End If
         Else
-            KryptonHeaderGroup1.ValuesPrimary.Image = GetImageList().Images(0)
+            KryptonHeaderGroup1.ValuesPrimary.Image = ImageList1.Images(0)
             KryptonHeaderGroup1.Refresh()
             LstLive.Items.Clear()
         End If
@@ -153,9 +153,9 @@ Partial Friend Class MainForm
 
     Private Sub OnRefreshCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
         If _isLoading2 Then
-            KryptonHeaderGroup1.ValuesPrimary.Image = GetImageList().Images(1)
+            KryptonHeaderGroup1.ValuesPrimary.Image = ImageList1.Images(1)
         Else
-            KryptonHeaderGroup1.ValuesPrimary.Image = GetImageList().Images(0)
+            KryptonHeaderGroup1.ValuesPrimary.Image = ImageList1.Images(0)
         End If
         KryptonHeaderGroup1.Refresh()
         ProgLoad.Visible = False
@@ -253,17 +253,17 @@ Partial Friend Class MainForm
         AddHandler My.Forms.FrmAds.WebAds.DocumentCompleted, AddressOf OnAdsDocumentCompleted
         ' Pumps messages until OnAdsDocumentCompleted sets the flag, then clears it so that the
         ' next call waits again.
-        Do While Not GetIsLoading()
+        Do While Not IsLoading
             Application.DoEvents()
         Loop
-        SetIsLoading(False)
+        IsLoading = False
     End Sub
 
     Private Sub OnAdsDocumentCompleted(sender As Object, e As WebBrowserDocumentCompletedEventArgs)
         ' DocumentCompleted can fire once per frame, so only the fully complete state ends the
         ' wait.
         If My.Forms.FrmAds.WebAds.ReadyState = WebBrowserReadyState.Complete Then
-            SetIsLoading(True)
+            IsLoading = True
             ' Removed so that the handler does not pile up across calls.
             RemoveHandler My.Forms.FrmAds.WebAds.DocumentCompleted, AddressOf OnAdsDocumentCompleted
         End If
@@ -287,7 +287,7 @@ Partial Friend Class MainForm
                 ' Reparenting can leave the panel behind its siblings, so it is raised again.
                 _videoPanel.BringToFront()
                 _isFullScreen = False
-                PicFullScreen.Image = GetImgControls().Images(5)
+                PicFullScreen.Image = ImgControls.Images(5)
             Else
                 _videoPanel.Parent = Me
                 PanelControls.Parent = Me
@@ -298,7 +298,7 @@ Partial Friend Class MainForm
                 Me.TopMost = True
                 _videoPanel.BringToFront()
                 _isFullScreen = True
-                PicFullScreen.Image = GetImgControls().Images(4)
+                PicFullScreen.Image = ImgControls.Images(4)
             End If
             _videoPanel.Refresh()
             _overlayPanel.Refresh()

@@ -17,11 +17,11 @@ Partial Friend Class MainForm
         ' Any state other than Playing, including paused, stopped or ended, calls Play.
         If _mediaPlayer.State <> Interops.Signatures.MediaStates.Playing Then
             _mediaPlayer.Play()
-            PicPlayPause.Image = GetImgControls().Images(1)
+            PicPlayPause.Image = ImgControls.Images(1)
             PicPlayPause.Refresh()
         Else
             _mediaPlayer.Pause()
-            PicPlayPause.Image = GetImgControls().Images(2)
+            PicPlayPause.Image = ImgControls.Images(2)
             PicPlayPause.Refresh()
         End If
     End Sub
@@ -34,9 +34,9 @@ Partial Friend Class MainForm
         ' The icon is chosen from the state before ToggleMute runs, so a muted player gets
         ' Images(3) as it is unmuted. Moving the toggle above this check would swap the icons.
         If _mediaPlayer.Audio.IsMute Then
-            PicMute.Image = GetImgControls().Images(3)
+            PicMute.Image = ImgControls.Images(3)
         Else
-            PicMute.Image = GetImgControls().Images(0)
+            PicMute.Image = ImgControls.Images(0)
         End If
 
         _mediaPlayer.Audio.ToggleMute()

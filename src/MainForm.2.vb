@@ -20,7 +20,7 @@ Partial Friend Class MainForm
 
     Private Sub ApplyLayout(sender As Object, e As EventArgs) Handles TsHChannels.Click
 
-        GetAltButtonSpecGroup().Checked = ComponentFactory.Krypton.Toolkit.ButtonCheckState.Unchecked
+        BtnSearch.Checked = ComponentFactory.Krypton.Toolkit.ButtonCheckState.Unchecked
 
         TxtSearch.Text = String.Empty
         TxtSearch.Visible = False
@@ -143,13 +143,13 @@ Partial Friend Class MainForm
         If Not Me.TopMost Then
 
             Me.TopMost = True
-            GetSpecAny().Type = ComponentFactory.Krypton.Toolkit.PaletteButtonSpecStyle.PinVertical
+            BtnPin.Type = ComponentFactory.Krypton.Toolkit.PaletteButtonSpecStyle.PinVertical
             Me.TsAlwaysOnTop.Checked = True
 
         Else
 
             Me.TopMost = False
-            GetSpecAny().Type = ComponentFactory.Krypton.Toolkit.PaletteButtonSpecStyle.PinHorizontal
+            BtnPin.Type = ComponentFactory.Krypton.Toolkit.PaletteButtonSpecStyle.PinHorizontal
             Me.TsAlwaysOnTop.Checked = False
 
         End If
@@ -167,21 +167,21 @@ Partial Friend Class MainForm
             e.Cancel = True
             Me.Hide()
 
-            GetTrayIcon().Visible = True
-            GetTrayIcon().BalloonTipIcon = ToolTipIcon.Info
+            SysTry.Visible = True
+            SysTry.BalloonTipIcon = ToolTipIcon.Info
 
             If _selectedChannel = StringTable.aqd(0) Then
 
-                GetTrayIcon().BalloonTipText = StringTable.aqd(12860)
+                SysTry.BalloonTipText = StringTable.aqd(12860)
 
             Else
 
-                GetTrayIcon().BalloonTipText = CStr(ReadXmlValue(StringTable.aqd(12814)))
+                SysTry.BalloonTipText = CStr(ReadXmlValue(StringTable.aqd(12814)))
 
             End If
 
-            GetTrayIcon().BalloonTipTitle = Application.ProductName
-            GetTrayIcon().ShowBalloonTip(200)
+            SysTry.BalloonTipTitle = Application.ProductName
+            SysTry.ShowBalloonTip(200)
 
         Else
 
@@ -195,15 +195,15 @@ Partial Friend Class MainForm
                 Call UpdateBrowserTab(Nothing)
 
                 '' Background plugins
-                GetBackupWorker().CancelAsync()
-                GetLiveWorker().CancelAsync()
-                GetLoadWorker().CancelAsync()
-                GetPrimaryWorker().CancelAsync()
-                GetSecondaryWorker().CancelAsync()
+                BgwXml.CancelAsync()
+                BgwLive.CancelAsync()
+                BacUpdate.CancelAsync()
+                BgwList.CancelAsync()
+                BgwGetSettings.CancelAsync()
 
                 ' The icon is hidden before it is disposed, so it does not stay in the tray.
-                GetTrayIcon().Visible = False
-                GetTrayIcon().Dispose()
+                SysTry.Visible = False
+                SysTry.Dispose()
 
                 ' This ends every running process with this name, not only processes started here.
                 For Each BFF As Process In Process.GetProcessesByName(StringTable.aqd(12892))

@@ -27,11 +27,11 @@ Partial Class MainForm
         ' Application.DoEvents keeps pumping messages meanwhile, so other event handlers can
         ' run during the wait.
         If My.Computer.Network.IsAvailable Then
-            If Not GetSecondaryWorker().IsBusy Then
+            If Not BgwGetSettings.IsBusy Then
                 ProgLoad.Visible = True
-                GetSecondaryWorker().RunWorkerAsync()
+                BgwGetSettings.RunWorkerAsync()
             End If
-            While GetSecondaryWorker().IsBusy
+            While BgwGetSettings.IsBusy
                 Application.DoEvents()
             End While
         End If
@@ -102,7 +102,7 @@ Partial Class MainForm
                         kryptonHeaderGroupRightBottom.RightToLeft = RightToLeft.Yes
                         kryptonHeaderGroupRightTop.RightToLeft = RightToLeft.Yes
                         ToolStrip1.RightToLeft = RightToLeft.Yes
-                        GetContextMenu().RightToLeft = RightToLeft.Yes
+                        ContextSysTry.RightToLeft = RightToLeft.Yes
                     End If
 
                     ' Main-menu and tray items that share a caption read the same key, so the
@@ -420,9 +420,9 @@ Partial Class MainForm
                 TsFav.Enabled = False
                 TSMIPlay.Enabled = False
                 TsPlay.Enabled = False
-                GetAltButtonSpecGroup().Enabled = ButtonEnabled.[False]
-                GetRefreshButton().Enabled = ButtonEnabled.[False]
-                GetRefreshLiveButton().Enabled = ButtonEnabled.[False]
+                BtnSearch.Enabled = ButtonEnabled.[False]
+                BtnRefresh.Enabled = ButtonEnabled.[False]
+                BtnRefreshLive.Enabled = ButtonEnabled.[False]
 
                 kryptonSplitContainerHorizontal.SuspendLayout()
                 KryptonHeaderGroup1.Visible = False
@@ -480,8 +480,8 @@ Partial Class MainForm
             ' already running and is not started again.
             If My.Computer.Network.IsAvailable Then
                 ProgLoad.Visible = True
-                If Not GetLoadWorker().IsBusy Then
-                    GetLoadWorker().RunWorkerAsync()
+                If Not BacUpdate.IsBusy Then
+                    BacUpdate.RunWorkerAsync()
                 End If
             End If
 

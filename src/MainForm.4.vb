@@ -13,7 +13,7 @@ Partial Friend Class MainForm
 #End Region
 
 #Region " Language DropDown Labels "
-    Private Sub OnLanguageMenuClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles TsEN.Click
+    Private Sub OnLanguageMenuClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles EnglishMenuItem.Click
         Dim languageItem As ToolStripMenuItem
         Dim trayLanguageItem As ToolStripMenuItem
 
@@ -41,7 +41,7 @@ Partial Friend Class MainForm
         If sender.ToString = StringTable.aqd(0) Then
             If MessageBox.Show(StringTable.aqd(15632), StringTable.aqd(15866), MessageBoxButtons.YesNo, _
                                MessageBoxIcon.Information, MessageBoxDefaultButton.Button1) = DialogResult.Yes Then
-                GetTrayIcon().Visible = False
+                SysTry.Visible = False
                 CheckUpdates = False
                 Application.Restart()
             End If
@@ -50,7 +50,7 @@ Partial Friend Class MainForm
                                CStr(ReadXmlValue(StringTable.aqd(15992))), MessageBoxButtons.YesNo, _
                                MessageBoxIcon.Information, MessageBoxDefaultButton.Button1, _
                                CType(ReadXmlValue(StringTable.aqd(110)), MessageBoxOptions)) = DialogResult.Yes Then
-                GetTrayIcon().Visible = False
+                SysTry.Visible = False
                 CheckUpdates = False
                 Application.Restart()
             End If
@@ -118,6 +118,23 @@ Partial Friend Class MainForm
                 .Close()
             End With
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' Saves the choices made on the first start and applies the chosen theme through its menu
+    ''' routine; a custom colour is applied from the saved settings when the program next starts.
+    ''' </summary>
+    Friend Sub FullTheme()
+        SaveSettings()
+        If ArgbText = StringTable.aqd(9966) Then
+            ApplyThemeColors(Nothing, Nothing)
+        ElseIf ArgbText = StringTable.aqd(9924) Then
+            ApplyPaletteColors(Nothing, Nothing)
+        ElseIf ArgbText = StringTable.aqd(9880) Then
+            ApplyPaletteColors2(Nothing, Nothing)
+        ElseIf ArgbText = StringTable.aqd(9834) Then
+            ApplyThemeColor(Nothing, Nothing)
+        End If
     End Sub
 
     Private Sub ReadUpdateInfo(ByVal sender As Object, ByVal e As DoWorkEventArgs)

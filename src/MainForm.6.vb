@@ -209,9 +209,9 @@ Partial Friend Class MainForm
 
         ' This runs for every category, so ExcludedNames must be set before the first launch.
         If ExcludedNames.Contains(channelName) Then
-            GetSpecHeaderGroupSecondary().Checked = ButtonCheckState.Checked
+            BtnFavAdd.Checked = ButtonCheckState.Checked
         Else
-            GetSpecHeaderGroupSecondary().Checked = ButtonCheckState.Unchecked
+            BtnFavAdd.Checked = ButtonCheckState.Unchecked
         End If
     End Sub
 

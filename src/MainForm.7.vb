@@ -76,9 +76,9 @@ Partial Friend Class MainForm
                 _hideTimer.Interval = 100
                 _hideTimer.Enabled = True
                 PanelControls.Visible = True
-                PicMute.Image = GetImgControls().Images(3)
-                PicFullScreen.Image = GetImgControls().Images(5)
-                PicPlayPause.Image = GetImgControls().Images(1)
+                PicMute.Image = ImgControls.Images(3)
+                PicFullScreen.Image = ImgControls.Images(5)
+                PicPlayPause.Image = ImgControls.Images(1)
                 SoundTrack.Value = 100
                 _mediaPlayer.Play()
                 _videoPanel.Refresh()
@@ -252,11 +252,11 @@ Partial Friend Class MainForm
     Private Sub ReloadChannels(sender As Object, e As EventArgs)
         ' RunWorkerAsync throws while the worker is busy, so a reload requested during a load is
         ' ignored. The lists are emptied before the worker fills them again.
-        If Not GetBackupWorker().IsBusy Then
+        If Not BgwXml.IsBusy Then
             LstChannels.Items.Clear()
             ComboCategories.Items.Clear()
             ProgLoad.Visible = True
-            GetBackupWorker().RunWorkerAsync()
+            BgwXml.RunWorkerAsync()
         End If
     End Sub
 
@@ -270,13 +270,13 @@ Partial Friend Class MainForm
         ' being closed now.
         Select Case TsSearch.Checked
             Case True
-                GetAltButtonSpecGroup().Checked = ButtonCheckState.Unchecked
+                BtnSearch.Checked = ButtonCheckState.Unchecked
                 ' The text is cleared so a later reopen starts with an empty search.
                 TxtSearch.Text = String.Empty
                 TxtSearch.Visible = False
                 TsSearch.Checked = False
             Case False
-                GetAltButtonSpecGroup().Checked = ButtonCheckState.Checked
+                BtnSearch.Checked = ButtonCheckState.Checked
                 TxtSearch.Visible = True
                 TsSearch.Checked = True
                 TxtSearch.Focus()

@@ -11,9 +11,9 @@ Partial Class MainForm
         Me.kryptonSplitContainerHorizontal = New ComponentFactory.Krypton.Toolkit.KryptonSplitContainer()
         Me.KryptonSplitContainer1 = New ComponentFactory.Krypton.Toolkit.KryptonSplitContainer()
         Me.kryptonHeaderGroupLeft = New ComponentFactory.Krypton.Toolkit.KryptonHeaderGroup()
-        Me.SetSearchButton(New ComponentFactory.Krypton.Toolkit.ButtonSpecHeaderGroup())
-        Me.SetRefreshButton(New ComponentFactory.Krypton.Toolkit.ButtonSpecHeaderGroup())
-        Me.SetLeftRightButton(New ComponentFactory.Krypton.Toolkit.ButtonSpecHeaderGroup())
+        Me.BtnSearch = New ComponentFactory.Krypton.Toolkit.ButtonSpecHeaderGroup()
+        Me.BtnRefresh = New ComponentFactory.Krypton.Toolkit.ButtonSpecHeaderGroup()
+        Me.buttonSpecLeftRight = New ComponentFactory.Krypton.Toolkit.ButtonSpecHeaderGroup()
         Me.WebTrafic = New System.Windows.Forms.WebBrowser()
         Me.WebAnalytics = New System.Windows.Forms.WebBrowser()
         Me.LstChannels = New ComponentFactory.Krypton.Toolkit.KryptonListBox()
@@ -22,18 +22,18 @@ Partial Class MainForm
         Me.TsmFav = New System.Windows.Forms.ToolStripMenuItem()
         Me.ComboCategories = New ComponentFactory.Krypton.Toolkit.KryptonComboBox()
         Me.TxtSearch = New ComponentFactory.Krypton.Toolkit.KryptonTextBox()
-        Me.SetTextSearchButton(New ComponentFactory.Krypton.Toolkit.ButtonSpecAny())
+        Me.BtnTxtSearch = New ComponentFactory.Krypton.Toolkit.ButtonSpecAny()
         Me.KryptonHeaderGroup1 = New ComponentFactory.Krypton.Toolkit.KryptonHeaderGroup()
-        Me.SetRefreshLiveButton(New ComponentFactory.Krypton.Toolkit.ButtonSpecHeaderGroup())
-        Me.SetHeaderButton3(New ComponentFactory.Krypton.Toolkit.ButtonSpecHeaderGroup())
+        Me.BtnRefreshLive = New ComponentFactory.Krypton.Toolkit.ButtonSpecHeaderGroup()
+        Me.ButtonSpecHeaderGroup3 = New ComponentFactory.Krypton.Toolkit.ButtonSpecHeaderGroup()
         Me.LstLive = New ComponentFactory.Krypton.Toolkit.KryptonListBox()
-        Me.SetLiveContextMenu(New System.Windows.Forms.ContextMenuStrip(Me._components))
+        Me.ContextLive = New System.Windows.Forms.ContextMenuStrip(Me._components)
         Me.TSMIPlay = New System.Windows.Forms.ToolStripMenuItem()
         Me.kryptonSplitContainerVertical = New ComponentFactory.Krypton.Toolkit.KryptonSplitContainer()
         Me.kryptonHeaderGroupRightTop = New ComponentFactory.Krypton.Toolkit.KryptonHeaderGroup()
-        Me.SetSpecHeaderGroupSecondary(New ComponentFactory.Krypton.Toolkit.ButtonSpecHeaderGroup())
-        Me.SetButtonSpecGroup(New ComponentFactory.Krypton.Toolkit.ButtonSpecHeaderGroup())
-        Me.SetBtnReplay(New ComponentFactory.Krypton.Toolkit.ButtonSpecHeaderGroup())
+        Me.BtnFavAdd = New ComponentFactory.Krypton.Toolkit.ButtonSpecHeaderGroup()
+        Me.BtnFullScreen = New ComponentFactory.Krypton.Toolkit.ButtonSpecHeaderGroup()
+        Me.BtnReplay = New ComponentFactory.Krypton.Toolkit.ButtonSpecHeaderGroup()
         Me.BtnClose = New ComponentFactory.Krypton.Toolkit.ButtonSpecHeaderGroup()
         Me.PanelControls = New System.Windows.Forms.Panel()
         Me.SoundTrack = New ComponentFactory.Krypton.Toolkit.KryptonTrackBar()
@@ -41,11 +41,11 @@ Partial Class MainForm
         Me.PicFullScreen = New System.Windows.Forms.PictureBox()
         Me.PicPlayPause = New System.Windows.Forms.PictureBox()
         Me.kryptonHeaderGroupRightBottom = New ComponentFactory.Krypton.Toolkit.KryptonHeaderGroup()
-        Me.SetSpecHeaderGroup(New ComponentFactory.Krypton.Toolkit.ButtonSpecHeaderGroup())
+        Me.buttonSpecUpDown = New ComponentFactory.Krypton.Toolkit.ButtonSpecHeaderGroup()
         Me.TabControl1 = New System.Windows.Forms.TabControl()
         Me.TabGlobalChat = New System.Windows.Forms.TabPage()
-        Me.SetKryptonManager(New ComponentFactory.Krypton.Toolkit.KryptonManager(Me._components))
-        Me.SetSpecAny(New ComponentFactory.Krypton.Toolkit.ButtonSpecAny())
+        Me.KryptonManager = New ComponentFactory.Krypton.Toolkit.KryptonManager(Me._components)
+        Me.BtnPin = New ComponentFactory.Krypton.Toolkit.ButtonSpecAny()
         Me.ToolStrip1 = New System.Windows.Forms.ToolStrip()
         Me.TsFile = New System.Windows.Forms.ToolStripDropDownButton()
         Me.TsOpen = New System.Windows.Forms.ToolStripMenuItem()
@@ -103,10 +103,10 @@ Partial Class MainForm
         Me.TsSupport = New System.Windows.Forms.ToolStripMenuItem()
         Me.HelpSeparator2 = New System.Windows.Forms.ToolStripSeparator()
         Me.TsAbout = New System.Windows.Forms.ToolStripMenuItem()
-        Me.SetLoadWorker(New System.ComponentModel.BackgroundWorker())
-        Me.SetBackupWorker(New System.ComponentModel.BackgroundWorker())
-        Me.SetContextHeading(New ComponentFactory.Krypton.Toolkit.KryptonContextMenuHeading())
-        Me.SetContextColorColumns(New ComponentFactory.Krypton.Toolkit.KryptonContextMenuColorColumns())
+        Me.BacUpdate = New System.ComponentModel.BackgroundWorker()
+        Me.BgwXml = New System.ComponentModel.BackgroundWorker()
+        Me.KryptonContextMenuHeading1 = New ComponentFactory.Krypton.Toolkit.KryptonContextMenuHeading()
+        Me.KryptonContextMenuColorColumns1 = New ComponentFactory.Krypton.Toolkit.KryptonContextMenuColorColumns()
         Me.StatusStrip1 = New System.Windows.Forms.StatusStrip()
         Me.ProgLoad = New System.Windows.Forms.ToolStripProgressBar()
         Me.TSEmpty = New System.Windows.Forms.ToolStripStatusLabel()
@@ -114,8 +114,8 @@ Partial Class MainForm
         Me.LblTwitter = New System.Windows.Forms.ToolStripStatusLabel()
         Me.GooglePlusLabel = New System.Windows.Forms.ToolStripStatusLabel()
         Me.YouTubeLabel = New System.Windows.Forms.ToolStripStatusLabel()
-        Me.SetTrayIcon(New System.Windows.Forms.NotifyIcon(Me._components))
-        Me.SetContextMenu(New System.Windows.Forms.ContextMenuStrip(Me._components))
+        Me.SysTry = New System.Windows.Forms.NotifyIcon(Me._components)
+        Me.ContextSysTry = New System.Windows.Forms.ContextMenuStrip(Me._components)
         Me.SysTryShow = New System.Windows.Forms.ToolStripMenuItem()
         Me.SysTryLanguage = New System.Windows.Forms.ToolStripMenuItem()
         Me.SysTryEnglish = New System.Windows.Forms.ToolStripMenuItem()
@@ -135,14 +135,14 @@ Partial Class MainForm
         Me.SysTryToTry = New System.Windows.Forms.ToolStripMenuItem()
         Me.SysTryClose = New System.Windows.Forms.ToolStripMenuItem()
         Me.SysTryExit = New System.Windows.Forms.ToolStripMenuItem()
-        Me.SetColorDialog(New System.Windows.Forms.ColorDialog())
+        Me.ColorDialog1 = New System.Windows.Forms.ColorDialog()
         Me.OpenFileDialog1 = New System.Windows.Forms.OpenFileDialog()
-        Me.SetPrimaryWorker(New System.ComponentModel.BackgroundWorker())
-        Me.SetSaveFileDialog(New System.Windows.Forms.SaveFileDialog())
-        Me.SetSecondaryWorker(New System.ComponentModel.BackgroundWorker())
-        Me.SetLiveWorker(New System.ComponentModel.BackgroundWorker())
-        Me.SetImageList(New System.Windows.Forms.ImageList(Me._components))
-        Me.SetImgControls(New System.Windows.Forms.ImageList(Me._components))
+        Me.BgwList = New System.ComponentModel.BackgroundWorker()
+        Me.SaveFileDialog1 = New System.Windows.Forms.SaveFileDialog()
+        Me.BgwGetSettings = New System.ComponentModel.BackgroundWorker()
+        Me.BgwLive = New System.ComponentModel.BackgroundWorker()
+        Me.ImageList1 = New System.Windows.Forms.ImageList(Me._components)
+        Me.ImgControls = New System.Windows.Forms.ImageList(Me._components)
         CType(Me.kryptonSplitContainerHorizontal, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.kryptonSplitContainerHorizontal.Panel1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.kryptonSplitContainerHorizontal.Panel1.SuspendLayout()
@@ -165,7 +165,7 @@ Partial Class MainForm
         CType(Me.KryptonHeaderGroup1.Panel, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.KryptonHeaderGroup1.Panel.SuspendLayout()
         Me.KryptonHeaderGroup1.SuspendLayout()
-        Me.GetLiveContextMenu().SuspendLayout()
+        Me.ContextLive.SuspendLayout()
         CType(Me.kryptonSplitContainerVertical, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.kryptonSplitContainerVertical.Panel1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.kryptonSplitContainerVertical.Panel1.SuspendLayout()
@@ -187,7 +187,7 @@ Partial Class MainForm
         Me.TabControl1.SuspendLayout()
         Me.ToolStrip1.SuspendLayout()
         Me.StatusStrip1.SuspendLayout()
-        Me.GetContextMenu().SuspendLayout()
+        Me.ContextSysTry.SuspendLayout()
         Me.SuspendLayout()
         '
         'kryptonSplitContainerHorizontal
@@ -228,7 +228,7 @@ Partial Class MainForm
         '
         Me.kryptonHeaderGroupLeft.AllowButtonSpecToolTips = True
         Me.kryptonHeaderGroupLeft.AutoCollapseArrow = False
-        Me.kryptonHeaderGroupLeft.ButtonSpecs.AddRange(New ComponentFactory.Krypton.Toolkit.ButtonSpecHeaderGroup() {Me.GetAltButtonSpecGroup(), Me.GetRefreshButton(), Me.GetLeftRightButton()})
+        Me.kryptonHeaderGroupLeft.ButtonSpecs.AddRange(New ComponentFactory.Krypton.Toolkit.ButtonSpecHeaderGroup() {Me.BtnSearch, Me.BtnRefresh, Me.buttonSpecLeftRight})
         Me.kryptonHeaderGroupLeft.Dock = System.Windows.Forms.DockStyle.Fill
         Me.kryptonHeaderGroupLeft.HeaderVisibleSecondary = False
         Me.kryptonHeaderGroupLeft.Location = New System.Drawing.Point(0, 0)
@@ -251,22 +251,22 @@ Partial Class MainForm
         '
         'AltButtonSpecGroup
         '
-        Me.GetAltButtonSpecGroup().Checked = ComponentFactory.Krypton.Toolkit.ButtonCheckState.Unchecked
-        Me.GetAltButtonSpecGroup().ColorMap = System.Drawing.Color.Black
-        Me.GetAltButtonSpecGroup().Image = CType(resources.GetObject(StringTable.GetString(5748)), System.Drawing.Image)
-        Me.GetAltButtonSpecGroup().UniqueName = StringTable.GetString(5782)
+        Me.BtnSearch.Checked = ComponentFactory.Krypton.Toolkit.ButtonCheckState.Unchecked
+        Me.BtnSearch.ColorMap = System.Drawing.Color.Black
+        Me.BtnSearch.Image = CType(resources.GetObject(StringTable.GetString(5748)), System.Drawing.Image)
+        Me.BtnSearch.UniqueName = StringTable.GetString(5782)
         '
         'RefreshButton
         '
-        Me.GetRefreshButton().ColorMap = System.Drawing.Color.Black
-        Me.GetRefreshButton().Image = CType(resources.GetObject(StringTable.GetString(5850)), System.Drawing.Image)
-        Me.GetRefreshButton().UniqueName = StringTable.GetString(5886)
+        Me.BtnRefresh.ColorMap = System.Drawing.Color.Black
+        Me.BtnRefresh.Image = CType(resources.GetObject(StringTable.GetString(5850)), System.Drawing.Image)
+        Me.BtnRefresh.UniqueName = StringTable.GetString(5886)
         '
         'LeftRightButton
         '
-        Me.GetLeftRightButton().ColorMap = System.Drawing.Color.Black
-        Me.GetLeftRightButton().Type = ComponentFactory.Krypton.Toolkit.PaletteButtonSpecStyle.ArrowLeft
-        Me.GetLeftRightButton().UniqueName = StringTable.GetString(5954)
+        Me.buttonSpecLeftRight.ColorMap = System.Drawing.Color.Black
+        Me.buttonSpecLeftRight.Type = ComponentFactory.Krypton.Toolkit.PaletteButtonSpecStyle.ArrowLeft
+        Me.buttonSpecLeftRight.UniqueName = StringTable.GetString(5954)
         '
         'WebTrafic
         '
@@ -345,7 +345,7 @@ Partial Class MainForm
         '
         'TxtSearch
         '
-        Me.TxtSearch.ButtonSpecs.AddRange(New ComponentFactory.Krypton.Toolkit.ButtonSpecAny() {Me.GetTextSearchButton()})
+        Me.TxtSearch.ButtonSpecs.AddRange(New ComponentFactory.Krypton.Toolkit.ButtonSpecAny() {Me.BtnTxtSearch})
         Me.TxtSearch.Dock = System.Windows.Forms.DockStyle.Top
         Me.TxtSearch.Location = New System.Drawing.Point(5, 5)
         Me.TxtSearch.Name = StringTable.GetString(6246)
@@ -355,16 +355,16 @@ Partial Class MainForm
         '
         'TextSearchButton
         '
-        Me.GetTextSearchButton().ColorMap = System.Drawing.Color.Black
-        Me.GetTextSearchButton().Enabled = ComponentFactory.Krypton.Toolkit.ButtonEnabled.[False]
-        Me.GetTextSearchButton().Image = CType(resources.GetObject(StringTable.GetString(6268)), System.Drawing.Image)
-        Me.GetTextSearchButton().UniqueName = StringTable.GetString(6308)
+        Me.BtnTxtSearch.ColorMap = System.Drawing.Color.Black
+        Me.BtnTxtSearch.Enabled = ComponentFactory.Krypton.Toolkit.ButtonEnabled.[False]
+        Me.BtnTxtSearch.Image = CType(resources.GetObject(StringTable.GetString(6268)), System.Drawing.Image)
+        Me.BtnTxtSearch.UniqueName = StringTable.GetString(6308)
         '
         'KryptonHeaderGroup1
         '
         Me.KryptonHeaderGroup1.AllowButtonSpecToolTips = True
         Me.KryptonHeaderGroup1.AutoCollapseArrow = False
-        Me.KryptonHeaderGroup1.ButtonSpecs.AddRange(New ComponentFactory.Krypton.Toolkit.ButtonSpecHeaderGroup() {Me.GetRefreshLiveButton(), Me.GetHeaderButton3()})
+        Me.KryptonHeaderGroup1.ButtonSpecs.AddRange(New ComponentFactory.Krypton.Toolkit.ButtonSpecHeaderGroup() {Me.BtnRefreshLive, Me.ButtonSpecHeaderGroup3})
         Me.KryptonHeaderGroup1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.KryptonHeaderGroup1.HeaderVisibleSecondary = False
         Me.KryptonHeaderGroup1.Location = New System.Drawing.Point(0, 0)
@@ -386,19 +386,19 @@ Partial Class MainForm
         '
         'RefreshLiveButton
         '
-        Me.GetRefreshLiveButton().ColorMap = System.Drawing.Color.Black
-        Me.GetRefreshLiveButton().Image = CType(resources.GetObject(StringTable.GetString(6430)), System.Drawing.Image)
-        Me.GetRefreshLiveButton().UniqueName = StringTable.GetString(5886)
+        Me.BtnRefreshLive.ColorMap = System.Drawing.Color.Black
+        Me.BtnRefreshLive.Image = CType(resources.GetObject(StringTable.GetString(6430)), System.Drawing.Image)
+        Me.BtnRefreshLive.UniqueName = StringTable.GetString(5886)
         '
         'HeaderButton3
         '
-        Me.GetHeaderButton3().ColorMap = System.Drawing.Color.Black
-        Me.GetHeaderButton3().Type = ComponentFactory.Krypton.Toolkit.PaletteButtonSpecStyle.ArrowDown
-        Me.GetHeaderButton3().UniqueName = StringTable.GetString(5954)
+        Me.ButtonSpecHeaderGroup3.ColorMap = System.Drawing.Color.Black
+        Me.ButtonSpecHeaderGroup3.Type = ComponentFactory.Krypton.Toolkit.PaletteButtonSpecStyle.ArrowDown
+        Me.ButtonSpecHeaderGroup3.UniqueName = StringTable.GetString(5954)
         '
         'LstLive
         '
-        Me.LstLive.ContextMenuStrip = Me.GetLiveContextMenu()
+        Me.LstLive.ContextMenuStrip = Me.ContextLive
         Me.LstLive.Dock = System.Windows.Forms.DockStyle.Fill
         Me.LstLive.ItemStyle = ComponentFactory.Krypton.Toolkit.ButtonStyle.Cluster
         Me.LstLive.Location = New System.Drawing.Point(5, 5)
@@ -408,10 +408,10 @@ Partial Class MainForm
         '
         'LiveContextMenu
         '
-        Me.GetLiveContextMenu().Font = New System.Drawing.Font("Tahoma", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.World)
-        Me.GetLiveContextMenu().Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.TSMIPlay})
-        Me.GetLiveContextMenu().Name = "ContextChannels"
-        Me.GetLiveContextMenu().Size = New System.Drawing.Size(97, 26)
+        Me.ContextLive.Font = New System.Drawing.Font("Tahoma", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.World)
+        Me.ContextLive.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.TSMIPlay})
+        Me.ContextLive.Name = "ContextChannels"
+        Me.ContextLive.Size = New System.Drawing.Size(97, 26)
         '
         'TSMIPlay
         '
@@ -444,7 +444,7 @@ Partial Class MainForm
         '
         'kryptonHeaderGroupRightTop
         '
-        Me.kryptonHeaderGroupRightTop.ButtonSpecs.AddRange(New ComponentFactory.Krypton.Toolkit.ButtonSpecHeaderGroup() {Me.GetSpecHeaderGroupSecondary(), Me.GetButtonSpecGroup(), Me.GetBtnReplay(), Me.BtnClose})
+        Me.kryptonHeaderGroupRightTop.ButtonSpecs.AddRange(New ComponentFactory.Krypton.Toolkit.ButtonSpecHeaderGroup() {Me.BtnFavAdd, Me.BtnFullScreen, Me.BtnReplay, Me.BtnClose})
         Me.kryptonHeaderGroupRightTop.Dock = System.Windows.Forms.DockStyle.Fill
         Me.kryptonHeaderGroupRightTop.HeaderVisibleSecondary = False
         Me.kryptonHeaderGroupRightTop.Location = New System.Drawing.Point(0, 0)
@@ -465,24 +465,24 @@ Partial Class MainForm
         '
         'SpecHeaderGroupSecondary
         '
-        Me.GetSpecHeaderGroupSecondary().Checked = ComponentFactory.Krypton.Toolkit.ButtonCheckState.Unchecked
-        Me.GetSpecHeaderGroupSecondary().ColorMap = System.Drawing.Color.Black
-        Me.GetSpecHeaderGroupSecondary().Enabled = ComponentFactory.Krypton.Toolkit.ButtonEnabled.[False]
-        Me.GetSpecHeaderGroupSecondary().Image = CType(resources.GetObject(StringTable.GetString(6690)), System.Drawing.Image)
-        Me.GetSpecHeaderGroupSecondary().ImageStates.ImageCheckedNormal = CType(resources.GetObject(StringTable.GetString(6724)), System.Drawing.Image)
-        Me.GetSpecHeaderGroupSecondary().UniqueName = StringTable.GetString(6808)
+        Me.BtnFavAdd.Checked = ComponentFactory.Krypton.Toolkit.ButtonCheckState.Unchecked
+        Me.BtnFavAdd.ColorMap = System.Drawing.Color.Black
+        Me.BtnFavAdd.Enabled = ComponentFactory.Krypton.Toolkit.ButtonEnabled.[False]
+        Me.BtnFavAdd.Image = CType(resources.GetObject(StringTable.GetString(6690)), System.Drawing.Image)
+        Me.BtnFavAdd.ImageStates.ImageCheckedNormal = CType(resources.GetObject(StringTable.GetString(6724)), System.Drawing.Image)
+        Me.BtnFavAdd.UniqueName = StringTable.GetString(6808)
         '
         'ButtonSpecGroup
         '
-        Me.GetButtonSpecGroup().Enabled = ComponentFactory.Krypton.Toolkit.ButtonEnabled.[False]
-        Me.GetButtonSpecGroup().Type = ComponentFactory.Krypton.Toolkit.PaletteButtonSpecStyle.WorkspaceRestore
-        Me.GetButtonSpecGroup().UniqueName = StringTable.GetString(6876)
+        Me.BtnFullScreen.Enabled = ComponentFactory.Krypton.Toolkit.ButtonEnabled.[False]
+        Me.BtnFullScreen.Type = ComponentFactory.Krypton.Toolkit.PaletteButtonSpecStyle.WorkspaceRestore
+        Me.BtnFullScreen.UniqueName = StringTable.GetString(6876)
         '
         'BtnReplay
         '
-        Me.GetBtnReplay().Enabled = ComponentFactory.Krypton.Toolkit.ButtonEnabled.[False]
-        Me.GetBtnReplay().Image = CType(resources.GetObject(StringTable.GetString(6944)), System.Drawing.Image)
-        Me.GetBtnReplay().UniqueName = StringTable.GetString(6978)
+        Me.BtnReplay.Enabled = ComponentFactory.Krypton.Toolkit.ButtonEnabled.[False]
+        Me.BtnReplay.Image = CType(resources.GetObject(StringTable.GetString(6944)), System.Drawing.Image)
+        Me.BtnReplay.UniqueName = StringTable.GetString(6978)
         '
         'BtnClose
         '
@@ -562,7 +562,7 @@ Partial Class MainForm
         '
         Me.kryptonHeaderGroupRightBottom.AllowButtonSpecToolTips = True
         Me.kryptonHeaderGroupRightBottom.AutoCollapseArrow = False
-        Me.kryptonHeaderGroupRightBottom.ButtonSpecs.AddRange(New ComponentFactory.Krypton.Toolkit.ButtonSpecHeaderGroup() {Me.GetSpecHeaderGroup()})
+        Me.kryptonHeaderGroupRightBottom.ButtonSpecs.AddRange(New ComponentFactory.Krypton.Toolkit.ButtonSpecHeaderGroup() {Me.buttonSpecUpDown})
         Me.kryptonHeaderGroupRightBottom.Dock = System.Windows.Forms.DockStyle.Fill
         Me.kryptonHeaderGroupRightBottom.HeaderStylePrimary = ComponentFactory.Krypton.Toolkit.HeaderStyle.Secondary
         Me.kryptonHeaderGroupRightBottom.HeaderVisibleSecondary = False
@@ -581,9 +581,9 @@ Partial Class MainForm
         '
         'SpecHeaderGroup
         '
-        Me.GetSpecHeaderGroup().ColorMap = System.Drawing.Color.Black
-        Me.GetSpecHeaderGroup().Type = ComponentFactory.Krypton.Toolkit.PaletteButtonSpecStyle.ArrowDown
-        Me.GetSpecHeaderGroup().UniqueName = StringTable.GetString(7430)
+        Me.buttonSpecUpDown.ColorMap = System.Drawing.Color.Black
+        Me.buttonSpecUpDown.Type = ComponentFactory.Krypton.Toolkit.PaletteButtonSpecStyle.ArrowDown
+        Me.buttonSpecUpDown.UniqueName = StringTable.GetString(7430)
         '
         'TabControl1
         '
@@ -609,12 +609,12 @@ Partial Class MainForm
         '
         'KryptonManager
         '
-        Me.GetKryptonManager().GlobalPaletteMode = ComponentFactory.Krypton.Toolkit.PaletteModeManager.ProfessionalSystem
+        Me.KryptonManager.GlobalPaletteMode = ComponentFactory.Krypton.Toolkit.PaletteModeManager.ProfessionalSystem
         '
         'SpecAny
         '
-        Me.GetSpecAny().Type = ComponentFactory.Krypton.Toolkit.PaletteButtonSpecStyle.PinHorizontal
-        Me.GetSpecAny().UniqueName = StringTable.GetString(7498)
+        Me.BtnPin.Type = ComponentFactory.Krypton.Toolkit.PaletteButtonSpecStyle.PinHorizontal
+        Me.BtnPin.UniqueName = StringTable.GetString(7498)
         '
         'ToolStrip1
         '
@@ -1096,15 +1096,15 @@ Partial Class MainForm
         '
         'LoadWorker
         '
-        Me.GetLoadWorker().WorkerSupportsCancellation = True
+        Me.BacUpdate.WorkerSupportsCancellation = True
         '
         'BackupWorker
         '
-        Me.GetBackupWorker().WorkerSupportsCancellation = True
+        Me.BgwXml.WorkerSupportsCancellation = True
         '
         'ContextHeading
         '
-        Me.GetContextHeading().ExtraText = ""
+        Me.KryptonContextMenuHeading1.ExtraText = ""
         '
         'StatusStrip1
         '
@@ -1174,17 +1174,17 @@ Partial Class MainForm
         '
         'TrayIcon
         '
-        Me.GetTrayIcon().ContextMenuStrip = Me.GetContextMenu()
-        Me.GetTrayIcon().Icon = CType(resources.GetObject(StringTable.GetString(11146)), System.Drawing.Icon)
-        Me.GetTrayIcon().Text = StringTable.GetString(2870)
-        Me.GetTrayIcon().Visible = True
+        Me.SysTry.ContextMenuStrip = Me.ContextSysTry
+        Me.SysTry.Icon = CType(resources.GetObject(StringTable.GetString(11146)), System.Drawing.Icon)
+        Me.SysTry.Text = StringTable.GetString(2870)
+        Me.SysTry.Visible = True
         '
         'ContextMenu
         '
-        Me.GetContextMenu().Font = New System.Drawing.Font("Tahoma", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.World)
-        Me.GetContextMenu().Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SysTryShow, Me.SysTryLanguage, Me.SysTryCheckUpdate, Me.SysTryLoadChannels, Me.SysTryLoadChat, Me.SysTryHelp, Me.SysTryWhenClose, Me.SysTryExit})
-        Me.GetContextMenu().Name = "ContextChannels"
-        Me.GetContextMenu().Size = New System.Drawing.Size(208, 180)
+        Me.ContextSysTry.Font = New System.Drawing.Font("Tahoma", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.World)
+        Me.ContextSysTry.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SysTryShow, Me.SysTryLanguage, Me.SysTryCheckUpdate, Me.SysTryLoadChannels, Me.SysTryLoadChat, Me.SysTryHelp, Me.SysTryWhenClose, Me.SysTryExit})
+        Me.ContextSysTry.Name = "ContextChannels"
+        Me.ContextSysTry.Size = New System.Drawing.Size(208, 180)
         '
         'SysTryShow
         '
@@ -1363,40 +1363,40 @@ Partial Class MainForm
         '
         'PrimaryWorker
         '
-        Me.GetPrimaryWorker().WorkerSupportsCancellation = True
+        Me.BgwList.WorkerSupportsCancellation = True
         '
         'SecondaryWorker
         '
-        Me.GetSecondaryWorker().WorkerSupportsCancellation = True
+        Me.BgwGetSettings.WorkerSupportsCancellation = True
         '
         'LiveWorker
         '
-        Me.GetLiveWorker().WorkerSupportsCancellation = True
+        Me.BgwLive.WorkerSupportsCancellation = True
         '
         'ImageList
         '
-        Me.GetImageList().ImageStream = CType(resources.GetObject(StringTable.GetString(12304)), System.Windows.Forms.ImageListStreamer)
-        Me.GetImageList().TransparentColor = System.Drawing.Color.Transparent
-        Me.GetImageList().Images.SetKeyName(0, StringTable.GetString(12352))
-        Me.GetImageList().Images.SetKeyName(1, "WindowWhite_maximise_32x32.png")
+        Me.ImageList1.ImageStream = CType(resources.GetObject(StringTable.GetString(12304)), System.Windows.Forms.ImageListStreamer)
+        Me.ImageList1.TransparentColor = System.Drawing.Color.Transparent
+        Me.ImageList1.Images.SetKeyName(0, StringTable.GetString(12352))
+        Me.ImageList1.Images.SetKeyName(1, "WindowWhite_maximise_32x32.png")
         '
         'ImgControls
         '
-        Me.GetImgControls().ImageStream = CType(resources.GetObject(StringTable.GetString(12406)), System.Windows.Forms.ImageListStreamer)
-        Me.GetImgControls().TransparentColor = System.Drawing.Color.Transparent
-        Me.GetImgControls().Images.SetKeyName(0, StringTable.GetString(12456))
-        Me.GetImgControls().Images.SetKeyName(1, StringTable.GetString(12476))
-        Me.GetImgControls().Images.SetKeyName(2, StringTable.GetString(12498))
-        Me.GetImgControls().Images.SetKeyName(3, StringTable.GetString(12518))
-        Me.GetImgControls().Images.SetKeyName(4, "option_black1.png")
-        Me.GetImgControls().Images.SetKeyName(5, "MuteColor.png")
+        Me.ImgControls.ImageStream = CType(resources.GetObject(StringTable.GetString(12406)), System.Windows.Forms.ImageListStreamer)
+        Me.ImgControls.TransparentColor = System.Drawing.Color.Transparent
+        Me.ImgControls.Images.SetKeyName(0, StringTable.GetString(12456))
+        Me.ImgControls.Images.SetKeyName(1, StringTable.GetString(12476))
+        Me.ImgControls.Images.SetKeyName(2, StringTable.GetString(12498))
+        Me.ImgControls.Images.SetKeyName(3, StringTable.GetString(12518))
+        Me.ImgControls.Images.SetKeyName(4, "option_black1.png")
+        Me.ImgControls.Images.SetKeyName(5, "MuteColor.png")
         '
         'MainForm
         '
         Me.AllowButtonSpecToolTips = True
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ButtonSpecs.AddRange(New ComponentFactory.Krypton.Toolkit.ButtonSpecAny() {Me.GetSpecAny()})
+        Me.ButtonSpecs.AddRange(New ComponentFactory.Krypton.Toolkit.ButtonSpecAny() {Me.BtnPin})
         Me.ClientSize = New System.Drawing.Size(984, 661)
         Me.Controls.Add(Me.kryptonSplitContainerHorizontal)
         Me.Controls.Add(Me.ToolStrip1)
@@ -1433,7 +1433,7 @@ Partial Class MainForm
         Me.KryptonHeaderGroup1.Panel.ResumeLayout(False)
         CType(Me.KryptonHeaderGroup1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.KryptonHeaderGroup1.ResumeLayout(False)
-        Me.GetLiveContextMenu().ResumeLayout(False)
+        Me.ContextLive.ResumeLayout(False)
         CType(Me.kryptonSplitContainerVertical.Panel1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.kryptonSplitContainerVertical.Panel1.ResumeLayout(False)
         CType(Me.kryptonSplitContainerVertical.Panel2, System.ComponentModel.ISupportInitialize).EndInit()
@@ -1458,7 +1458,7 @@ Partial Class MainForm
         Me.ToolStrip1.PerformLayout()
         Me.StatusStrip1.ResumeLayout(False)
         Me.StatusStrip1.PerformLayout()
-        Me.GetContextMenu().ResumeLayout(False)
+        Me.ContextSysTry.ResumeLayout(False)
         Me.ResumeLayout(False)
         Me.PerformLayout()
     End Sub

@@ -39,6 +39,41 @@ Namespace My
                 Return defaultInstance
             End Get
         End Property
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("True")>  _
+        Public Property FirstStartUp() As Boolean
+            Get
+                Return CType(Me(App.StringTable.aqd(24166)),Boolean)
+            End Get
+            Set
+                Me(App.StringTable.aqd(24166)) = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("0")>  _
+        Public Property Depth() As Integer
+            Get
+                Return CType(Me(App.StringTable.aqd(24194)),Integer)
+            End Get
+            Set
+                Me(App.StringTable.aqd(24194)) = value
+            End Set
+        End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("0")>  _
+        Public Property Height() As Integer
+            Get
+                Return CType(Me(App.StringTable.aqd(24200)),Integer)
+            End Get
+            Set
+                Me(App.StringTable.aqd(24200)) = value
+            End Set
+        End Property
     End Class
 End Namespace
 

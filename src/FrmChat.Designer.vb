@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class ChatForm
+Partial Class FrmChat
     Inherits ComponentFactory.Krypton.Toolkit.KryptonForm
 
     'Форма переопределяет dispose для очистки списка компонентов.
@@ -15,7 +15,7 @@ Partial Class ChatForm
 
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(ChatForm))
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(FrmChat))
         Me.BtnPin = New ComponentFactory.Krypton.Toolkit.ButtonSpecAny()
         Me.TabControl1 = New System.Windows.Forms.TabControl()
         Me.TabGlobalChat = New System.Windows.Forms.TabPage()

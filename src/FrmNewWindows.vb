@@ -4,10 +4,10 @@ Imports System.IO
 Imports Vlc.DotNet.Core
 Imports Vlc.DotNet.Core.Interops.Signatures
 
-Class PlayerForm
+Class FrmNewWindows
 
-    Friend _startupAction As String
-    Friend _startupUrl As String
+    Friend SourceMode As String
+    Friend StreamUrl As String
 
     Private TVControle As VlcMediaPlayer
     Private SplitPrincipal As Panel
@@ -47,7 +47,7 @@ Class PlayerForm
 
         GeckoPlayer.Dispose()
 
-        FrmMain.pr = False
+        MainForm.IsClosingFromTray = False
 
         ' Ends every process named vlc, whichever program started it.
         Dim my_vlc() As Process = Process.GetProcessesByName("vlc")
@@ -59,7 +59,7 @@ Class PlayerForm
     End Sub
 
     Private Sub PlayerForm_Load(ByVal sender As Object, ByVal e As System.EventArgs)
-        LoadSource(_startupAction, _startupUrl, Nothing)
+        PlayStream(SourceMode, StreamUrl, Nothing)
     End Sub
 
 #Region " Load VLCPlayer "
@@ -70,7 +70,7 @@ Class PlayerForm
     ''' TypeChaine. Any other value leaves the window empty with the controls hidden. NameCanal is
     ''' read only by the FirefoxPlayer branch.
     ''' </summary>
-    Friend Sub LoadSource(ByVal TypeChaine As String, Optional ByVal urlVideo As String = Nothing, Optional ByVal NameCanal As String = Nothing)
+    Friend Sub PlayStream(ByVal TypeChaine As String, Optional ByVal urlVideo As String = Nothing, Optional ByVal NameCanal As String = Nothing)
 
         If TVControle Is Nothing = False Then TVControle.Dispose()
 

@@ -4,7 +4,7 @@ Imports ComponentFactory.Krypton.Toolkit
 ''' Controls, layout and tooltips live in the designer half. Each handler here attaches through a
 ''' Handles clause on a WithEvents field, so renaming a control there must be matched here.
 ''' </summary>
-Friend Class AboutForm
+Friend Class FrmAbout
 
     Private Sub LlblComm_LinkClicked(sender As Object, e As EventArgs) Handles LlblComm.LinkClicked
         Process.Start(StringTable.aqd(3054))

@@ -1,6 +1,6 @@
 Imports System.IO
 
-Partial Class SettingsForm
+Partial Class FrmSettings
 
     Dim langFolder As String = Application.StartupPath & Path.DirectorySeparatorChar & "lang"
     Dim langFiles() As String
@@ -28,50 +28,50 @@ Partial Class SettingsForm
 
         ' Index 0 leaves the main window's language and theme as they were.
         If ComboLang.SelectedIndex <> 0 Then
-            AppGlobals.Forms.FrmMain.strLanguage = ComboLang.Text
+            AppGlobals.Forms.MainForm._selectedChannel = ComboLang.Text
             ' Item 0 is the added "Default" entry, so combo index n maps to langFiles(n - 1); both
             ' lists must keep the same order.
-            AppGlobals.Forms.FrmMain.strCurrentTheme = langFiles(ComboLang.SelectedIndex - 1)
+            AppGlobals.Forms.MainForm.SettingsUrl = langFiles(ComboLang.SelectedIndex - 1)
         End If
 
         If RadioDefualt.Checked = True Then
             ' The caption itself is handed on, so renaming a radio button changes the stored
             ' colour value.
-            AppGlobals.Forms.FrmMain.strColor = RadioDefualt.Text
+            AppGlobals.Forms.MainForm.ArgbText = RadioDefualt.Text
 
         ElseIf RadioBlack.Checked Then
-            AppGlobals.Forms.FrmMain.strColor = RadioBlack.Text
+            AppGlobals.Forms.MainForm.ArgbText = RadioBlack.Text
 
         ElseIf RadioSilver.Checked Then
-            AppGlobals.Forms.FrmMain.strColor = RadioSilver.Text
+            AppGlobals.Forms.MainForm.ArgbText = RadioSilver.Text
 
         ElseIf RadioBlue.Checked Then
-            AppGlobals.Forms.FrmMain.strColor = RadioBlue.Text
+            AppGlobals.Forms.MainForm.ArgbText = RadioBlue.Text
 
         ElseIf RadioCcolor.Checked Then
-            AppGlobals.Forms.FrmMain.strColor = Me.ColorValue
+            AppGlobals.Forms.MainForm.ArgbText = Me.ColorValue
 
         End If
 
         If ChkLoadChannels.Checked = True Then
-            AppGlobals.Forms.FrmMain.blnLoadChannels = True
+            AppGlobals.Forms.MainForm.ChatOnline = True
         Else
-            AppGlobals.Forms.FrmMain.blnLoadChannels = False
+            AppGlobals.Forms.MainForm.ChatOnline = False
         End If
 
         If ChkLoadChat.Checked = True Then
-            AppGlobals.Forms.FrmMain.blnLoadChat = True
+            AppGlobals.Forms.MainForm.LoadChat = True
         Else
-            AppGlobals.Forms.FrmMain.blnLoadChat = False
+            AppGlobals.Forms.MainForm.LoadChat = False
         End If
 
         If ChkSysTry.Checked = True Then
-            AppGlobals.Forms.FrmMain.blnSysTray = True
+            AppGlobals.Forms.MainForm.CheckUpdates = True
         Else
-            AppGlobals.Forms.FrmMain.blnSysTray = False
+            AppGlobals.Forms.MainForm.CheckUpdates = False
         End If
 
-        AppGlobals.Forms.FrmMain.FullTheme()
+        AppGlobals.Forms.MainForm.FullTheme()
 
         ' Only Apply clears the first-start flag; Close leaves it set.
         My.Settings.FirstStartUp = False

@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class PasswordForm
+Partial Class FrmLstPass
     Inherits ComponentFactory.Krypton.Toolkit.KryptonForm
 
     'Component overrides dispose to clean up the component list.

@@ -1,4 +1,4 @@
-Class ChatForm
+Class FrmChat
 
     ''' <summary>
     ''' Vertical pin means kept on top and horizontal means released; the designer starts

@@ -1,7 +1,7 @@
 Imports ComponentFactory.Krypton.Toolkit
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class ChannelsForm
+Partial Class FrmEditFav
     Inherits KryptonForm
 
     'Form remplace la méthode Dispose pour nettoyer la liste des composants.
@@ -27,7 +27,7 @@ Partial Class ChannelsForm
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
-        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(ChannelsForm))
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(FrmEditFav))
         Me.LstChannels = New ComponentFactory.Krypton.Toolkit.KryptonListBox()
         Me.ContextChannels = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.TsDelete = New System.Windows.Forms.ToolStripMenuItem()

@@ -1,4 +1,4 @@
-Friend Class PasswordForm
+Friend Class FrmLstPass
 
     Friend ExpectedPassword As String
 
@@ -9,21 +9,21 @@ Friend Class PasswordForm
     Private Sub BtnOK_Click(sender As Object, e As EventArgs) Handles BtnOK.Click
         ' An empty box is never compared. It gets a warning and focus, and the dialog stays open.
         If TxtPassword.Text = String.Empty Then
-            If AppGlobals.Forms.FrmMain.qj = StringTable.aqd(0) Then
+            If AppGlobals.Forms.MainForm._selectedChannel = StringTable.aqd(0) Then
                 MessageBox.Show(StringTable.aqd(5274), Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
             Else
-                MessageBox.Show(CStr(AppGlobals.Forms.FrmMain.abp(StringTable.aqd(5228))), Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1, CType(CInt(AppGlobals.Forms.FrmMain.abp(StringTable.aqd(110))), MessageBoxOptions))
+                MessageBox.Show(CStr(AppGlobals.Forms.MainForm.ReadXmlValue(StringTable.aqd(5228))), Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1, CType(CInt(AppGlobals.Forms.MainForm.ReadXmlValue(StringTable.aqd(110))), MessageBoxOptions))
             End If
             TxtPassword.Focus()
             Exit Sub
         ElseIf TxtPassword.Text.Trim = ExpectedPassword Then
             ' This flag is set only here, so closing with Cancel leaves it unchanged.
-            AppGlobals.Forms.FrmMain.qt = True
+            AppGlobals.Forms.MainForm.AlwaysOnTop = True
         Else
-            If AppGlobals.Forms.FrmMain.qj = StringTable.aqd(0) Then
+            If AppGlobals.Forms.MainForm._selectedChannel = StringTable.aqd(0) Then
                 MessageBox.Show(StringTable.aqd(5426), StringTable.aqd(5526), MessageBoxButtons.OK, MessageBoxIcon.Hand, MessageBoxDefaultButton.Button1)
             Else
-                MessageBox.Show(CStr(AppGlobals.Forms.FrmMain.abp(StringTable.aqd(5334))), CStr(AppGlobals.Forms.FrmMain.abp(StringTable.aqd(5380))), MessageBoxButtons.OK, MessageBoxIcon.Hand, MessageBoxDefaultButton.Button1, CType(CInt(AppGlobals.Forms.FrmMain.abp(StringTable.aqd(110))), MessageBoxOptions))
+                MessageBox.Show(CStr(AppGlobals.Forms.MainForm.ReadXmlValue(StringTable.aqd(5334))), CStr(AppGlobals.Forms.MainForm.ReadXmlValue(StringTable.aqd(5380))), MessageBoxButtons.OK, MessageBoxIcon.Hand, MessageBoxDefaultButton.Button1, CType(CInt(AppGlobals.Forms.MainForm.ReadXmlValue(StringTable.aqd(110))), MessageBoxOptions))
             End If
             ' A wrong entry is cleared so the next attempt starts empty.
             TxtPassword.Text = String.Empty

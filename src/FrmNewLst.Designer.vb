@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class ChannelForm
+Partial Class FrmNewLst
     Inherits ComponentFactory.Krypton.Toolkit.KryptonForm
 
     'Form remplace la méthode Dispose pour nettoyer la liste des composants.
@@ -19,7 +19,7 @@ Partial Class ChannelForm
     'Ne la modifiez pas à l'aide de l'éditeur de code.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(ChannelForm))
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(FrmNewLst))
         Me.TabControl1 = New System.Windows.Forms.TabControl()
         Me.TabListChannels = New System.Windows.Forms.TabPage()
         Me.OptionRTMP = New System.Windows.Forms.RadioButton()

@@ -4,7 +4,7 @@ Imports System.Security.Cryptography
 Imports System.Xml
 #End Region
 
-Partial Class ChannelForm
+Partial Class FrmNewLst
 #Region "Declarations"
 
     ' Variable contenant le path vers le fichier xml 
@@ -38,18 +38,18 @@ Partial Class ChannelForm
             Next
 
             If OptionFlash.Checked = True Then
-                FrmNewWindows.typelien = ""
-                FrmNewWindows.urlrelance = "rtmps://vip4.ustream.tv:443/ClientApp/" & txtLink.Text & "/1/Recording_1"
+                FrmNewWindows.SourceMode = ""
+                FrmNewWindows.StreamUrl = "rtmps://vip4.ustream.tv:443/ClientApp/" & txtLink.Text & "/1/Recording_1"
                 FrmNewWindows.Show()
                 FrmNewWindows.Focus()
             ElseIf OptionWeb.Checked = True Then
-                FrmNewWindows.typelien = ""
-                FrmNewWindows.urlrelance = txtLink.Text
+                FrmNewWindows.SourceMode = ""
+                FrmNewWindows.StreamUrl = txtLink.Text
                 FrmNewWindows.Show()
                 FrmNewWindows.Focus()
             ElseIf OptionDirect.Checked = True Then
-                FrmNewWindows.typelien = ""
-                FrmNewWindows.urlrelance = txtLink.Text
+                FrmNewWindows.SourceMode = ""
+                FrmNewWindows.StreamUrl = txtLink.Text
                 FrmNewWindows.Show()
                 FrmNewWindows.Focus()
             Else
@@ -76,8 +76,8 @@ Partial Class ChannelForm
                 MyP.StartInfo.Arguments = "" + item.ThirdValue.ToString() + "" + Counting
                 MyP.Start()
 
-                FrmNewWindows.typelien = ""
-                FrmNewWindows.urlrelance = "" + Counting
+                FrmNewWindows.SourceMode = ""
+                FrmNewWindows.StreamUrl = "" + Counting
                 FrmNewWindows.Show()
                 FrmNewWindows.Focus()
             End If
