@@ -33,7 +33,7 @@ Class FrmNewWindows
     End Structure
 
 
-    Private Sub FormClose(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub FormClose(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         If TVControle Is Nothing = False Then TVControle.Dispose()
 
@@ -58,7 +58,7 @@ Class FrmNewWindows
 
     End Sub
 
-    Private Sub PlayerForm_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub PlayerForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         PlayStream(SourceMode, StreamUrl, Nothing)
     End Sub
 

@@ -8,7 +8,7 @@ Partial Friend Class MainForm
     ''' <summary>
     ''' This sets a hover hint; ClearLabelMessage clears it when the mouse leaves the label.
     ''' </summary>
-    Private Sub ShowLabelMessage(e As Object, o As EventArgs)
+    Private Sub ShowLabelMessage(e As Object, o As EventArgs) Handles YouTubeLabel.MouseHover
         YouTubeLabel.Text = StringTable.GetString(2612)
     End Sub
     Private Sub ClearLabelMessage(e As Object, o As EventArgs) Handles YouTubeLabel.MouseLeave
@@ -18,7 +18,7 @@ Partial Friend Class MainForm
     ''' <summary>
     ''' Load Channels
     ''' </summary>
-    Private Sub UpdateLoadChannelsMenu(e As Object, o As EventArgs) Handles TsLoadChannelsTrue.Click
+    Private Sub UpdateLoadChannelsMenu(e As Object, o As EventArgs) Handles TsLoadChannelsTrue.Click, SysTryLoadChannelsTrue.Click
         ' The toolbar and tray menus are kept in step, and each change is saved at once. This menu
         ' pair is stored in ChatOnline.
         TsLoadChannelsTrue.Checked = True
@@ -28,7 +28,7 @@ Partial Friend Class MainForm
         Me.ChatOnline = True
         SaveSettings()
     End Sub
-    Private Sub ClearLoadChannelsMenu(e As Object, o As EventArgs) Handles SysTryLoadChannelsFalse.Click
+    Private Sub ClearLoadChannelsMenu(e As Object, o As EventArgs) Handles SysTryLoadChannelsFalse.Click, TsLoadChannelsFalse.Click
         TsLoadChannelsTrue.Checked = False
         TsLoadChannelsFalse.Checked = True
         SysTryLoadChannelsTrue.Checked = False
@@ -40,7 +40,7 @@ Partial Friend Class MainForm
     ''' <summary>
     ''' Load Chat
     ''' </summary>
-    Private Sub UpdateLoadChatMenu(e As Object, o As EventArgs) Handles TsLoadChatTrue.Click
+    Private Sub UpdateLoadChatMenu(e As Object, o As EventArgs) Handles TsLoadChatTrue.Click, SysTryLoadChatTrue.Click
         ' The toolbar and tray items are kept in step, and the choice is saved immediately.
         TsLoadChatTrue.Checked = True
         TsLoadChatFalse.Checked = False
@@ -49,7 +49,7 @@ Partial Friend Class MainForm
         Me.LoadChat = True
         SaveSettings()
     End Sub
-    Private Sub ClearLoadChatMenu(e As Object, o As EventArgs)
+    Private Sub ClearLoadChatMenu(e As Object, o As EventArgs) Handles TsLoadChatFalse.Click, SysTryLoadChatFalse.Click
         TsLoadChatTrue.Checked = False
         TsLoadChatFalse.Checked = True
         SysTryLoadChatTrue.Checked = False
@@ -61,7 +61,7 @@ Partial Friend Class MainForm
     ''' <summary>
     ''' Try on systray
     ''' </summary>
-    Private Sub UpdateTryCloseMenu(e As Object, o As EventArgs) Handles TsTry.Click
+    Private Sub UpdateTryCloseMenu(e As Object, o As EventArgs) Handles TsTry.Click, SysTryToTry.Click
         ' This tray choice is stored in CheckUpdates, and both menus are kept in step.
         TsTry.Checked = True
         TsClose.Checked = False
@@ -86,7 +86,7 @@ Partial Friend Class MainForm
     ''' <summary>
     ''' Process.Start with a web address opens it in the default browser.
     ''' </summary>
-    Private Sub OpenHomePage(e As Object, o As EventArgs)
+    Private Sub OpenHomePage(e As Object, o As EventArgs) Handles FacebookLabel.Click
         Process.Start(StringTable.GetString(18080))
     End Sub
 
@@ -97,25 +97,25 @@ Partial Friend Class MainForm
         Process.Start(StringTable.GetString(18154))
     End Sub
 
-    Private Sub OpenDownloads(e As Object, o As EventArgs)
+    Private Sub OpenDownloads(e As Object, o As EventArgs) Handles GooglePlusLabel.Click
         Process.Start(StringTable.GetString(18224))
     End Sub
 
-    Private Sub OpenFeedback(e As Object, o As EventArgs)
+    Private Sub OpenFeedback(e As Object, o As EventArgs) Handles YouTubeLabel.Click
         Process.Start(StringTable.GetString(18332))
     End Sub
 
     ''' <summary>
     ''' Homepage
     ''' </summary>
-    Private Sub OpenReleaseNotes(e As Object, o As EventArgs) Handles SysTryHomePage.Click
+    Private Sub OpenReleaseNotes(e As Object, o As EventArgs) Handles SysTryHomePage.Click, TsHomePage.Click
         Process.Start(StringTable.GetString(18410))
     End Sub
 
     ''' <summary>
     ''' Contact
     ''' </summary>
-    Private Sub OpenTutorial(e As Object, o As EventArgs) Handles SysTryContact.Click
+    Private Sub OpenTutorial(e As Object, o As EventArgs) Handles SysTryContact.Click, TsContact.Click
         Process.Start(StringTable.GetString(3272))
     End Sub
 
@@ -129,7 +129,7 @@ Partial Friend Class MainForm
     ''' <summary>
     ''' Close application
     ''' </summary>
-    Private Sub StopRelatedProcesses(e As Object, o As EventArgs)
+    Private Sub StopRelatedProcesses(e As Object, o As EventArgs) Handles TsExit.Click, SysTryExit.Click
         Dim prcTmp() As Process
         Dim prcTmp2 As Process
 
@@ -167,7 +167,7 @@ Partial Friend Class MainForm
     ''' The window is shown before its state is restored, so a window hidden to the tray reappears
     ''' and returns to the taskbar.
     ''' </summary>
-    Private Sub RestoreFromTray(e As Object, o As MouseEventArgs)
+    Private Sub RestoreFromTray(e As Object, o As MouseEventArgs) Handles SysTry.MouseDoubleClick
         Me.Show()
         Me.WindowState = FormWindowState.Normal
         Me.ShowInTaskbar = True
@@ -177,7 +177,7 @@ Partial Friend Class MainForm
     ''' <summary>
     ''' Show About Form
     ''' </summary>
-    Private Sub ShowAboutDialog(e As Object, o As EventArgs) Handles TsAbout.Click
+    Private Sub ShowAboutDialog(e As Object, o As EventArgs) Handles TsAbout.Click, SysTryAbout.Click
         FrmAbout.ShowDialog(Me)
     End Sub
 
@@ -198,7 +198,7 @@ Partial Friend Class MainForm
         Me.Show()
     End Sub
 
-    Private Sub ToggleFavoriteChannel(e As Object, o As EventArgs)
+    Private Sub ToggleFavoriteChannel(e As Object, o As EventArgs) Handles BtnFavAdd.Click
         Dim localChannelName As String
         Dim favoritesNode As XmlNode
         Dim favoritesDocument As XmlDocument
@@ -291,7 +291,7 @@ Partial Friend Class MainForm
         End Using
     End Sub
 
-    Private Sub AddSelectedFavorite(e As Object, o As EventArgs) Handles TsmFav.Click
+    Private Sub AddSelectedFavorite(e As Object, o As EventArgs) Handles TsmFav.Click, TsFav.Click
         Dim localChannelName As String
         Dim favoritesNode As XmlNode
         Dim favoritesDocument As XmlDocument

@@ -8,7 +8,7 @@ Partial Class MainForm
     ''' then the chat panel, then the view state. Each later step reads flags set by the earlier
     ''' ones.
     ''' </summary>
-    Private Sub RunStartupSequence(sender As Object, e As EventArgs)
+    Private Sub RunStartupSequence(sender As Object, e As EventArgs) Handles MyBase.Shown
         If My.Settings.FirstStartUp Then
             ' ShowDialog blocks until the settings form closes, so later steps read any settings
             ' it changed.
@@ -122,7 +122,7 @@ Partial Class MainForm
     ''' Switches this form and every shared form to the ProfessionalSystem palette, drops the
     ''' per-form color overrides, and then saves the settings.
     ''' </summary>
-    Private Sub ApplyThemeColor(sender As Object, e As EventArgs)
+    Private Sub ApplyThemeColor(sender As Object, e As EventArgs) Handles TsThemeDefault.Click
         Dim themeColor As Color
 
         ' themeColor is never assigned, so every assignment below writes Color.Empty. Krypton

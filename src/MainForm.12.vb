@@ -9,7 +9,7 @@ Partial Class MainForm
     ''' AppGlobals.Forms entry used below must already exist, or the first access to it throws a
     ''' NullReferenceException.
     ''' </summary>
-    Private Sub ApplyPaletteColors2(e As Object, o As EventArgs)
+    Private Sub ApplyPaletteColors2(e As Object, o As EventArgs) Handles TsThemeBlack.Click
         ' Nothing for a Color structure is Color.Empty. Krypton treats an empty colour as unset,
         ' so each assignment below removes a custom override and lets the palette's own colour
         ' show. Any other value here would paint over the black palette.

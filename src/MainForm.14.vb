@@ -192,12 +192,12 @@ Partial Friend Class MainForm
 
     End Sub
 
-    Private Sub ShowNewListForm(sender As Object, e As EventArgs)
+    Private Sub ShowNewListForm(sender As Object, e As EventArgs) Handles TsCreateList.Click
         AppGlobals.Forms.FrmNewLst.Show()
     End Sub
 
     Private Sub DownloadPlaylistWork(ByVal sender As System.Object,
-        ByVal e As System.ComponentModel.DoWorkEventArgs)
+        ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BgwList.DoWork
 
         Try
             If ChatFilter <> Nothing Then
@@ -220,7 +220,7 @@ Partial Friend Class MainForm
 
 
     Private Sub FetchRemoteDocument(ByVal sender As System.Object,
-        ByVal e As System.ComponentModel.DoWorkEventArgs)
+        ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BgwGetSettings.DoWork
 
         Dim CheckRequest As System.Net.HttpWebRequest
         Dim ChannelString As String
@@ -245,7 +245,7 @@ Partial Friend Class MainForm
     End Sub
 
 
-    Private Sub OnLoadCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs)
+    Private Sub OnLoadCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BgwList.RunWorkerCompleted
 
         Try
             If _channelXml.SelectSingleNode("//reference/password/p1").InnerText.Trim <> String.Empty And _channelXml.SelectSingleNode("//reference/password/p1").InnerText.Trim <> "Null" Then
@@ -384,7 +384,7 @@ Partial Friend Class MainForm
     End Sub
 
 
-    Private Sub UpdateHeaderButtons(sender As Object, e As EventArgs)
+    Private Sub UpdateHeaderButtons(sender As Object, e As EventArgs) Handles BtnFullScreen.Click
 
         Dim heading As String = kryptonHeaderGroupRightTop.ValuesPrimary.Heading
 

@@ -25,7 +25,7 @@ Partial Friend Class MainForm
 
 #Region "ToolStrip Results Option"
 
-    Private Sub AdjustSplitter(sender As Object, e As EventArgs)
+    Private Sub AdjustSplitter(sender As Object, e As EventArgs) Handles ButtonSpecHeaderGroup3.Click
         Dim tmpSize As Size
         Dim tmpMinSize As Integer
 
@@ -65,7 +65,7 @@ Partial Friend Class MainForm
 
     'Read Content Of URL
 
-    Private Sub FetchLiveItems(sender As Object, e As System.ComponentModel.DoWorkEventArgs)
+    Private Sub FetchLiveItems(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BgwLive.DoWork
         Dim doc As XmlDocument
         Dim url As String
         Dim strContent As String
@@ -110,7 +110,7 @@ Partial Friend Class MainForm
 
 #Region " TV Bkg Load Function"
 
-    Private Sub OnFetchCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+    Private Sub OnFetchCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BgwGetSettings.RunWorkerCompleted
         ProgLoad.Visible = False
     End Sub
 
@@ -118,7 +118,7 @@ Partial Friend Class MainForm
 
 #Region "LoadTV"
 
-    Private Sub RefreshLiveList(sender As Object, e As EventArgs)
+    Private Sub RefreshLiveList(sender As Object, e As EventArgs) Handles BtnRefreshLive.Click
 
         ' Without a network the secondary worker is not started, and _isLoading2 keeps whatever
         ' value it had.
@@ -151,7 +151,7 @@ Partial Friend Class MainForm
 
     End Sub
 
-    Private Sub OnRefreshCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+    Private Sub OnRefreshCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BgwLive.RunWorkerCompleted
         If _isLoading2 Then
             KryptonHeaderGroup1.ValuesPrimary.Image = ImageList1.Images(1)
         Else
@@ -176,7 +176,7 @@ Partial Friend Class MainForm
         End If
     End Sub
 
-    Private Sub OnLiveItemActivated(sender As Object, e As EventArgs)
+    Private Sub OnLiveItemActivated(sender As Object, e As EventArgs) Handles TSMIPlay.Click
         If Not LstLive.SelectedItem = Nothing Then
             kryptonHeaderGroupRightTop.ValuesPrimary.Description = StringTable.GetString(6418)
             LaunchWindow(LstLive.SelectedItem.ToString, True)
@@ -273,7 +273,7 @@ Partial Friend Class MainForm
 
 #Region "Video Layout"
 
-    Private Sub ApplyFullScreenLayout(sender As Object, e As EventArgs)
+    Private Sub ApplyFullScreenLayout(sender As Object, e As EventArgs) Handles PicFullScreen.Click
         ' Does nothing until a media player exists.
         If Not _mediaPlayer Is Nothing Then
             If _isFullScreen Then

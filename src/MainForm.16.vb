@@ -9,7 +9,7 @@ Partial Friend Class MainForm
 
 #Region "MediaPlayer Private Helper Methods"
 
-    Private Sub PlayPauseClick(sender As Object, e As EventArgs)
+    Private Sub PlayPauseClick(sender As Object, e As EventArgs) Handles PicPlayPause.Click
         If _mediaPlayer Is Nothing Then
             Return
         End If
@@ -42,7 +42,7 @@ Partial Friend Class MainForm
         _mediaPlayer.Audio.ToggleMute()
     End Sub
 
-    Private Sub VolumeChanged(sender As Object, e As EventArgs)
+    Private Sub VolumeChanged(sender As Object, e As EventArgs) Handles SoundTrack.ValueChanged
         If _mediaPlayer Is Nothing Then
             Return
         End If
@@ -82,7 +82,7 @@ Partial Friend Class MainForm
 
 
 #Region "Window Control Event Helper"
-    Private Sub UpdateHeaderText(sender As Object, e As EventArgs)
+    Private Sub UpdateHeaderText(sender As Object, e As EventArgs) Handles BtnReplay.Click
         If kryptonHeaderGroupRightTop.Text = "FENTANEX.NET V" Then
             Return
         End If

@@ -18,7 +18,7 @@ Partial Friend Class MainForm
 
 #Region "Main Command Of ToolStrip Watcher & Search"
 
-    Private Sub ApplyLayout(sender As Object, e As EventArgs) Handles TsHChannels.Click
+    Private Sub ApplyLayout(sender As Object, e As EventArgs) Handles TsHChannels.Click, buttonSpecLeftRight.Click
 
         BtnSearch.Checked = ComponentFactory.Krypton.Toolkit.ButtonCheckState.Unchecked
 
@@ -81,7 +81,7 @@ Partial Friend Class MainForm
 
     End Sub
 
-    Private Sub ApplyChatLayout(sender As Object, e As EventArgs) Handles TsHChat.Click
+    Private Sub ApplyChatLayout(sender As Object, e As EventArgs) Handles TsHChat.Click, buttonSpecUpDown.Click
 
         Me.kryptonSplitContainerVertical.SuspendLayout()
 
@@ -137,7 +137,7 @@ Partial Friend Class MainForm
 
 #End Region
 
-    Private Sub ToggleAlwaysOnTop(sender As Object, e As EventArgs)
+    Private Sub ToggleAlwaysOnTop(sender As Object, e As EventArgs) Handles TsAlwaysOnTop.Click, BtnPin.Click
 
         ' The pin icon and the menu check follow TopMost, so the three values stay together.
         If Not Me.TopMost Then
@@ -158,7 +158,7 @@ Partial Friend Class MainForm
 
 #Region " Overrides "
 
-    Private Sub OnFormClosing(sender As Object, e As FormClosingEventArgs)
+    Private Sub OnFormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
 
         ' While this is set, closing only hides the form to the tray and the application keeps
         ' running.

@@ -10,7 +10,7 @@ Partial Class MainForm
     ''' filled before the saved selection is matched against them, and the secondary worker has
     ''' finished before the settings file is read.
     ''' </summary>
-    Private Sub ApplyUiSettings(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ApplyUiSettings(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         ' Screens with a working area 800 pixels wide or less start maximised. Wider screens
         ' keep the designer size.
         Dim workingArea As Rectangle = My.Computer.Screen.WorkingArea

@@ -13,7 +13,7 @@ Partial Friend Class MainForm
 #End Region
 
 #Region " Language DropDown Labels "
-    Private Sub OnLanguageMenuClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles EnglishMenuItem.Click
+    Private Sub OnLanguageMenuClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles EnglishMenuItem.Click, SysTryEnglish.Click
         Dim languageItem As ToolStripMenuItem
         Dim trayLanguageItem As ToolStripMenuItem
 
@@ -137,14 +137,14 @@ Partial Friend Class MainForm
         End If
     End Sub
 
-    Private Sub ReadUpdateInfo(ByVal sender As Object, ByVal e As DoWorkEventArgs)
+    Private Sub ReadUpdateInfo(ByVal sender As Object, ByVal e As DoWorkEventArgs) Handles BacUpdate.DoWork
         If AppGlobals.Computer.Network.IsAvailable = True Then
             _channelFilter = _configDocument.SelectSingleNode(StringTable.aqd(16232)).InnerText.Trim
             _betaVersion = _configDocument.SelectSingleNode(StringTable.aqd(16258)).InnerText.Trim
         End If
     End Sub
 
-    Private Sub OnUpdateCheckCompleted(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs)
+    Private Sub OnUpdateCheckCompleted(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs) Handles BacUpdate.RunWorkerCompleted
         Dim releaseAnswer As String
         Dim betaAnswer As String
 
@@ -210,7 +210,7 @@ Partial Friend Class MainForm
 #End Region
 
 #Region " Foregrond Playlists Table "
-    Private Sub LoadChannels(ByVal sender As Object, ByVal e As DoWorkEventArgs)
+    Private Sub LoadChannels(ByVal sender As Object, ByVal e As DoWorkEventArgs) Handles BgwXml.DoWork
         Dim channelsAddress As String
         Dim categoryIndex As Integer
         Dim responseText As String

@@ -33,7 +33,7 @@ Partial Friend Class MainForm
         Return result
     End Function
 
-    Private Sub HideLoadProgress(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs)
+    Private Sub HideLoadProgress(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs) Handles BgwXml.RunWorkerCompleted
         ProgLoad.Visible = False
     End Sub
 

@@ -224,7 +224,7 @@ Partial Friend Class MainForm
 
 #Region "Arrêt du lecteur"
 
-    Private Sub UpdateProcessState(sender As Object, e As EventArgs)
+    Private Sub UpdateProcessState(sender As Object, e As EventArgs) Handles BtnClose.Click
         ' An empty view brings back the default browser page in place of the player.
         ApplyViewState(Nothing, Nothing, Nothing)
         If _selectedChannel = StringTable.GetString(0) Then
@@ -249,7 +249,7 @@ Partial Friend Class MainForm
 
 #Region "Rechargement des chaines"
 
-    Private Sub ReloadChannels(sender As Object, e As EventArgs)
+    Private Sub ReloadChannels(sender As Object, e As EventArgs) Handles BtnRefresh.Click
         ' RunWorkerAsync throws while the worker is busy, so a reload requested during a load is
         ' ignored. The lists are emptied before the worker fills them again.
         If Not BgwXml.IsBusy Then
@@ -264,7 +264,7 @@ Partial Friend Class MainForm
 
 #Region "Button pour Rechercher"
 
-    Private Sub ToggleSearchBox(sender As Object, e As EventArgs) Handles TsSearch.Click
+    Private Sub ToggleSearchBox(sender As Object, e As EventArgs) Handles TsSearch.Click, BtnSearch.Click
 
         ' The state is read before it is flipped by hand below. True means the box is open and is
         ' being closed now.

@@ -8,7 +8,7 @@ Partial Class MainForm
     ''' <summary>
     ''' Refills LstChannels from either the search text or the chosen category.
     ''' </summary>
-    Private Sub FilterChannels(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub FilterChannels(ByVal sender As Object, ByVal e As EventArgs) Handles TxtSearch.TextChanged
         ' Search text takes priority over the category. If both the search box and the combo are
         ' empty, nothing changes.
         If TxtSearch.Text <> String.Empty Then
@@ -66,7 +66,7 @@ Partial Class MainForm
     ''' Switches every window to Office2007Silver, clears their custom colours, checks only the
     ''' Silver menu item, then saves and redraws.
     ''' </summary>
-    Private Sub ApplyPaletteColors(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ApplyPaletteColors(ByVal sender As Object, ByVal e As EventArgs) Handles TsThemeSilver.Click
         Dim ResetColor As Color = Color.Empty
 
         Me.PaletteMode = PaletteMode.Office2007Silver

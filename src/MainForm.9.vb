@@ -7,7 +7,7 @@ Partial Class MainForm
     ''' This switches the main form and its dialogs to the Office2010Blue palette. It then sets the
     ''' color overrides to Color.Empty so the palette's own colors apply again.
     ''' </summary>
-    Private Sub ApplyThemeColors(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ApplyThemeColors(ByVal sender As Object, ByVal e As EventArgs) Handles TsThemeBlue.Click
         Me.PaletteMode = ComponentFactory.Krypton.Toolkit.PaletteMode.Office2010Blue
         AppGlobals.Forms.FrmNewWindows.PaletteMode = ComponentFactory.Krypton.Toolkit.PaletteMode.Office2010Blue
         AppGlobals.Forms.FrmChat.PaletteMode = ComponentFactory.Krypton.Toolkit.PaletteMode.Office2010Blue
@@ -182,7 +182,7 @@ Partial Class MainForm
         TsSortByNameZA.Checked = False
     End Sub
 
-    Private Sub SortByNameDescending(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub SortByNameDescending(ByVal sender As Object, ByVal e As EventArgs) Handles TsSortByNameZA.Click
         PopulateChannelList(False)
         TsSortByNameAZ.Checked = False
         TsSortByNameZA.Checked = True
@@ -232,7 +232,7 @@ Partial Class MainForm
     ''' The first run, while FixedPanel is None, pins Panel2 and fixes the splitter. Later runs only
     ''' uncheck TsHChat, but still renavigate and show the chat form.
     ''' </summary>
-    Private Sub UpdateChatPanelLayout(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub UpdateChatPanelLayout(ByVal sender As Object, ByVal e As EventArgs) Handles TsChatNewWindows.Click
 
         ' Layout is suspended so the panel, size and splitter changes apply as one update.
         kryptonSplitContainerVertical.SuspendLayout()
@@ -276,23 +276,23 @@ Partial Class MainForm
     ''' Each Show handler fills a label from the string table, and the matching Hide handler clears
     ''' it again.
     ''' </summary>
-    Private Sub ShowFacebookLabel(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ShowFacebookLabel(ByVal sender As Object, ByVal e As EventArgs) Handles FacebookLabel.MouseHover
         FacebookLabel.Text = StringTable.GetString(2338)
     End Sub
 
-    Private Sub HideFacebookLabel(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub HideFacebookLabel(ByVal sender As Object, ByVal e As EventArgs) Handles FacebookLabel.MouseLeave
         FacebookLabel.Text = String.Empty
     End Sub
 
-    Private Sub ShowTwitterLabel(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ShowTwitterLabel(ByVal sender As Object, ByVal e As EventArgs) Handles LblTwitter.MouseHover
         LblTwitter.Text = StringTable.GetString(2438)
     End Sub
 
-    Private Sub HideTwitterLabel(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub HideTwitterLabel(ByVal sender As Object, ByVal e As EventArgs) Handles LblTwitter.MouseLeave
         LblTwitter.Text = String.Empty
     End Sub
 
-    Private Sub ShowGooglePlusLabel(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ShowGooglePlusLabel(ByVal sender As Object, ByVal e As EventArgs) Handles GooglePlusLabel.MouseHover
         GooglePlusLabel.Text = StringTable.GetString(18054)
     End Sub
 

@@ -20,6 +20,38 @@ Partial Friend Class MainForm
         MyBase.Dispose(disposing)
     End Sub
 
+    ''' <summary>
+    ''' Makes what the routines dispose or fill before they first replace it, points the settings
+    ''' and favourites files and the language folder into the program's folder, and starts with
+    ''' the choices the designer checks: English, the default theme, load channels, load chat and
+    ''' close to the tray.
+    ''' </summary>
+    Public Sub New()
+        InitializeComponent()
+        _geckoBrowser = New Gecko.GeckoWebBrowser
+        _geckoChatBrowser = New Gecko.GeckoWebBrowser
+        _geckoBrowser2 = New Gecko.GeckoWebBrowser
+        _ieBrowser = New System.Windows.Forms.WebBrowser
+        _videoPanel = New System.Windows.Forms.Panel
+        _overlayPanel = New System.Windows.Forms.Panel
+        _hideTimer = New System.Windows.Forms.Timer
+        _channelXml = New System.Xml.XmlDocument
+        _configDocument = New System.Xml.XmlDocument
+        ChannelsDocument = New System.Xml.XmlDocument
+        _channelNames = New List(Of String)
+        LiveChannels = New List(Of String)
+        ExcludedNames = New List(Of String)
+        _launcherProcess = New System.Diagnostics.Process
+        _settingsFilePath = System.IO.Path.Combine(Application.StartupPath, "settings.xml")
+        ChannelsUrl = System.IO.Path.Combine(Application.StartupPath, "favorites.xml")
+        _themeName = System.IO.Path.Combine(Application.StartupPath, "lang")
+        _selectedChannel = StringTable.aqd(0)
+        ArgbText = StringTable.aqd(9834)
+        ChatOnline = True
+        LoadChat = True
+        CheckUpdates = True
+    End Sub
+
     'Requerido por el Diseñador de Windows Forms
     Private _components As System.ComponentModel.IContainer
 

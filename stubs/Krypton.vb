@@ -487,10 +487,8 @@ Namespace ComponentFactory.Krypton.Toolkit
             Dim enabled As Boolean = Spec.Enabled <> ButtonEnabled.False
             Dim ink As Color = PaletteSet.Pick(Spec.ColorMap, ForeColor)
             If Not enabled Then ink = SystemColors.GrayText
-            If Spec.Checked = ButtonCheckState.Checked Then
-                g.FillRectangle(SystemBrushes.ControlLight, r)
-                g.DrawRectangle(SystemPens.ControlDark, r)
-            End If
+            If Spec.Checked = ButtonCheckState.Checked Then g.FillRectangle(SystemBrushes.ControlLight, r)
+            g.DrawRectangle(If(Spec.Checked = ButtonCheckState.Checked, SystemPens.ControlDark, SystemPens.ControlLight), r)
             Dim picture As Image = Spec.Image
             If Spec.Checked = ButtonCheckState.Checked AndAlso Spec.ImageStates.ImageCheckedNormal IsNot Nothing Then picture = Spec.ImageStates.ImageCheckedNormal
             If picture IsNot Nothing Then
@@ -707,6 +705,20 @@ Namespace ComponentFactory.Krypton.Toolkit
         Protected Overrides Sub OnTextChanged(e As EventArgs)
             MyBase.OnTextChanged(e)
             _caption.Invalidate()
+        End Sub
+
+        ''' <summary>
+        ''' Shown is raised from the message loop once the form is up, as Windows Forms on Windows
+        ''' does; an exception in a Shown handler ends that handler and is written to the error output.
+        ''' </summary>
+        Protected Overrides Sub OnShown(e As EventArgs)
+            BeginInvoke(New Action(Sub()
+                                       Try
+                                           MyBase.OnShown(e)
+                                       Catch ex As Exception
+                                           Console.Error.WriteLine(ex)
+                                       End Try
+                                   End Sub))
         End Sub
     End Class
 

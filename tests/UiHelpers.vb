@@ -1,0 +1,51 @@
+''' <summary>
+''' Runs the program's forms as a user would: fresh files beside the program, a pump for the
+''' message loop, and an answer for the next dialog that opens.
+''' </summary>
+Module UiHelpers
+
+    Friend ReadOnly Folder As String = Application.StartupPath
+    Friend ReadOnly SettingsFile As String = Path.Combine(Folder, "settings.xml")
+    Friend ReadOnly FavoritesFile As String = Path.Combine(Folder, "favorites.xml")
+    Friend ReadOnly Dialogs As New List(Of String)
+
+    ''' <summary>The main window, shown afresh with no settings or favourites file left over.</summary>
+    Friend Function StartMainForm() As App.MainForm
+        For Each form As Form In Application.OpenForms.Cast(Of Form).ToList()
+            form.Dispose()
+        Next
+        File.Delete(SettingsFile)
+        File.Delete(FavoritesFile)
+        Dim main As App.MainForm = App.AppGlobals.Forms.MainForm
+        If main.IsDisposed Then
+            App.AppGlobals.Forms.MainForm = Nothing
+            main = App.AppGlobals.Forms.MainForm
+        End If
+        main.Show()
+        Pump()
+        Return main
+    End Function
+
+    Friend Sub Pump(Optional milliseconds As Integer = 200)
+        Dim until As Date = Date.Now.AddMilliseconds(milliseconds)
+        Do
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Loop While Date.Now < until
+    End Sub
+
+    ''' <summary>Closes each modal window that opens from now on with the given result, noting its text.</summary>
+    Friend Sub Answer(result As DialogResult)
+        Dim watch As New Timer With {.Interval = 50}
+        AddHandler watch.Tick, Sub()
+                                   For Each form As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                       If form.Modal Then
+                                           Dialogs.Add(form.Text & "|" & String.Join("|", form.Controls.Cast(Of Control).Select(Function(c) c.Text)))
+                                           form.DialogResult = result
+                                       End If
+                                   Next
+                               End Sub
+        watch.Start()
+    End Sub
+
+End Module
