@@ -48,4 +48,32 @@ Module UiHelpers
         watch.Start()
     End Sub
 
+    Private Const Members As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance
+
+    ''' <summary>A private field, or a WithEvents field through its property.</summary>
+    Friend Function GetField(target As Object, name As String) As Object
+        Dim field = target.GetType().GetField(name, Members)
+        If field IsNot Nothing Then Return field.GetValue(target)
+        Return target.GetType().GetProperty(name, Members).GetValue(target)
+    End Function
+
+    Friend Sub SetField(target As Object, name As String, value As Object)
+        target.GetType().GetField(name, Members).SetValue(target, value)
+    End Sub
+
+    ''' <summary>Channels as the program's own element names read them: "name/category/mode/address".</summary>
+    Friend Function ChannelNodes(ParamArray channels As String()) As XmlNodeList
+        Dim doc As New XmlDocument
+        Dim root = doc.AppendChild(doc.CreateElement("list"))
+        For Each channel In channels
+            Dim parts = channel.Split("/"c)
+            Dim node = root.AppendChild(doc.CreateElement(App.StringTable.aqd(17372)))
+            node.AppendChild(doc.CreateElement(App.StringTable.aqd(17400))).InnerText = parts(0)
+            node.AppendChild(doc.CreateElement(App.StringTable.aqd(17414))).InnerText = parts(1)
+            If parts.Length > 2 Then node.AppendChild(doc.CreateElement(App.StringTable.aqd(17476))).InnerText = parts(2)
+            If parts.Length > 3 Then node.AppendChild(doc.CreateElement(App.StringTable.aqd(17454))).InnerText = String.Join("/", parts.Skip(3))
+        Next
+        Return doc.GetElementsByTagName(App.StringTable.aqd(17372))
+    End Function
+
 End Module
