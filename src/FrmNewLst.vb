@@ -8,11 +8,11 @@ Partial Class FrmNewLst
 #Region "Declarations"
 
     ' Variable contenant le path vers le fichier xml 
-    Dim FileLoad As String
+    Dim FileLoad As String = Application.StartupPath & "\Base\List.xml"
 
 #End Region
 
-    Dim MyP As System.Diagnostics.Process
+    Dim MyP As New System.Diagnostics.Process
     Dim Counting As String
 
 

@@ -10,15 +10,15 @@ Class FrmNewWindows
     Friend StreamUrl As String
 
     Private TVControle As VlcMediaPlayer
-    Private SplitPrincipal As Panel
-    Private SplitMovie As Panel
+    Private SplitPrincipal As New Panel
+    Private SplitMovie As New Panel
     Private FullScreen As Boolean
-    Private TimerPause As Timer
+    Private TimerPause As New Timer
     Private AutoHide As Boolean
     Private VolumeClicked As Boolean
 
-    Private FlashPlayer As WebBrowser
-    Private GeckoPlayer As Gecko.GeckoWebBrowser
+    Private FlashPlayer As New WebBrowser
+    Private GeckoPlayer As New Gecko.GeckoWebBrowser
     Private urlFlash As String
 
     Private Declare Function GetLastInputInfo Lib "User32.dll" (ByRef plii As LastInputInfo) As Boolean
