@@ -503,7 +503,7 @@ Partial Class FrmNewLst
 
             'If the selected node isn't an Item but another node, then we stop the procedure, else we remove the selected item
             If TreeView1.SelectedNode.Text.Contains(" = ") Then
-                TreeView1.Nodes.Remove(TreeView1.SelectedNode)
+                TreeView1.SelectedNode.Remove()
             Else
                 MessageBox.Show("Vous ne pouvez pas supprimer cette entrée " & TreeView1.SelectedNode.Text, "Erreur", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub

@@ -8,9 +8,15 @@ Module UiHelpers
     Friend ReadOnly SettingsFile As String = Path.Combine(Folder, "settings.xml")
     Friend ReadOnly FavoritesFile As String = Path.Combine(Folder, "favorites.xml")
     Friend ReadOnly Dialogs As New List(Of String)
+    Private ReadOnly Watchers As New List(Of Timer)
 
     ''' <summary>The main window, shown afresh with no settings or favourites file left over.</summary>
     Friend Function StartMainForm() As App.MainForm
+        For Each watch In Watchers
+            watch.Dispose()
+        Next
+        Watchers.Clear()
+        Dialogs.Clear()
         For Each form As Form In Application.OpenForms.Cast(Of Form).ToList()
             form.Dispose()
         Next
@@ -37,6 +43,7 @@ Module UiHelpers
     ''' <summary>Closes each modal window that opens from now on with the given result, noting its text.</summary>
     Friend Sub Answer(result As DialogResult)
         Dim watch As New Timer With {.Interval = 50}
+        Watchers.Add(watch)
         AddHandler watch.Tick, Sub()
                                    For Each form As Form In Application.OpenForms.Cast(Of Form).ToList()
                                        If form.Modal Then
