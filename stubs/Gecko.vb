@@ -53,10 +53,12 @@ Namespace Gecko
         Public Property UseHttpActivityObserver As Boolean
         Public ReadOnly Property Window As New GeckoWindow
 
+        ''' <summary>Takes the address; DOMContentLoaded follows from the message loop, as a page's would.</summary>
         Public Sub Navigate(address As String)
             Url = If(address Is Nothing, Nothing, New Uri(address, UriKind.RelativeOrAbsolute))
             Invalidate()
-            RaiseEvent DOMContentLoaded(Me, New DomEventArgs)
+            If Not IsHandleCreated Then CreateHandle()
+            BeginInvoke(New Action(Sub() RaiseEvent DOMContentLoaded(Me, New DomEventArgs)))
         End Sub
 
         Protected Overrides Sub OnPaint(e As PaintEventArgs)
