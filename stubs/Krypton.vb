@@ -688,7 +688,15 @@ Namespace ComponentFactory.Krypton.Toolkit
         Friend Sub ApplyPalette()
             BackColor = PaletteSet.Pick(StateCommon.Back.Color1, Palette.Back)
             _caption.ShowSpecs(ButtonSpecs)
+            RepaintGroups(Controls)
             Invalidate(True)
+        End Sub
+
+        Private Shared Sub RepaintGroups(controls As Control.ControlCollection)
+            For Each child As Control In controls
+                If TypeOf child Is KryptonHeaderGroup Then CType(child, KryptonHeaderGroup).Repaint()
+                RepaintGroups(child.Controls)
+            Next
         End Sub
 
         ''' <summary>The caption strip with the ButtonSpecs goes above everything else on the form.</summary>
@@ -805,7 +813,7 @@ Namespace ComponentFactory.Krypton.Toolkit
             DoubleBuffered = True
         End Sub
 
-        Private Sub Repaint()
+        Friend Sub Repaint()
             _header.ShowSpecs(ButtonSpecs)
             Panel.BackColor = PaletteSet.Pick(StateCommon.Back.Color1, PaletteSet.Of(Me).Back)
             Invalidate(True)
