@@ -1117,11 +1117,29 @@ Namespace ComponentFactory.Krypton.Toolkit
         End Property
     End Class
 
+    ''' <summary>A combo box whose highlighted item is drawn with the colours of StateTracking.</summary>
     Public Class KryptonComboBox
         Inherits ComboBox
         Implements ISupportInitialize
 
-        Public ReadOnly Property StateTracking As New PaletteState(Nothing)
+        Public ReadOnly Property StateTracking As PaletteState
+
+        Public Sub New()
+            StateTracking = New PaletteState(Sub() Invalidate())
+            DrawMode = DrawMode.OwnerDrawFixed
+        End Sub
+
+        Protected Overrides Sub OnDrawItem(e As DrawItemEventArgs)
+            If e.Index < 0 Then Return
+            Dim palette As PaletteSet = PaletteSet.Of(Me)
+            Dim hot As Boolean = (e.State And DrawItemState.Selected) = DrawItemState.Selected
+            Dim back As Color = If(hot, PaletteSet.Pick(StateTracking.Item.Back.Color1, palette.Header), BackColor)
+            Dim fore As Color = If(hot, PaletteSet.Pick(StateTracking.Item.Content.ShortText.Color1, palette.Text), ForeColor)
+            Using brush As New SolidBrush(back)
+                e.Graphics.FillRectangle(brush, e.Bounds)
+            End Using
+            TextRenderer.DrawText(e.Graphics, GetItemText(Items(e.Index)), Font, e.Bounds, fore, TextFormatFlags.VerticalCenter Or TextFormatFlags.Left)
+        End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub

@@ -1,3 +1,4 @@
+<Collection("UI")>
 Public Class DialogTests
 
     Private Shared Function Captions() As String()

@@ -1,3 +1,4 @@
+<Collection("UI")>
 Public Class ListTests
 
     Private Shared ReadOnly ListFile As String = Path.Combine(Folder, "Base", "List.xml")

@@ -1,5 +1,6 @@
 Imports ComponentFactory.Krypton.Toolkit
 
+<Collection("UI")>
 Public Class MainWindowTests
 
     Private Shared Function Saved(index As Integer) As String

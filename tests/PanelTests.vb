@@ -1,5 +1,6 @@
 Imports ComponentFactory.Krypton.Toolkit
 
+<Collection("UI")>
 Public Class PanelTests
 
     <Fact>

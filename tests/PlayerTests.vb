@@ -2,6 +2,7 @@ Imports ComponentFactory.Krypton.Toolkit
 Imports Vlc.DotNet.Core
 Imports Vlc.DotNet.Core.Interops.Signatures
 
+<Collection("UI")>
 Public Class PlayerTests
 
     ''' <summary>The main view with a stream in the VLC panel; the idle timer is stopped, as User32 is not to be had.</summary>

@@ -84,3 +84,20 @@ Module UiHelpers
     End Function
 
 End Module
+
+''' <summary>All test classes share the one user interface, which is closed after the last of them.</summary>
+<CollectionDefinition("UI")>
+Public Class UiCollection
+    Implements ICollectionFixture(Of UiFixture)
+End Class
+
+Public Class UiFixture
+    Implements IDisposable
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each form As Form In Application.OpenForms.Cast(Of Form).ToList()
+            form.Dispose()
+        Next
+        App.AppGlobals.Forms.MainForm.Dispose()
+    End Sub
+End Class
