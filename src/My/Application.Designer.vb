@@ -9,6 +9,14 @@ Namespace My
             Me.EnableVisualStyles = True
             Me.SaveMySettingsOnExit = True
             Me.ShutdownStyle = Global.Microsoft.VisualBasic.ApplicationServices.ShutdownMode.AfterMainFormCloses
+            ' An exception in an event handler is shown in the exception dialog and the program goes
+            ' on, as Windows Forms does on Windows; Mono would otherwise end the program there.
+            AddHandler Global.System.Windows.Forms.Application.ThreadException,
+                Sub(sender, e)
+                    Using dialog As New Global.System.Windows.Forms.ThreadExceptionDialog(e.Exception)
+                        If dialog.ShowDialog() = Global.System.Windows.Forms.DialogResult.Abort Then Global.System.Windows.Forms.Application.Exit()
+                    End Using
+                End Sub
         End Sub
 
         Protected Overrides Sub OnCreateMainForm()
