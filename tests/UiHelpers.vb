@@ -98,6 +98,8 @@ Public Class UiFixture
         For Each form As Form In Application.OpenForms.Cast(Of Form).ToList()
             form.Dispose()
         Next
-        App.AppGlobals.Forms.MainForm.Dispose()
+        ' Finalizers run now, while the display is still open.
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
     End Sub
 End Class
