@@ -131,6 +131,24 @@ Public Class MainWindowTests
         Assert.Equal(App.StringTable.aqd(12860), main.SysTry.BalloonTipText)
         main.SysTryShow.PerformClick()
         Assert.True(main.Visible)
+        main.Close()
+        Pump()
+        GetType(NotifyIcon).GetMethod("OnMouseDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main.SysTry, {New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0)})
+        Assert.True(main.Visible)
+        Assert.True(main.ShowInTaskbar)
+    End Sub
+
+    <Fact>
+    Public Sub CheckForUpdatesFromTheTrayRunsItsWorkerToTheEnd()
+        Dim main = StartMainForm()
+        main.SysTryCheckUpdate.PerformClick()
+        Assert.True(main.BacUpdate.IsBusy)
+        Do While main.BacUpdate.IsBusy
+            Pump(50)
+        Loop
+        Pump()
+        Assert.False(main.ProgLoad.Visible)
+        Assert.Empty(Dialogs)
     End Sub
 
     <Fact>
