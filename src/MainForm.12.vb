@@ -5,9 +5,8 @@ Partial Class MainForm
     ''' <summary>
     ''' Menu handler for the black theme. It sets the main window and every dialog in
     ''' AppGlobals.Forms to the Office 2007 Black palette and wipes their per-control colour
-    ''' overrides. Then it ticks only the black menu entry, records the theme and saves. Every
-    ''' AppGlobals.Forms entry used below must already exist, or the first access to it throws a
-    ''' NullReferenceException.
+    ''' overrides. Then it ticks only the black menu entry, records the theme and saves. Each
+    ''' AppGlobals.Forms entry used below is made on its first access if it does not exist yet.
     ''' </summary>
     Private Sub ApplyPaletteColors2(e As Object, o As EventArgs) Handles TsThemeBlack.Click
         ' Nothing for a Color structure is Color.Empty. Krypton treats an empty colour as unset,

@@ -154,8 +154,7 @@ Partial Friend Class MainForm
     Private _channelNodes As System.Xml.XmlNodeList
     Private _categoryNodes As System.Xml.XmlNodeList
     ''' <summary>
-    ''' These lists are Nothing until they are assigned, so using them earlier throws a
-    ''' NullReferenceException.
+    ''' This list is made with the form and emptied and refilled as channels are listed.
     ''' </summary>
     Private _channelNames As List(Of String)
     Private _headerHeight As Integer
@@ -165,8 +164,8 @@ Partial Friend Class MainForm
     Friend ChannelsDocument As System.Xml.XmlDocument
     Friend _categoryNodes2 As System.Xml.XmlNodeList
     ''' <summary>
-    ''' LiveChannels and ExcludedNames are Friend, so other types may read or replace them. They are
-    ''' Nothing until one is assigned.
+    ''' LiveChannels and ExcludedNames are Friend, so other types may read or replace them. Both are
+    ''' made with the form.
     ''' </summary>
     Friend LiveChannels As List(Of String)
     Friend ExcludedNames As List(Of String)
