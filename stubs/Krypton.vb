@@ -140,6 +140,14 @@ Namespace ComponentFactory.Krypton.Toolkit
         Friend Shared Function Pick(value As Color, fallback As Color) As Color
             Return If(value.IsEmpty, fallback, value)
         End Function
+
+        ''' <summary>One item of a list or combo box, on its back colour.</summary>
+        Friend Shared Sub DrawItem(e As DrawItemEventArgs, text As String, font As Font, back As Color, fore As Color)
+            Using brush As New SolidBrush(back)
+                e.Graphics.FillRectangle(brush, e.Bounds)
+            End Using
+            TextRenderer.DrawText(e.Graphics, text, font, e.Bounds, fore, TextFormatFlags.VerticalCenter Or TextFormatFlags.Left)
+        End Sub
     End Class
 
     ''' <summary>One set of overriding colours; Color.Empty leaves the palette's colour.</summary>
@@ -1077,10 +1085,7 @@ Namespace ComponentFactory.Krypton.Toolkit
                 back = SystemColors.Highlight
                 fore = SystemColors.HighlightText
             End If
-            Using brush As New SolidBrush(back)
-                e.Graphics.FillRectangle(brush, e.Bounds)
-            End Using
-            TextRenderer.DrawText(e.Graphics, ListBox.GetItemText(ListBox.Items(e.Index)), ListBox.Font, e.Bounds, fore, TextFormatFlags.VerticalCenter Or TextFormatFlags.Left)
+            PaletteSet.DrawItem(e, ListBox.GetItemText(ListBox.Items(e.Index)), ListBox.Font, back, fore)
         End Sub
 
         Public ReadOnly Property Items As ListBox.ObjectCollection
@@ -1135,10 +1140,7 @@ Namespace ComponentFactory.Krypton.Toolkit
             Dim hot As Boolean = (e.State And DrawItemState.Selected) = DrawItemState.Selected
             Dim back As Color = If(hot, PaletteSet.Pick(StateTracking.Item.Back.Color1, palette.Header), BackColor)
             Dim fore As Color = If(hot, PaletteSet.Pick(StateTracking.Item.Content.ShortText.Color1, palette.Text), ForeColor)
-            Using brush As New SolidBrush(back)
-                e.Graphics.FillRectangle(brush, e.Bounds)
-            End Using
-            TextRenderer.DrawText(e.Graphics, GetItemText(Items(e.Index)), Font, e.Bounds, fore, TextFormatFlags.VerticalCenter Or TextFormatFlags.Left)
+            PaletteSet.DrawItem(e, GetItemText(Items(e.Index)), Font, back, fore)
         End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
