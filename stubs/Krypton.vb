@@ -725,14 +725,14 @@ Namespace ComponentFactory.Krypton.Toolkit
 
         ''' <summary>
         ''' Shown is raised from the message loop once the form is up, as Windows Forms on Windows
-        ''' does; an exception in a Shown handler ends that handler and is written to the error output.
+        ''' does, so an exception in a Shown handler goes to Application.ThreadException.
         ''' </summary>
         Protected Overrides Sub OnShown(e As EventArgs)
             BeginInvoke(New Action(Sub()
                                        Try
                                            MyBase.OnShown(e)
                                        Catch ex As Exception
-                                           Console.Error.WriteLine(ex)
+                                           Application.OnThreadException(ex)
                                        End Try
                                    End Sub))
         End Sub

@@ -11,6 +11,8 @@ Public Class StartTests
         Assert.Equal({App.StringTable.aqd(0), "", App.StringTable.aqd(9834), "True", "True", "True"}, values)
         Assert.True(Directory.Exists(Path.Combine(Folder, "lang")))
         Assert.True(main.TsTry.Checked)
+        Dim stopped = Assert.IsType(Of Configuration.SettingsPropertyNotFoundException)(Stops.Single())
+        Assert.Equal(App.StringTable.aqd(24166), stopped.Message)
     End Sub
 
 End Class

@@ -8,6 +8,7 @@ Module UiHelpers
     Friend ReadOnly SettingsFile As String = Path.Combine(Folder, "settings.xml")
     Friend ReadOnly FavoritesFile As String = Path.Combine(Folder, "favorites.xml")
     Friend ReadOnly Dialogs As New List(Of String)
+    Friend ReadOnly Stops As New List(Of Exception)
     Private ReadOnly Watchers As New List(Of Timer)
 
     ''' <summary>The main window, shown afresh with no settings or favourites file left over.</summary>
@@ -17,6 +18,9 @@ Module UiHelpers
         Next
         Watchers.Clear()
         Dialogs.Clear()
+        RemoveHandler Application.ThreadException, AddressOf RecordStop
+        AddHandler Application.ThreadException, AddressOf RecordStop
+        Stops.Clear()
         For Each form As Form In Application.OpenForms.Cast(Of Form).ToList()
             form.Dispose()
         Next
@@ -31,6 +35,11 @@ Module UiHelpers
         Pump()
         Return main
     End Function
+
+    ''' <summary>Where a job stops with an exception in an event handler.</summary>
+    Private Sub RecordStop(sender As Object, e As Threading.ThreadExceptionEventArgs)
+        Stops.Add(e.Exception)
+    End Sub
 
     Friend Sub Pump(Optional milliseconds As Integer = 200)
         Dim until As Date = Date.Now.AddMilliseconds(milliseconds)

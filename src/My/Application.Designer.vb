@@ -9,6 +9,9 @@ Namespace My
             Me.EnableVisualStyles = True
             Me.SaveMySettingsOnExit = True
             Me.ShutdownStyle = Global.Microsoft.VisualBasic.ApplicationServices.ShutdownMode.AfterMainFormCloses
+        End Sub
+
+        Protected Overrides Sub OnCreateMainForm()
             ' An exception in an event handler is shown in the exception dialog and the program goes
             ' on, as Windows Forms does on Windows; Mono would otherwise end the program there.
             AddHandler Global.System.Windows.Forms.Application.ThreadException,
@@ -17,9 +20,6 @@ Namespace My
                         If dialog.ShowDialog() = Global.System.Windows.Forms.DialogResult.Abort Then Global.System.Windows.Forms.Application.Exit()
                     End Using
                 End Sub
-        End Sub
-
-        Protected Overrides Sub OnCreateMainForm()
             Me.MainForm = Global.App.MainForm
         End Sub
 
