@@ -522,11 +522,11 @@ Namespace ComponentFactory.Krypton.Toolkit
                         g.DrawLine(pen, c.X - 4, c.Y - 4, c.X + 4, c.Y + 4)
                         g.DrawLine(pen, c.X + 4, c.Y - 4, c.X - 4, c.Y + 4)
                     Case PaletteButtonSpecStyle.PinVertical
-                        g.DrawLine(pen, c.X, c.Y - 6, c.X, c.Y + 6)
-                        g.DrawLine(pen, c.X - 4, c.Y + 1, c.X + 4, c.Y + 1)
+                        g.DrawLine(pen, c.X, c.Y - 3, c.X, c.Y + 6)
+                        g.DrawLine(pen, c.X - 4, c.Y - 3, c.X + 4, c.Y - 3)
                     Case PaletteButtonSpecStyle.PinHorizontal
-                        g.DrawLine(pen, c.X - 6, c.Y, c.X + 6, c.Y)
-                        g.DrawLine(pen, c.X - 1, c.Y - 4, c.X - 1, c.Y + 4)
+                        g.DrawLine(pen, c.X - 6, c.Y, c.X + 3, c.Y)
+                        g.DrawLine(pen, c.X + 3, c.Y - 4, c.X + 3, c.Y + 4)
                     Case PaletteButtonSpecStyle.WorkspaceMaximize, PaletteButtonSpecStyle.WorkspaceRestore
                         g.DrawRectangle(pen, c.X - 5, c.Y - 3, 8, 7)
                         g.DrawRectangle(pen, c.X - 2, c.Y - 6, 8, 7)
