@@ -355,7 +355,6 @@ Namespace ComponentFactory.Krypton.Toolkit
         Public ReadOnly Property ImageStates As ButtonImageStates
         Public Property ColorMap As Color
         Public Property UniqueName As String
-        Public Property ToolTipTitle As String
 
         Protected Sub New()
             ImageStates = New ButtonImageStates(Me)
@@ -1246,7 +1245,6 @@ Namespace ComponentFactory.Krypton.Toolkit
     Public Class KryptonContextMenuHeading
         Inherits Component
 
-        Public Property Text As String
         Public Property ExtraText As String
     End Class
 

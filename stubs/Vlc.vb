@@ -49,15 +49,14 @@ Namespace Vlc.DotNet.Core
     Public Class VlcMediaPlayer
         Implements IDisposable
 
-        Public ReadOnly Property VlcLibDirectory As IO.DirectoryInfo
         Public ReadOnly Property Audio As AudioManagement
         Public ReadOnly Property State As Interops.Signatures.MediaStates = Interops.Signatures.MediaStates.NothingSpecial
         Public ReadOnly Property Media As Uri
         Public Property VideoHostControlHandle As IntPtr
         Private _info As Label
 
+        ''' <summary>The folder of the VLC libraries is taken and not used: nothing is loaded.</summary>
         Public Sub New(vlcLibDirectory As IO.DirectoryInfo)
-            Me.VlcLibDirectory = vlcLibDirectory
             Audio = New AudioManagement(Me)
         End Sub
 
