@@ -899,17 +899,6 @@ Namespace ComponentFactory.Krypton.Toolkit
         End Sub
     End Class
 
-    Public Class KryptonSplitterPanel
-        Inherits Panel
-        Implements ISupportInitialize
-
-        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
-        End Sub
-
-        Public Sub EndInit() Implements ISupportInitialize.EndInit
-        End Sub
-    End Class
-
     ''' <summary>
     ''' Two panels and a splitter between them. A distance out of range is held to the minimum
     ''' sizes; on resizing, FixedPanel keeps that panel's size and None keeps the proportion.
@@ -924,8 +913,8 @@ Namespace ComponentFactory.Krypton.Toolkit
         Private _dragging As Boolean
         Private _lastLength As Integer
 
-        Public ReadOnly Property Panel1 As New KryptonSplitterPanel
-        Public ReadOnly Property Panel2 As New KryptonSplitterPanel
+        Public ReadOnly Property Panel1 As New KryptonGroupPanel
+        Public ReadOnly Property Panel2 As New KryptonGroupPanel
         Public ReadOnly Property StateCommon As PaletteState
         Public Property FixedPanel As FixedPanel
         Public Property IsSplitterFixed As Boolean

@@ -1,10 +1,6 @@
 <Collection("UI")>
 Public Class DialogTests
 
-    Private Shared Function Captions() As String()
-        Return Dialogs.Select(Function(d) d.Split("|"c)(0)).ToArray()
-    End Function
-
     <Fact>
     Public Sub PasswordDialogRefusesEmptyAndWrongAndClosesOnTheRightPassword()
         Dim main = StartMainForm()

@@ -28,10 +28,6 @@ Public Class ListTests
         button.PerformClick()
     End Sub
 
-    Private Shared Function Captions() As String()
-        Return Dialogs.Select(Function(d) d.Split("|"c)(0)).ToArray()
-    End Function
-
     <Fact>
     Public Sub ListIsEncryptedAndDecryptedWithOneKey()
         Dim main = StartMainForm()

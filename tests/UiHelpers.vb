@@ -66,6 +66,11 @@ Module UiHelpers
 
     Private Const Members As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance
 
+    ''' <summary>The captions of the dialogs answered so far.</summary>
+    Friend Function Captions() As String()
+        Return Dialogs.Select(Function(d) d.Split("|"c)(0)).ToArray()
+    End Function
+
     ''' <summary>A private field, or a WithEvents field through its property.</summary>
     Friend Function GetField(target As Object, name As String) As Object
         Dim field = target.GetType().GetField(name, Members)
