@@ -33,8 +33,10 @@ Partial Class FrmNewLst
 
             'on ferme la visualisation en cours
             For Each name_declare As System.Diagnostics.Process In VlcProcesses
-                name_declare.Kill()
-                name_declare.WaitForExit()
+                If FrmNewWindows.HelperIds.Contains(name_declare.Id) Then
+                    name_declare.Kill()
+                    name_declare.WaitForExit()
+                End If
             Next
 
             If OptionFlash.Checked = True Then
@@ -75,6 +77,7 @@ Partial Class FrmNewLst
                 MyP.StartInfo.FileName = ""
                 MyP.StartInfo.Arguments = "" + item.ThirdValue.ToString() + "" + Counting
                 MyP.Start()
+                FrmNewWindows.HelperIds.Add(MyP.Id)
 
                 FrmNewWindows.SourceMode = ""
                 FrmNewWindows.StreamUrl = "" + Counting
@@ -222,10 +225,10 @@ Partial Class FrmNewLst
                 'We load the file in a local variable (xmldoc)
                 Dim xmldoc2 As New XmlDocument
                 xmldoc2.XmlResolver = Nothing
-                Dim xmlfstream As New FileStream(FileLoad, FileMode.Open, FileAccess.Read)
-                xmldoc2.Load(xmlfstream)
-                'we close the filestream
-                xmlfstream.Close()
+                Using xmlfstream As New FileStream(FileLoad, FileMode.Open, FileAccess.Read)
+                    xmldoc2.Load(xmlfstream)
+                    'we close the filestream
+                End Using
                 'we initialize an node list (xmllist) with all the title nodes from the xmldoc
                 Dim xmllist As XmlNodeList
                 xmllist = xmldoc2.GetElementsByTagName("Titre")
@@ -400,6 +403,7 @@ Partial Class FrmNewLst
             Dim vcomplete As String = ""
             Dim vpush As String = ""
             Dim fields(TreeView1.Nodes(0).Nodes.Count - 1) As Constants.TextValues
+            Dim linkTypes(TreeView1.Nodes(0).Nodes.Count - 1) As String
 
 
             'reading loop for each entry (grandchild of the main node tree)
@@ -411,6 +415,7 @@ Partial Class FrmNewLst
                 vpush = TreeView1.Nodes(0).Nodes(i).Nodes(3).Nodes(0).Text
 
                 fields(i) = New Constants.TextValues(vname, vcategory, vcomplete)
+                linkTypes(i) = vpush
 
             Next
 
@@ -461,15 +466,8 @@ Partial Class FrmNewLst
                             xmlw.WriteEndElement()
                         End If
 
-                        If OptionDirect.Checked = True Then
-                            xmlw.WriteElementString("LinkType", "Direct")
-                        ElseIf OptionFlash.Checked = True Then
-                            xmlw.WriteElementString("LinkType", "FlashRtmp")
-                        ElseIf OptionWeb.Checked = True Then
-                            xmlw.WriteElementString("LinkType", "WebPage")
-                        Else
-                            xmlw.WriteElementString("LinkType", "Direct")
-                        End If
+                        ' Each channel keeps the link type it was loaded with.
+                        xmlw.WriteElementString("LinkType", linkTypes(Array.IndexOf(fields, field)))
 
                         xmlw.WriteEndElement()
 
@@ -571,9 +569,9 @@ Partial Class FrmNewLst
 
                 Dim xmldocument_bis As New XmlDocument
                 xmldocument_bis.XmlResolver = Nothing
-                Dim xmlfstream As New FileStream(FileLoad, FileMode.Open, FileAccess.Read)
-                xmldocument_bis.Load(xmlfstream)
-                xmlfstream.Close()
+                Using xmlfstream As New FileStream(FileLoad, FileMode.Open, FileAccess.Read)
+                    xmldocument_bis.Load(xmlfstream)
+                End Using
 
                 'we initialize the document. which we reportedly called xmldocu
                 Dim xmldocu As New XmlDocument
@@ -644,12 +642,12 @@ Partial Class FrmNewLst
 
                 If SaveFileDialog1.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
 
-                    Dim objSW As New StreamWriter(SaveFileDialog1.FileName, False, System.Text.Encoding.UTF8)
+                    Using objSW As New StreamWriter(SaveFileDialog1.FileName, False, System.Text.Encoding.UTF8)
 
-                    'we write the crypted list into the file
-                    objSW.Write(PassCrypte.ToString)
+                        'we write the crypted list into the file
+                        objSW.Write(PassCrypte.ToString)
 
-                    objSW.Close()
+                    End Using
 
                     'successful save 
                     MessageBox.Show("Liste Enregistrée.", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)

@@ -21,6 +21,9 @@ Class FrmNewWindows
     Private GeckoPlayer As New Gecko.GeckoWebBrowser
     Private urlFlash As String
 
+    ''' <summary>The process ids of the stream helpers this program started for the player.</summary>
+    Friend Shared HelperIds As New List(Of Integer)
+
     Private Declare Function GetLastInputInfo Lib "User32.dll" (ByRef plii As LastInputInfo) As Boolean
 
     ''' <summary>
@@ -49,11 +52,11 @@ Class FrmNewWindows
 
         MainForm.IsClosingFromTray = False
 
-        ' Ends every process named vlc, whichever program started it.
+        ' Ends the processes named vlc that this program started, and no other program's.
         Dim my_vlc() As Process = Process.GetProcessesByName("vlc")
 
         For Each o_process As Process In my_vlc
-            o_process.Kill()
+            If HelperIds.Contains(o_process.Id) Then o_process.Kill()
         Next
 
     End Sub

@@ -133,8 +133,8 @@ Partial Friend Class MainForm
         Dim prcTmp() As Process
         Dim prcTmp2 As Process
 
-        ' Any exception here is swallowed and skips every later step, including the End statement
-        ' that stops the application, so a failed Kill leaves the app running.
+        ' An exception here is swallowed and skips the later steps, but the End statement after the
+        ' Try still stops the application.
         Try
             ApplyViewState(Nothing, Nothing, Nothing)
             SetupChatBrowser(Nothing)
@@ -149,8 +149,7 @@ Partial Friend Class MainForm
             ' area after exit.
             SysTry.Visible = False
             SysTry.Dispose()
-            ' Kills every process with this name, including ones this app did not start. The End
-            ' statement after the loop terminates at once, so nothing placed after it runs.
+            ' Kills every process with this name, including ones this app did not start.
             prcTmp = Process.GetProcessesByName(StringTable.GetString(12892))
             Dim arrayCount As Integer = 0
             While arrayCount < prcTmp.Length
@@ -158,9 +157,9 @@ Partial Friend Class MainForm
                 prcTmp2.Kill()
                 arrayCount = arrayCount + 1
             End While
-            End
         Catch ex As Exception
         End Try
+        End
     End Sub
 
     ''' <summary>

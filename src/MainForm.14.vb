@@ -26,10 +26,10 @@ Partial Friend Class MainForm
         Try
 
             Dim LoadChannels As New StreamReader(OpenFileDialog1.FileName, System.Text.Encoding.UTF8)
-
-
-            Dim CreateXmlStream As String = DecryptText(LoadChannels.ReadToEnd(), StringTable.GetString(19154))
+            Dim listText As String = LoadChannels.ReadToEnd()
             LoadChannels.Close()
+
+            Dim CreateXmlStream As String = DecryptText(listText, StringTable.GetString(19154))
 
 
             _channelXml.XmlResolver = Nothing
@@ -214,6 +214,9 @@ Partial Friend Class MainForm
 
             End If
         Catch exc As Exception
+            ' Rethrown, so that the completion handler reports it instead of showing the list
+            ' loaded before.
+            Throw
         End Try
 
     End Sub
@@ -248,6 +251,7 @@ Partial Friend Class MainForm
     Private Sub OnLoadCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BgwList.RunWorkerCompleted
 
         Try
+            If e.Error IsNot Nothing Then Throw e.Error
             If _channelXml.SelectSingleNode("//reference/password/p1").InnerText.Trim <> String.Empty And _channelXml.SelectSingleNode("//reference/password/p1").InnerText.Trim <> "Null" Then
 
                 AppGlobals.Forms.FrmLstPass.ExpectedPassword = _channelXml.SelectSingleNode("//reference/password/p1").InnerText.Trim
@@ -377,6 +381,7 @@ Partial Friend Class MainForm
 
             End If
 
+        Finally
             ProgLoad.Visible = False
         End Try
 

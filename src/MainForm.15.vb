@@ -96,14 +96,17 @@ Partial Friend Class MainForm
 
             _categoryNodes = doc.GetElementsByTagName(StringTable.GetString(17372))
 
-            ' Cleared first so that a repeated fetch does not add the names twice.
-            LstLive.Items.Clear()
+            ' The list is filled on the UI thread, which owns it.
+            Invoke(Sub()
+                       ' Cleared first so that a repeated fetch does not add the names twice.
+                       LstLive.Items.Clear()
 
-            ' Every category element needs the named child, since InnerText is read from it
-            ' without a check.
-            For Each node As XmlElement In _categoryNodes
-                LstLive.Items.Add(node.Item(StringTable.GetString(17400)).InnerText)
-            Next
+                       ' Every category element needs the named child, since InnerText is read from
+                       ' it without a check.
+                       For Each node As XmlElement In _categoryNodes
+                           LstLive.Items.Add(node.Item(StringTable.GetString(17400)).InnerText)
+                       Next
+                   End Sub)
         End If
     End Sub
 #End Region

@@ -147,10 +147,12 @@ Partial Friend Class MainForm
     Private Sub OnUpdateCheckCompleted(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs) Handles BacUpdate.RunWorkerCompleted
         Dim releaseAnswer As String
         Dim betaAnswer As String
+        Dim remoteVersion As Version = Nothing
 
         ProgLoad.Visible = False
 
-        If Trim(_channelFilter) > Trim(Application.ProductVersion) Then
+        ' Versions are compared field by field, so 1.10 is newer than 1.9.
+        If Version.TryParse(Trim(_channelFilter), remoteVersion) AndAlso remoteVersion > My.Application.Info.Version Then
             releaseAnswer = Nothing
 
             If _selectedChannel = StringTable.aqd(0) Then
@@ -168,7 +170,7 @@ Partial Friend Class MainForm
                 Process.Start(Application.StartupPath & StringTable.aqd(16562), _
                               StringTable.aqd(16594) & _configDocument.SelectSingleNode(StringTable.aqd(16640)).InnerText.Trim)
                 Application.Exit()
-            ElseIf Trim(_betaVersion) > Trim(Application.ProductVersion) Then
+            ElseIf Version.TryParse(Trim(_betaVersion), remoteVersion) AndAlso remoteVersion > My.Application.Info.Version Then
                 betaAnswer = Nothing
 
                 If _selectedChannel = StringTable.aqd(0) Then
@@ -187,8 +189,6 @@ Partial Friend Class MainForm
                 If betaAnswer = 1 Then
                     Process.Start(Application.StartupPath & StringTable.aqd(16562), _
                                   StringTable.aqd(16594) & _configDocument.SelectSingleNode(StringTable.aqd(16640)).InnerText.Trim)
-                    End
-                Else
                     End
                 End If
             End If
@@ -231,41 +231,44 @@ Partial Friend Class MainForm
         _channelXml.XmlResolver = Nothing
         _channelXml.LoadXml(_channelXmlText)
         _channelNodes = _channelXml.GetElementsByTagName(StringTable.aqd(17372))
-        ComboCategories.Items.Clear()
-        LstChannels.Items.Clear()
-        _channelNames.Clear()
-        LiveChannels.Clear()
-        ComboCategories.Items.Add(StringTable.aqd(17390))
-        ComboCategories.Items.Add(StringTable.aqd(10358))
+        ' The lists are filled on the UI thread, which owns them.
+        Invoke(Sub()
+                   ComboCategories.Items.Clear()
+                   LstChannels.Items.Clear()
+                   _channelNames.Clear()
+                   LiveChannels.Clear()
+                   ComboCategories.Items.Add(StringTable.aqd(17390))
+                   ComboCategories.Items.Add(StringTable.aqd(10358))
 
-        For Each channelElement In _channelNodes
-            LiveChannels.Add(channelElement(StringTable.aqd(17400)).InnerText)
-            matchCount = 0
+                   For Each channelElement In _channelNodes
+                       LiveChannels.Add(channelElement(StringTable.aqd(17400)).InnerText)
+                       matchCount = 0
 
-            For categoryIndex = 0 To ComboCategories.Items.Count - 1
-                If ComboCategories.Items(categoryIndex).ToString = channelElement(StringTable.aqd(17414)).InnerText Then
-                    matchCount = matchCount + 1
-                End If
-            Next
+                       For categoryIndex = 0 To ComboCategories.Items.Count - 1
+                           If ComboCategories.Items(categoryIndex).ToString = channelElement(StringTable.aqd(17414)).InnerText Then
+                               matchCount = matchCount + 1
+                           End If
+                       Next
 
-            If matchCount = 0 Then
-                ComboCategories.Items.Add(channelElement(StringTable.aqd(17414)).InnerText)
-                ComboCategories.SelectedIndex = 0
-            End If
-        Next
+                       If matchCount = 0 Then
+                           ComboCategories.Items.Add(channelElement(StringTable.aqd(17414)).InnerText)
+                           ComboCategories.SelectedIndex = 0
+                       End If
+                   Next
 
-        If File.Exists(ChannelsUrl) Then
-            ChannelsDocument.XmlResolver = Nothing
-            ChannelsDocument.Load(ChannelsUrl)
-            _categoryNodes2 = ChannelsDocument.GetElementsByTagName(StringTable.aqd(17436))
-            ExcludedNames.Clear()
+                   If File.Exists(ChannelsUrl) Then
+                       ChannelsDocument.XmlResolver = Nothing
+                       ChannelsDocument.Load(ChannelsUrl)
+                       _categoryNodes2 = ChannelsDocument.GetElementsByTagName(StringTable.aqd(17436))
+                       ExcludedNames.Clear()
 
-            For Each nameElement In _categoryNodes2
-                If LiveChannels.Contains(nameElement(StringTable.aqd(4914)).InnerText) Then
-                    ExcludedNames.Add(nameElement(StringTable.aqd(4914)).InnerText)
-                End If
-            Next
-        End If
+                       For Each nameElement In _categoryNodes2
+                           If LiveChannels.Contains(nameElement(StringTable.aqd(4914)).InnerText) Then
+                               ExcludedNames.Add(nameElement(StringTable.aqd(4914)).InnerText)
+                           End If
+                       Next
+                   End If
+               End Sub)
     End Sub
 #End Region
 

@@ -183,6 +183,7 @@ Partial Friend Class MainForm
             ' early and split the command line.
             _launcherProcess.StartInfo.Arguments = StringTable.GetString(17600) & channelInfo(1).Replace("""", "") & StringTable.GetString(17610) & _chatUrl
             _launcherProcess.Start()
+            FrmNewWindows.HelperIds.Add(_launcherProcess.Id)
             If TsPlayerNewWindows.Checked Then
                 AppGlobals.Forms.FrmNewWindows.Text = channelName
                 AppGlobals.Forms.FrmNewWindows.SourceMode = StringTable.GetString(17516)

@@ -260,10 +260,10 @@ Partial Class MainForm
         Refresh()
         AppGlobals.Forms.FrmChat.WebChat.Navigate(StringTable.GetString(12714))
 
-        ' In VB, an empty string also equals Nothing here. Each call that takes this branch
-        ' removes the tab at index 1, so at least two tab pages must still exist.
+        ' In VB, an empty string also equals Nothing here. The list's chat tab is removed; when an
+        ' earlier call has removed it already, nothing changes.
         If PendingChatUrl = Nothing Then
-            AppGlobals.Forms.FrmChat.TabControl1.TabPages.RemoveAt(1)
+            AppGlobals.Forms.FrmChat.TabControl1.TabPages.Remove(AppGlobals.Forms.FrmChat.TabListChat)
         Else
             AppGlobals.Forms.FrmChat.WebLstChat.Navigate(PendingChatUrl)
         End If

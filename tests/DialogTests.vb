@@ -52,6 +52,25 @@ Public Class DialogTests
     End Sub
 
     <Fact>
+    Public Sub AListThatCannotBeFetchedIsReportedAndThePreviousOneIsNotShownAgain()
+        Dim main = StartMainForm()
+        main._selectedChannel = "en"
+        CType(GetField(main, "_channelXml"), XmlDocument).LoadXml("<list><reference><password><p1>Null</p1></password><ref><r1>Null</r1></ref></reference>" &
+            "<type><p2>Old</p2></type><channel><description>Nine</description><name>News</name></channel></list>")
+        main.ChatFilter = "http://127.0.0.1:1/list"
+        Answer(DialogResult.OK)
+        main.ProgLoad.Visible = True
+        main.BgwList.RunWorkerAsync()
+        Do While main.BgwList.IsBusy
+            Pump(50)
+        Loop
+        Pump()
+        Assert.Equal({Application.ProductName}, Captions())
+        Assert.DoesNotContain("News", main.ComboCategories.Items.Cast(Of String))
+        Assert.False(main.ProgLoad.Visible)
+    End Sub
+
+    <Fact>
     Public Sub FirstStartChoicesAreSavedWhenApplied()
         Dim main = StartMainForm()
         Dim language = Path.Combine(Folder, "lang", "Deutsch.xml")

@@ -88,20 +88,24 @@ Public Class ListTests
         Answer(DialogResult.OK)
         Add(form, "Nine", "News", "http://127.0.0.1/a")
         Add(form, "Arte", "Culture", "http://127.0.0.1/b")
+        form.OptionWeb.Checked = True
+        Add(form, "Euro", "News", "http://127.0.0.1/c")
         Click(form.BtnLoad)
         Dim root = form.TreeView1.Nodes(0)
-        Assert.Equal({"Nine = News", "Arte = Culture"}, root.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
+        Assert.Equal({"Nine = News", "Arte = Culture", "Euro = News"}, root.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
         Dialogs.Clear()
         form.TreeView1.SelectedNode = root
         Click(form.BtnRemove)
         Pump()
-        Assert.Equal(2, root.Nodes.Count)
+        Assert.Equal(3, root.Nodes.Count)
         Assert.Equal({"Erreur"}, Captions())
         form.TreeView1.SelectedNode = root.Nodes(0)
         Click(form.BtnRemove)
         Click(form.BtnSave)
         Pump()
-        Assert.Equal({"Arte"}, XDocument.Load(ListFile).Descendants("Titre").Select(Function(t) t.Value))
+        Dim saved = XDocument.Load(ListFile)
+        Assert.Equal({"Arte", "Euro"}, saved.Descendants("Titre").Select(Function(t) t.Value))
+        Assert.Equal({"Direct", "WebPage"}, saved.Descendants("LinkType").Select(Function(t) t.Value))
     End Sub
 
     <Fact>
@@ -124,6 +128,7 @@ Public Class ListTests
     <Fact>
     Public Sub TestingAWebLinkOpensThePlayerWindowWithIt()
         Dim form = Editor()
+        Dim userPlayer = StartUserVlc()
         form.OptionWeb.Checked = True
         Field(form, "txtLink").Text = "http://127.0.0.1/page"
         Click(form.BtnTest)
@@ -131,6 +136,9 @@ Public Class ListTests
         Assert.True(player.Visible)
         Assert.Equal("http://127.0.0.1/page", player.StreamUrl)
         player.Close()
+        ' A player that the user started is none of the program's helpers, and keeps running.
+        Assert.False(userPlayer.HasExited)
+        userPlayer.Kill()
     End Sub
 
 End Class

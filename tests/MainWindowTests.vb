@@ -149,6 +149,18 @@ Public Class MainWindowTests
         Pump()
         Assert.False(main.ProgLoad.Visible)
         Assert.Empty(Dialogs)
+        ' A newer release and beta, by version and not by text: both are offered, and declining
+        ' both leaves the program running.
+        main._selectedChannel = App.StringTable.aqd(0)
+        SetField(main, "_channelFilter", "10.0.0.0")
+        SetField(main, "_betaVersion", "10.0.0.0")
+        Answer(DialogResult.Cancel)
+        main.SysTryCheckUpdate.PerformClick()
+        Do While main.BacUpdate.IsBusy
+            Pump(50)
+        Loop
+        Pump()
+        Assert.Equal({App.StringTable.aqd(16536), App.StringTable.aqd(16872)}, Captions())
     End Sub
 
     <Fact>

@@ -57,6 +57,8 @@ Public Class PanelTests
         Assert.True(chat.Visible)
         Assert.True(main.TsHChat.Checked)
         Assert.Equal(1, chat.TabControl1.TabPages.Count)
+        main.TsChatNewWindows.PerformClick()
+        Assert.Equal(1, chat.TabControl1.TabPages.Count)
         chat.BtnPin.PerformClick()
         Assert.True(chat.TopMost)
         Assert.Equal(PaletteButtonSpecStyle.PinVertical, chat.BtnPin.Type)

@@ -64,6 +64,14 @@ Module UiHelpers
         watch.Start()
     End Sub
 
+    ''' <summary>A program of the user's own, running under the name vlc.</summary>
+    Friend Function StartUserVlc() As Process
+        Dim program = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString(), "vlc")
+        Directory.CreateDirectory(Path.GetDirectoryName(program))
+        File.Copy("/bin/sleep", program)
+        Return Process.Start(program, "60")
+    End Function
+
     Private Const Members As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance
 
     ''' <summary>The captions of the dialogs answered so far.</summary>
