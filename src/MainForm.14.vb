@@ -199,25 +199,19 @@ Partial Friend Class MainForm
     Private Sub DownloadPlaylistWork(ByVal sender As System.Object,
         ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BgwList.DoWork
 
-        Try
-            If ChatFilter <> Nothing Then
-                Dim urlText As String = ChatFilter.Trim
-                Dim request As System.Net.HttpWebRequest
-                request = DirectCast(System.Net.WebRequest.Create(urlText), System.Net.HttpWebRequest)
-                Dim listReader = New IO.StreamReader(request.GetResponse().GetResponseStream)
-                Dim strSource As String = listReader.ReadToEnd
-                listReader.Close()
-                _channelXmlText = DecryptText(strSource, StringTable.GetString(19154))
+        If ChatFilter <> Nothing Then
+            Dim urlText As String = ChatFilter.Trim
+            Dim request As System.Net.HttpWebRequest
+            request = DirectCast(System.Net.WebRequest.Create(urlText), System.Net.HttpWebRequest)
+            Dim listReader = New IO.StreamReader(request.GetResponse().GetResponseStream)
+            Dim strSource As String = listReader.ReadToEnd
+            listReader.Close()
+            _channelXmlText = DecryptText(strSource, StringTable.GetString(19154))
 
-                _channelXml.XmlResolver = Nothing
-                _channelXml.LoadXml(_channelXmlText)
+            _channelXml.XmlResolver = Nothing
+            _channelXml.LoadXml(_channelXmlText)
 
-            End If
-        Catch exc As Exception
-            ' Rethrown, so that the completion handler reports it instead of showing the list
-            ' loaded before.
-            Throw
-        End Try
+        End If
 
     End Sub
 
