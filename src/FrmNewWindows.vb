@@ -50,7 +50,7 @@ Class FrmNewWindows
 
         GeckoPlayer.Dispose()
 
-        MainForm.IsClosingFromTray = False
+        MainForm.PlayerWindowShown = False
 
         ' Ends the processes named vlc that this program started, and no other program's.
         Dim my_vlc() As Process = Process.GetProcessesByName("vlc")

@@ -28,10 +28,10 @@ Partial Class FrmSettings
 
         ' Index 0 leaves the main window's language and theme as they were.
         If ComboLang.SelectedIndex <> 0 Then
-            AppGlobals.Forms.MainForm._selectedChannel = ComboLang.Text
+            AppGlobals.Forms.MainForm.SelectedLanguage = ComboLang.Text
             ' Item 0 is the added "Default" entry, so combo index n maps to langFiles(n - 1); both
             ' lists must keep the same order.
-            AppGlobals.Forms.MainForm.SettingsUrl = langFiles(ComboLang.SelectedIndex - 1)
+            AppGlobals.Forms.MainForm.SelectedLanguageFile = langFiles(ComboLang.SelectedIndex - 1)
         End If
 
         If RadioDefualt.Checked = True Then
@@ -54,9 +54,9 @@ Partial Class FrmSettings
         End If
 
         If ChkLoadChannels.Checked = True Then
-            AppGlobals.Forms.MainForm.ChatOnline = True
+            AppGlobals.Forms.MainForm.LoadChannels = True
         Else
-            AppGlobals.Forms.MainForm.ChatOnline = False
+            AppGlobals.Forms.MainForm.LoadChannels = False
         End If
 
         If ChkLoadChat.Checked = True Then
@@ -66,9 +66,9 @@ Partial Class FrmSettings
         End If
 
         If ChkSysTry.Checked = True Then
-            AppGlobals.Forms.MainForm.CheckUpdates = True
+            AppGlobals.Forms.MainForm.CloseToTray = True
         Else
-            AppGlobals.Forms.MainForm.CheckUpdates = False
+            AppGlobals.Forms.MainForm.CloseToTray = False
         End If
 
         AppGlobals.Forms.MainForm.FullTheme()

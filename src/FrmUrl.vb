@@ -8,7 +8,7 @@ Friend Class FrmUrl
         ' The prefix check runs on the lowercased, trimmed text, but the text stored below is
         ' exactly as typed, with its case and spaces kept.
         If (Not TxtURL.Text.ToLower().Trim().StartsWith(StringTable.aqd(24050)) And Not TxtURL.Text.ToLower().Trim().StartsWith(StringTable.aqd(24068)) And Not TxtURL.Text.ToLower().Trim().StartsWith(StringTable.aqd(24088))) Then
-            If (My.Forms.MainForm._selectedChannel = StringTable.aqd(0)) Then
+            If (My.Forms.MainForm.SelectedLanguage = StringTable.aqd(0)) Then
                 MessageBox.Show(StringTable.aqd(24100), Application.ProductName.ToString(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
             Else
                 MessageBox.Show(CStr(My.Forms.MainForm.ReadXmlValue(StringTable.aqd(19516))), Application.ProductName.ToString(), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1, CType(CInt(My.Forms.MainForm.ReadXmlValue(StringTable.aqd(110))), MessageBoxOptions))
@@ -18,7 +18,7 @@ Friend Class FrmUrl
             TxtURL.Focus()
             Exit Sub
         End If
-        My.Forms.MainForm.ChatFilter = TxtURL.Text
+        My.Forms.MainForm.ListUrl = TxtURL.Text
         Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub

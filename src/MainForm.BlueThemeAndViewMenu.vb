@@ -162,7 +162,7 @@ Partial Class MainForm
 
     ''' <summary>
     ''' Nothing plays unless a channel is selected. The ads dialog below is still shown when
-    ''' ChatEnabled is set, even with no selection.
+    ''' AdsEnabled is set, even with no selection.
     ''' </summary>
     Private Sub RefreshSelectedChannel(ByVal sender As Object, ByVal e As EventArgs) Handles TsmPlay.Click, TsPlay.Click
         If Not LstChannels.SelectedItem = Nothing Then
@@ -170,7 +170,7 @@ Partial Class MainForm
             kryptonHeaderGroupRightTop.ValuesPrimary.Description = Nothing
             LaunchWindow(LstChannels.SelectedItem.ToString(), False)
         End If
-        If ChatEnabled Then
+        If AdsEnabled Then
             ' ShowDialog blocks this handler until the ads dialog is closed.
             AppGlobals.Forms.FrmAds.ShowDialog(Me)
         End If
@@ -262,10 +262,10 @@ Partial Class MainForm
 
         ' In VB, an empty string also equals Nothing here. The list's chat tab is removed; when an
         ' earlier call has removed it already, nothing changes.
-        If PendingChatUrl = Nothing Then
+        If _listChatUrl = Nothing Then
             AppGlobals.Forms.FrmChat.TabControl1.TabPages.Remove(AppGlobals.Forms.FrmChat.TabListChat)
         Else
-            AppGlobals.Forms.FrmChat.WebLstChat.Navigate(PendingChatUrl)
+            AppGlobals.Forms.FrmChat.WebLstChat.Navigate(_listChatUrl)
         End If
 
         AppGlobals.Forms.FrmChat.Show()

@@ -52,7 +52,7 @@ Partial Friend Class MainForm
                 _channelNames.Add(allNode(StringTable.aqd(17400)).InnerText)
             Next
         ElseIf ComboCategories.Text.ToString = StringTable.aqd(10358) Then
-            LstChannels.Items.AddRange(ExcludedNames.ToArray)
+            LstChannels.Items.AddRange(FavoriteNames.ToArray)
         Else
             For Each categoryNode In _channelNodes
                 If categoryNode(StringTable.aqd(17414)).InnerText = ComboCategories.Text.ToString Then
@@ -71,7 +71,7 @@ Partial Friend Class MainForm
         kryptonHeaderGroupRightTop.ValuesPrimary.Description = Nothing
 
         LaunchWindow(LstChannels.SelectedItem.ToString, False)
-        If Not ChatEnabled Then Exit Sub
+        If Not AdsEnabled Then Exit Sub
         AppGlobals.Forms.FrmAds.ShowDialog(Me)
     End Sub
 

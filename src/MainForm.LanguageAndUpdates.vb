@@ -19,8 +19,8 @@ Partial Friend Class MainForm
 
         For Each languageItem In TsLanguage.DropDownItems
             If languageItem.Text = sender.ToString Then
-                SettingsUrl = languageItem.Tag.ToString.Trim
-                _selectedChannel = languageItem.Text.Trim
+                SelectedLanguageFile = languageItem.Tag.ToString.Trim
+                SelectedLanguage = languageItem.Text.Trim
                 languageItem.Checked = True
             Else
                 languageItem.Checked = False
@@ -29,8 +29,8 @@ Partial Friend Class MainForm
 
         For Each trayLanguageItem In SysTryLanguage.DropDownItems
             If trayLanguageItem.Text = sender.ToString Then
-                SettingsUrl = trayLanguageItem.Tag.ToString.Trim
-                _selectedChannel = trayLanguageItem.Text.Trim
+                SelectedLanguageFile = trayLanguageItem.Tag.ToString.Trim
+                SelectedLanguage = trayLanguageItem.Text.Trim
                 trayLanguageItem.Checked = True
             Else
                 trayLanguageItem.Checked = False
@@ -42,7 +42,7 @@ Partial Friend Class MainForm
             If MessageBox.Show(StringTable.aqd(15632), StringTable.aqd(15866), MessageBoxButtons.YesNo, _
                                MessageBoxIcon.Information, MessageBoxDefaultButton.Button1) = DialogResult.Yes Then
                 SysTry.Visible = False
-                CheckUpdates = False
+                CloseToTray = False
                 Application.Restart()
             End If
         Else
@@ -51,7 +51,7 @@ Partial Friend Class MainForm
                                MessageBoxIcon.Information, MessageBoxDefaultButton.Button1, _
                                CType(ReadXmlValue(StringTable.aqd(110)), MessageBoxOptions)) = DialogResult.Yes Then
                 SysTry.Visible = False
-                CheckUpdates = False
+                CloseToTray = False
                 Application.Restart()
             End If
         End If
@@ -61,18 +61,18 @@ Partial Friend Class MainForm
         Dim value As String
         Dim settingsDocument As XmlDocument
 
-        If File.Exists(SettingsUrl) = False Then
+        If File.Exists(SelectedLanguageFile) = False Then
             MessageBox.Show _
                 (StringTable.aqd(13040), StringTable.aqd(13096), MessageBoxButtons.OK, _
                  MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
-            SettingsUrl = String.Empty
-            _selectedChannel = StringTable.aqd(0)
+            SelectedLanguageFile = String.Empty
+            SelectedLanguage = StringTable.aqd(0)
             SaveSettings()
         Else
             settingsDocument = New XmlDocument
             settingsDocument = New XmlDocument
             settingsDocument.XmlResolver = Nothing
-            settingsDocument.Load(SettingsUrl)
+            settingsDocument.Load(SelectedLanguageFile)
             value = settingsDocument.SelectSingleNode(xpath).InnerText.Trim
             Return value
         End If
@@ -96,22 +96,22 @@ Partial Friend Class MainForm
                 .WriteStartElement(StringTable.aqd(16038))
                 .WriteStartElement(StringTable.aqd(16054))
                 .WriteStartElement(StringTable.aqd(16074))
-                .WriteCData(_selectedChannel)
+                .WriteCData(SelectedLanguage)
                 .WriteEndElement()
                 .WriteStartElement(StringTable.aqd(16094))
-                .WriteCData(SettingsUrl)
+                .WriteCData(SelectedLanguageFile)
                 .WriteEndElement()
                 .WriteStartElement(StringTable.aqd(16124))
                 .WriteCData(ArgbText)
                 .WriteEndElement()
                 .WriteStartElement(StringTable.aqd(16138))
-                .WriteCData(CStr(ChatOnline))
+                .WriteCData(CStr(LoadChannels))
                 .WriteEndElement()
                 .WriteStartElement(StringTable.aqd(16174))
                 .WriteCData(CStr(LoadChat))
                 .WriteEndElement()
                 .WriteStartElement(StringTable.aqd(16202))
-                .WriteCData(CStr(CheckUpdates))
+                .WriteCData(CStr(CloseToTray))
                 .WriteEndElement()
                 .WriteEndElement()
                 .WriteEndDocument()
@@ -139,7 +139,7 @@ Partial Friend Class MainForm
 
     Private Sub ReadUpdateInfo(ByVal sender As Object, ByVal e As DoWorkEventArgs) Handles BacUpdate.DoWork
         If AppGlobals.Computer.Network.IsAvailable = True Then
-            _channelFilter = _configDocument.SelectSingleNode(StringTable.aqd(16232)).InnerText.Trim
+            _releaseVersion = _configDocument.SelectSingleNode(StringTable.aqd(16232)).InnerText.Trim
             _betaVersion = _configDocument.SelectSingleNode(StringTable.aqd(16258)).InnerText.Trim
         End If
     End Sub
@@ -152,10 +152,10 @@ Partial Friend Class MainForm
         ProgLoad.Visible = False
 
         ' Versions are compared field by field, so 1.10 is newer than 1.9.
-        If Version.TryParse(Trim(_channelFilter), remoteVersion) AndAlso remoteVersion > My.Application.Info.Version Then
+        If Version.TryParse(Trim(_releaseVersion), remoteVersion) AndAlso remoteVersion > My.Application.Info.Version Then
             releaseAnswer = Nothing
 
-            If _selectedChannel = StringTable.aqd(0) Then
+            If SelectedLanguage = StringTable.aqd(0) Then
                 releaseAnswer = CStr(MessageBox.Show(StringTable.aqd(16428), StringTable.aqd(16536), MessageBoxButtons.OKCancel, _
                                                      MessageBoxIcon.Information, MessageBoxDefaultButton.Button1))
             Else
@@ -173,7 +173,7 @@ Partial Friend Class MainForm
             ElseIf Version.TryParse(Trim(_betaVersion), remoteVersion) AndAlso remoteVersion > My.Application.Info.Version Then
                 betaAnswer = Nothing
 
-                If _selectedChannel = StringTable.aqd(0) Then
+                If SelectedLanguage = StringTable.aqd(0) Then
                     betaAnswer = CStr(MessageBox.Show _
                                           (StringTable.aqd(16764), StringTable.aqd(16872), MessageBoxButtons.OKCancel, _
                                            MessageBoxIcon.Information, MessageBoxDefaultButton.Button1))
@@ -194,8 +194,8 @@ Partial Friend Class MainForm
             End If
         End If
 
-        If _backgroundWorkPending And Trim(_channelFilter) = Trim(Application.ProductVersion) Then
-            If _selectedChannel = StringTable.aqd(0) Then
+        If _updateCheckRequested And Trim(_releaseVersion) = Trim(Application.ProductVersion) Then
+            If SelectedLanguage = StringTable.aqd(0) Then
                 MessageBox.Show(StringTable.aqd(16952), Application.ProductName.ToString, MessageBoxButtons.OK, _
                                 MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
             Else
@@ -204,13 +204,13 @@ Partial Friend Class MainForm
                                 MessageBoxIcon.Information, MessageBoxDefaultButton.Button1, _
                                 CType(ReadXmlValue(StringTable.aqd(110)), MessageBoxOptions))
             End If
-            _backgroundWorkPending = False
+            _updateCheckRequested = False
         End If
     End Sub
 #End Region
 
 #Region " Foregrond Playlists Table "
-    Private Sub LoadChannels(ByVal sender As Object, ByVal e As DoWorkEventArgs) Handles BgwXml.DoWork
+    Private Sub DownloadChannels(ByVal sender As Object, ByVal e As DoWorkEventArgs) Handles BgwXml.DoWork
         Dim channelsAddress As String
         Dim categoryIndex As Integer
         Dim responseText As String
@@ -236,12 +236,12 @@ Partial Friend Class MainForm
                    ComboCategories.Items.Clear()
                    LstChannels.Items.Clear()
                    _channelNames.Clear()
-                   LiveChannels.Clear()
+                   AllChannelNames.Clear()
                    ComboCategories.Items.Add(StringTable.aqd(17390))
                    ComboCategories.Items.Add(StringTable.aqd(10358))
 
                    For Each channelElement In _channelNodes
-                       LiveChannels.Add(channelElement(StringTable.aqd(17400)).InnerText)
+                       AllChannelNames.Add(channelElement(StringTable.aqd(17400)).InnerText)
                        matchCount = 0
 
                        For categoryIndex = 0 To ComboCategories.Items.Count - 1
@@ -256,15 +256,15 @@ Partial Friend Class MainForm
                        End If
                    Next
 
-                   If File.Exists(ChannelsUrl) Then
-                       ChannelsDocument.XmlResolver = Nothing
-                       ChannelsDocument.Load(ChannelsUrl)
-                       _categoryNodes2 = ChannelsDocument.GetElementsByTagName(StringTable.aqd(17436))
-                       ExcludedNames.Clear()
+                   If File.Exists(FavoritesPath) Then
+                       FavoritesXml.XmlResolver = Nothing
+                       FavoritesXml.Load(FavoritesPath)
+                       FavoriteNodes = FavoritesXml.GetElementsByTagName(StringTable.aqd(17436))
+                       FavoriteNames.Clear()
 
-                       For Each nameElement In _categoryNodes2
-                           If LiveChannels.Contains(nameElement(StringTable.aqd(4914)).InnerText) Then
-                               ExcludedNames.Add(nameElement(StringTable.aqd(4914)).InnerText)
+                       For Each nameElement In FavoriteNodes
+                           If AllChannelNames.Contains(nameElement(StringTable.aqd(4914)).InnerText) Then
+                               FavoriteNames.Add(nameElement(StringTable.aqd(4914)).InnerText)
                            End If
                        Next
                    End If

@@ -74,7 +74,7 @@ Partial Friend Class MainForm
 
         Control.CheckForIllegalCrossThreadCalls = False
 
-        If _isLoading2 Then
+        If _liveListEnabled Then
             doc = New XmlDocument
             ' With no resolver, no external DTDs or entities are fetched while the list is parsed.
             doc.XmlResolver = Nothing
@@ -123,7 +123,7 @@ Partial Friend Class MainForm
 
     Private Sub RefreshLiveList(sender As Object, e As EventArgs) Handles BtnRefreshLive.Click
 
-        ' Without a network the secondary worker is not started, and _isLoading2 keeps whatever
+        ' Without a network the secondary worker is not started, and _liveListEnabled keeps whatever
         ' value it had.
         If My.Computer.Network.IsAvailable Then
             If BgwGetSettings.IsBusy = False Then
@@ -138,7 +138,7 @@ Partial Friend Class MainForm
         End If
 
         ' Image 1 marks the loading state and image 0 the idle state, as in OnRefreshCompleted.
-        If _isLoading2 Then
+        If _liveListEnabled Then
             KryptonHeaderGroup1.ValuesPrimary.Image = ImageList1.Images(1)
             KryptonHeaderGroup1.Refresh()
             If BgwLive.IsBusy = False Then
@@ -155,7 +155,7 @@ Partial Friend Class MainForm
     End Sub
 
     Private Sub OnRefreshCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BgwLive.RunWorkerCompleted
-        If _isLoading2 Then
+        If _liveListEnabled Then
             KryptonHeaderGroup1.ValuesPrimary.Image = ImageList1.Images(1)
         Else
             KryptonHeaderGroup1.ValuesPrimary.Image = ImageList1.Images(0)
@@ -174,7 +174,7 @@ Partial Friend Class MainForm
             LaunchWindow(LstLive.SelectedItem.ToString, True)
         End If
         ' The ad dialog is modal and opens even when no item is selected.
-        If ChatEnabled = True Then
+        If AdsEnabled = True Then
             My.Forms.FrmAds.ShowDialog(Me)
         End If
     End Sub
@@ -184,7 +184,7 @@ Partial Friend Class MainForm
             kryptonHeaderGroupRightTop.ValuesPrimary.Description = StringTable.GetString(6418)
             LaunchWindow(LstLive.SelectedItem.ToString, True)
         End If
-        If ChatEnabled = True Then
+        If AdsEnabled = True Then
             My.Forms.FrmAds.ShowDialog(Me)
         End If
     End Sub
@@ -205,18 +205,18 @@ Partial Friend Class MainForm
         ' below; non-numeric text throws.
         TypeToShow = CStr(CInt(_configDocument.SelectSingleNode(StringTable.GetString(19946)).InnerText.Trim))
         PositionToShow = CStr(CInt(_configDocument.SelectSingleNode(StringTable.GetString(19972)).InnerText.Trim))
-        _currentChannelUrl = StringTable.GetString(20002) & tHeader & StringTable.GetString(20062)
+        _adsBaseUrl = StringTable.GetString(20002) & tHeader & StringTable.GetString(20062)
         adCount = _configDocument.SelectSingleNode(StringTable.GetString(20074)).InnerText.Trim
         My.Forms.FrmAds.AdLength = CInt(_configDocument.SelectSingleNode(StringTable.GetString(20102)).InnerText.Trim)
         My.Forms.FrmAds.AdPosition = _configDocument.SelectSingleNode(StringTable.GetString(20132)).InnerText.Trim
 
         ' Ads are enabled only when neither the type nor the position equals the disabling value.
         If TypeToShow = StringTable.GetString(20168) Then
-            ChatEnabled = False
+            AdsEnabled = False
         ElseIf PositionToShow = StringTable.GetString(20168) Then
-            ChatEnabled = False
+            AdsEnabled = False
         Else
-            ChatEnabled = True
+            AdsEnabled = True
         End If
 
         ' Seeds from the system timer so that each call can pick a different ad.
@@ -224,22 +224,22 @@ Partial Friend Class MainForm
         ' Rnd is in [0, 1), so Ceiling gives 1 to adCount, e.g. adCount 5 and Rnd 0.43 give
         ' Ceiling(2.15) = 3. A Rnd of exactly 0 gives 0.
         adIndex = CInt(Math.Ceiling(Rnd() * CInt(adCount)))
-        url = _currentChannelUrl & StringTable.GetString(20174) & CStr(adIndex)
+        url = _adsBaseUrl & StringTable.GetString(20174) & CStr(adIndex)
 
         '' Request for the following Url
         hwrequest = CType(HttpWebRequest.Create(url), HttpWebRequest)
         sr = New StreamReader(hwrequest.GetResponse().GetResponseStream())
-        _currentChatUrl = sr.ReadToEnd().Trim
+        _adPageUrl = sr.ReadToEnd().Trim
         sr.Dispose()
 
-        My.Forms.FrmAds.WebAds.Navigate(_currentChatUrl)
+        My.Forms.FrmAds.WebAds.Navigate(_adPageUrl)
 
         ' Scrolling needs the page loaded, so AttachAdsBrowser waits before ScrollTo is called.
-        If ChatEnabled = True Then
+        If AdsEnabled = True Then
             AttachAdsBrowser()
             ' The scroll offsets come from one pair of settings or the other, depending on whether
             ' the page address holds the marker.
-            If _currentChatUrl.Contains(StringTable.GetString(4348)) Then
+            If _adPageUrl.Contains(StringTable.GetString(4348)) Then
                 scrollX = CInt(_configDocument.SelectSingleNode(StringTable.GetString(20188)).InnerText.Trim)
                 scrollY = CInt(_configDocument.SelectSingleNode(StringTable.GetString(20214)).InnerText.Trim)
             Else
@@ -256,17 +256,17 @@ Partial Friend Class MainForm
         AddHandler My.Forms.FrmAds.WebAds.DocumentCompleted, AddressOf OnAdsDocumentCompleted
         ' Pumps messages until OnAdsDocumentCompleted sets the flag, then clears it so that the
         ' next call waits again.
-        Do While Not IsLoading
+        Do While Not AdsPageLoaded
             Application.DoEvents()
         Loop
-        IsLoading = False
+        AdsPageLoaded = False
     End Sub
 
     Private Sub OnAdsDocumentCompleted(sender As Object, e As WebBrowserDocumentCompletedEventArgs)
         ' DocumentCompleted can fire once per frame, so only the fully complete state ends the
         ' wait.
         If My.Forms.FrmAds.WebAds.ReadyState = WebBrowserReadyState.Complete Then
-            IsLoading = True
+            AdsPageLoaded = True
             ' Removed so that the handler does not pile up across calls.
             RemoveHandler My.Forms.FrmAds.WebAds.DocumentCompleted, AddressOf OnAdsDocumentCompleted
         End If
@@ -311,23 +311,23 @@ Partial Friend Class MainForm
 
     Private Sub ApplyDockedLayout(sender As Object, e As EventArgs)
         If Not _mediaPlayer Is Nothing Then
-            ' Only applies outside full screen. _isMuted tracks whether the video is detached onto
-            ' the form.
+            ' Only applies outside full screen. _isDetached tracks whether the video is detached
+            ' onto the form.
             If Not _isFullScreen Then
-                If _isMuted Then
+                If _isDetached Then
                     StatusStrip1.Visible = True
                     ToolStrip1.Visible = True
                     PanelControls.Parent = kryptonHeaderGroupRightTop.Panel
                     _videoPanel.Parent = kryptonHeaderGroupRightTop.Panel
                     _videoPanel.BringToFront()
-                    _isMuted = False
+                    _isDetached = False
                 Else
                     _videoPanel.Parent = Me
                     PanelControls.Parent = Me
                     StatusStrip1.Visible = False
                     ToolStrip1.Visible = False
                     _videoPanel.BringToFront()
-                    _isMuted = True
+                    _isDetached = True
                 End If
                 _videoPanel.Refresh()
                 _overlayPanel.Refresh()
@@ -352,7 +352,7 @@ Partial Friend Class MainForm
             If (Environment.TickCount - info.Vertical) / 1000 >= 3 Then
                 ' Hides only while the pointer is over the play button, a state set by hover and
                 ' cleared on leave.
-                If _isLoading Then
+                If _isPointerOverVideo Then
                     ' Cursor Hide and Show calls are counted, so the flag keeps them paired one to
                     ' one.
                     If Not _isCursorHidden Then
@@ -372,11 +372,11 @@ Partial Friend Class MainForm
     End Sub
 
     Private Sub OnMouseEnterVideo(sender As Object, e As EventArgs) Handles PicPlayPause.MouseHover
-        _isLoading = True
+        _isPointerOverVideo = True
     End Sub
 
     Private Sub OnMouseLeaveVideo(sender As Object, e As EventArgs) Handles PicPlayPause.MouseLeave, PicFullScreen.MouseLeave
-        _isLoading = False
+        _isPointerOverVideo = False
     End Sub
 
 #End Region

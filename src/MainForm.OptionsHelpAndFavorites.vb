@@ -20,12 +20,12 @@ Partial Friend Class MainForm
     ''' </summary>
     Private Sub UpdateLoadChannelsMenu(e As Object, o As EventArgs) Handles TsLoadChannelsTrue.Click, SysTryLoadChannelsTrue.Click
         ' The toolbar and tray menus are kept in step, and each change is saved at once. This menu
-        ' pair is stored in ChatOnline.
+        ' pair is stored in LoadChannels.
         TsLoadChannelsTrue.Checked = True
         TsLoadChannelsFalse.Checked = False
         SysTryLoadChannelsTrue.Checked = True
         SysTryLoadChannelsFalse.Checked = False
-        Me.ChatOnline = True
+        Me.LoadChannels = True
         SaveSettings()
     End Sub
     Private Sub ClearLoadChannelsMenu(e As Object, o As EventArgs) Handles SysTryLoadChannelsFalse.Click, TsLoadChannelsFalse.Click
@@ -33,7 +33,7 @@ Partial Friend Class MainForm
         TsLoadChannelsFalse.Checked = True
         SysTryLoadChannelsTrue.Checked = False
         SysTryLoadChannelsFalse.Checked = True
-        Me.ChatOnline = False
+        Me.LoadChannels = False
         SaveSettings()
     End Sub
 
@@ -62,12 +62,12 @@ Partial Friend Class MainForm
     ''' Try on systray
     ''' </summary>
     Private Sub UpdateTryCloseMenu(e As Object, o As EventArgs) Handles TsTry.Click, SysTryToTry.Click
-        ' This tray choice is stored in CheckUpdates, and both menus are kept in step.
+        ' This tray choice is stored in CloseToTray, and both menus are kept in step.
         TsTry.Checked = True
         TsClose.Checked = False
         SysTryToTry.Checked = True
         SysTryClose.Checked = False
-        Me.CheckUpdates = True
+        Me.CloseToTray = True
         SaveSettings()
     End Sub
 
@@ -79,7 +79,7 @@ Partial Friend Class MainForm
         TsClose.Checked = True
         SysTryToTry.Checked = False
         SysTryClose.Checked = True
-        Me.CheckUpdates = False
+        Me.CloseToTray = False
         SaveSettings()
     End Sub
 
@@ -189,7 +189,7 @@ Partial Friend Class MainForm
         If BacUpdate.IsBusy = False Then
             BacUpdate.RunWorkerAsync()
         End If
-        Me._backgroundWorkPending = True
+        Me._updateCheckRequested = True
     End Sub
 
     Private Sub ShowMainWindow(e As Object, o As EventArgs) Handles SysTryShow.Click
@@ -205,12 +205,12 @@ Partial Friend Class MainForm
         Dim channelElement As XmlNode
         localChannelName = kryptonHeaderGroupRightTop.ValuesPrimary.Heading
         ' A checked header button means add the heading channel, and an unchecked one means remove
-        ' it. A name already in ExcludedNames is reported instead of added twice.
+        ' it. A name already in FavoriteNames is reported instead of added twice.
         If BtnFavAdd.Checked = ButtonCheckState.Checked Then
-            If ExcludedNames.Contains(localChannelName) Then
+            If FavoriteNames.Contains(localChannelName) Then
                 ' This comparison chooses between the built-in message text and text read through
                 ' ReadXmlValue, including its MessageBoxOptions.
-                If _selectedChannel = StringTable.GetString(0) Then
+                If SelectedLanguage = StringTable.GetString(0) Then
                     MessageBox.Show(localChannelName & StringTable.GetString(18624),
                                     localChannelName & StringTable.GetString(18704),
                                     MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
@@ -221,9 +221,9 @@ Partial Friend Class MainForm
                                     CType(ReadXmlValue(StringTable.GetString(110)), MessageBoxOptions))
                 End If
             Else
-                If File.Exists(ChannelsUrl) Then
+                If File.Exists(FavoritesPath) Then
                     favoritesDocument = New XmlDocument()
-                    favoritesDocument.Load(ChannelsUrl)
+                    favoritesDocument.Load(FavoritesPath)
                     favoritesNode = favoritesDocument.SelectSingleNode(StringTable.GetString(18754))
                     channelNode = favoritesDocument.CreateElement(StringTable.GetString(17436))
                     ' The file must contain the node selected above; if it is missing,
@@ -235,29 +235,29 @@ Partial Friend Class MainForm
                     ' favoritesNode already belongs to this document, so this moves it to the end
                     ' of the root element rather than copying it.
                     favoritesDocument.DocumentElement.AppendChild(favoritesNode)
-                    favoritesDocument.Save(ChannelsUrl)
-                    ' ExcludedNames mirrors the favourites file and is updated only after Save
+                    favoritesDocument.Save(FavoritesPath)
+                    ' FavoriteNames mirrors the favourites file and is updated only after Save
                     ' succeeds, so a failed load or save leaves it unchanged.
-                    ExcludedNames.Add(localChannelName)
+                    FavoriteNames.Add(localChannelName)
                 Else
                     WriteFavoritesFile(localChannelName)
-                    ExcludedNames.Add(localChannelName)
+                    FavoriteNames.Add(localChannelName)
                 End If
             End If
         Else
-            If File.Exists(ChannelsUrl) Then
-                ' This reloads the shared ChannelsDocument from disk, replacing whatever it held.
-                ChannelsDocument.Load(ChannelsUrl)
-                _categoryNodes2 = ChannelsDocument.SelectNodes(StringTable.GetString(4860))
-                For Each favoriteElement As XmlElement In _categoryNodes2
-                    ' Every matching entry in the file is removed, but ExcludedNames.Remove drops
+            If File.Exists(FavoritesPath) Then
+                ' This reloads the shared FavoritesXml from disk, replacing whatever it held.
+                FavoritesXml.Load(FavoritesPath)
+                FavoriteNodes = FavoritesXml.SelectNodes(StringTable.GetString(4860))
+                For Each favoriteElement As XmlElement In FavoriteNodes
+                    ' Every matching entry in the file is removed, but FavoriteNames.Remove drops
                     ' only the first occurrence, and does nothing if the name is absent.
                     If favoriteElement(StringTable.GetString(4914)).InnerText = localChannelName Then
                         favoriteElement.ParentNode.RemoveChild(favoriteElement)
                     End If
                 Next
-                ChannelsDocument.Save(ChannelsUrl)
-                ExcludedNames.Remove(localChannelName)
+                FavoritesXml.Save(FavoritesPath)
+                FavoriteNames.Remove(localChannelName)
             End If
         End If
     End Sub
@@ -268,12 +268,12 @@ Partial Friend Class MainForm
     ''' </summary>
     Private Sub WriteFavoritesFile(channelName As String)
         Dim settings As XmlWriterSettings
-        If File.Exists(ChannelsUrl) Then
-            File.Delete(ChannelsUrl)
+        If File.Exists(FavoritesPath) Then
+            File.Delete(FavoritesPath)
         End If
         settings = New XmlWriterSettings()
         settings.Indent = True
-        Using writer As XmlWriter = XmlWriter.Create(ChannelsUrl, settings)
+        Using writer As XmlWriter = XmlWriter.Create(FavoritesPath, settings)
             writer.WriteStartDocument()
             writer.WriteStartElement(StringTable.GetString(16038))
             writer.WriteStartElement(StringTable.GetString(18792))
@@ -300,8 +300,8 @@ Partial Friend Class MainForm
         ' Nothing happens when no channel is selected.
         If Not LstChannels.SelectedItem = Nothing Then
             localChannelName = LstChannels.SelectedItem.ToString()
-            If ExcludedNames.Contains(localChannelName) Then
-                If _selectedChannel = StringTable.GetString(0) Then
+            If FavoriteNames.Contains(localChannelName) Then
+                If SelectedLanguage = StringTable.GetString(0) Then
                     MessageBox.Show(localChannelName & StringTable.GetString(18624),
                                     localChannelName & StringTable.GetString(18704),
                                     MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
@@ -312,9 +312,9 @@ Partial Friend Class MainForm
                                     CType(ReadXmlValue(StringTable.GetString(110)), MessageBoxOptions))
                 End If
             Else
-                If File.Exists(ChannelsUrl) Then
+                If File.Exists(FavoritesPath) Then
                     favoritesDocument = New XmlDocument()
-                    favoritesDocument.Load(ChannelsUrl)
+                    favoritesDocument.Load(FavoritesPath)
                     favoritesNode = favoritesDocument.SelectSingleNode(StringTable.GetString(18754))
                     channelNode = favoritesDocument.CreateElement(StringTable.GetString(17436))
                     favoritesNode.AppendChild(channelNode)
@@ -322,11 +322,11 @@ Partial Friend Class MainForm
                     channelNode.AppendChild(channelElement)
                     channelElement.AppendChild(favoritesDocument.CreateCDataSection(localChannelName))
                     favoritesDocument.DocumentElement.AppendChild(favoritesNode)
-                    favoritesDocument.Save(ChannelsUrl)
-                    ExcludedNames.Add(localChannelName)
+                    favoritesDocument.Save(FavoritesPath)
+                    FavoriteNames.Add(localChannelName)
                 Else
                     WriteFavoritesFile(localChannelName)
-                    ExcludedNames.Add(localChannelName)
+                    FavoriteNames.Add(localChannelName)
                 End If
             End If
         End If
@@ -336,15 +336,15 @@ Partial Friend Class MainForm
     ''' Edit Favorites
     ''' </summary>
     Private Sub OpenFavoritesEditor(e As Object, o As EventArgs) Handles TsEditFavorites.Click
-        If ExcludedNames.Count > 0 Then
+        If FavoriteNames.Count > 0 Then
             FrmEditFav.LstChannels.Items.Clear()
-            ' The editor list is rebuilt from ExcludedNames on every open, so it always shows the
+            ' The editor list is rebuilt from FavoriteNames on every open, so it always shows the
             ' current favourites.
-            FrmEditFav.LstChannels.Items.AddRange(ExcludedNames.ToArray)
+            FrmEditFav.LstChannels.Items.AddRange(FavoriteNames.ToArray)
             FrmEditFav.ShowDialog(Me)
             ' ShowDialog is modal, so this runs only after the editor closes.
             FrmEditFav.Focus()
-        ElseIf _selectedChannel = StringTable.GetString(0) Then
+        ElseIf SelectedLanguage = StringTable.GetString(0) Then
             MessageBox.Show(StringTable.GetString(18906), StringTable.GetString(18968),
                             MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
         Else

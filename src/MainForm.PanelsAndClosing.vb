@@ -7,12 +7,12 @@ Partial Friend Class MainForm
 
 #End Region
 
-    Private Property IsLoading As Boolean
+    Private Property AdsPageLoaded As Boolean
         Get
-            Return _isIdle
+            Return _adsPageLoaded
         End Get
         Set(value As Boolean)
-            _isIdle = value
+            _adsPageLoaded = value
         End Set
     End Property
 
@@ -125,8 +125,8 @@ Partial Friend Class MainForm
             TsHChat.Checked = False
 
             Call SetupChatBrowser(StringTable.aqd(12714))
-            ' The chat is reloaded with the address kept in PendingChatUrl.
-            Call UpdateBrowserTab(PendingChatUrl)
+            ' The chat is reloaded with the address kept in _listChatUrl.
+            Call UpdateBrowserTab(_listChatUrl)
 
         End If
 
@@ -162,7 +162,7 @@ Partial Friend Class MainForm
 
         ' While this is set, closing only hides the form to the tray and the application keeps
         ' running.
-        If CheckUpdates Then
+        If CloseToTray Then
 
             e.Cancel = True
             Me.Hide()
@@ -170,7 +170,7 @@ Partial Friend Class MainForm
             SysTry.Visible = True
             SysTry.BalloonTipIcon = ToolTipIcon.Info
 
-            If _selectedChannel = StringTable.aqd(0) Then
+            If SelectedLanguage = StringTable.aqd(0) Then
 
                 SysTry.BalloonTipText = StringTable.aqd(12860)
 

@@ -55,7 +55,7 @@ Partial Friend Class MainForm
 
         ' The flag is True once the separate window has been shown, so the window is first handed
         ' an empty source.
-        If IsClosingFromTray = True Then
+        If PlayerWindowShown = True Then
             AppGlobals.Forms.FrmNewWindows.PlayStream(Nothing, Nothing, Nothing)
         End If
 
@@ -68,14 +68,14 @@ Partial Friend Class MainForm
                 AppGlobals.Forms.FrmNewWindows.StreamUrl = channelInfo(1)
                 ' If the window is already shown, the source is pushed with PlayStream. Otherwise
                 ' Show opens it with the SourceMode and StreamUrl set just above.
-                If IsClosingFromTray = True Then
+                If PlayerWindowShown = True Then
                     AppGlobals.Forms.FrmNewWindows.PlayStream(StringTable.GetString(17516), channelInfo(1), Nothing)
                     AppGlobals.Forms.FrmNewWindows.Focus()
                 Else
                     AppGlobals.Forms.FrmNewWindows.Show()
                     AppGlobals.Forms.FrmNewWindows.Focus()
                 End If
-                IsClosingFromTray = True
+                PlayerWindowShown = True
             Else
                 ' The main view path enables header buttons 0 to 3, so the header group must hold
                 ' at least four ButtonSpecs.
@@ -91,14 +91,14 @@ Partial Friend Class MainForm
                 AppGlobals.Forms.FrmNewWindows.Text = channelName
                 AppGlobals.Forms.FrmNewWindows.SourceMode = StringTable.GetString(17532)
                 AppGlobals.Forms.FrmNewWindows.StreamUrl = channelInfo(1)
-                If IsClosingFromTray = True Then
+                If PlayerWindowShown = True Then
                     AppGlobals.Forms.FrmNewWindows.PlayStream(StringTable.GetString(17532), channelInfo(1), Nothing)
                     AppGlobals.Forms.FrmNewWindows.Focus()
                 Else
                     AppGlobals.Forms.FrmNewWindows.Show()
                     AppGlobals.Forms.FrmNewWindows.Focus()
                 End If
-                IsClosingFromTray = True
+                PlayerWindowShown = True
             Else
                 ApplyViewState(StringTable.GetString(17532), channelInfo(1), Nothing)
                 kryptonHeaderGroupRightTop.ValuesPrimary.Heading = channelName
@@ -112,14 +112,14 @@ Partial Friend Class MainForm
                 AppGlobals.Forms.FrmNewWindows.Text = channelName
                 AppGlobals.Forms.FrmNewWindows.SourceMode = StringTable.GetString(17550)
                 AppGlobals.Forms.FrmNewWindows.StreamUrl = channelInfo(1)
-                If IsClosingFromTray = True Then
+                If PlayerWindowShown = True Then
                     AppGlobals.Forms.FrmNewWindows.PlayStream(StringTable.GetString(17550), channelInfo(1), Nothing)
                     AppGlobals.Forms.FrmNewWindows.Focus()
                 Else
                     AppGlobals.Forms.FrmNewWindows.Show()
                     AppGlobals.Forms.FrmNewWindows.Focus()
                 End If
-                IsClosingFromTray = True
+                PlayerWindowShown = True
             Else
                 ApplyViewState(StringTable.GetString(17550), channelInfo(1), Nothing)
                 kryptonHeaderGroupRightTop.ValuesPrimary.Heading = channelName
@@ -133,14 +133,14 @@ Partial Friend Class MainForm
                 AppGlobals.Forms.FrmNewWindows.Text = channelName
                 AppGlobals.Forms.FrmNewWindows.SourceMode = StringTable.GetString(17532)
                 AppGlobals.Forms.FrmNewWindows.StreamUrl = channelInfo(1)
-                If IsClosingFromTray = True Then
+                If PlayerWindowShown = True Then
                     AppGlobals.Forms.FrmNewWindows.PlayStream(StringTable.GetString(17532), channelInfo(1), Nothing)
                     AppGlobals.Forms.FrmNewWindows.Focus()
                 Else
                     AppGlobals.Forms.FrmNewWindows.Show()
                     AppGlobals.Forms.FrmNewWindows.Focus()
                 End If
-                IsClosingFromTray = True
+                PlayerWindowShown = True
             Else
                 ApplyViewState(StringTable.GetString(17532), channelInfo(1), Nothing)
                 kryptonHeaderGroupRightTop.ValuesPrimary.Heading = channelName
@@ -154,14 +154,14 @@ Partial Friend Class MainForm
                 AppGlobals.Forms.FrmNewWindows.Text = channelName
                 AppGlobals.Forms.FrmNewWindows.SourceMode = StringTable.GetString(17532)
                 AppGlobals.Forms.FrmNewWindows.StreamUrl = channelInfo(1)
-                If IsClosingFromTray = True Then
+                If PlayerWindowShown = True Then
                     AppGlobals.Forms.FrmNewWindows.PlayStream(StringTable.GetString(17532), channelInfo(1), channelInfo(3))
                     AppGlobals.Forms.FrmNewWindows.Focus()
                 Else
                     AppGlobals.Forms.FrmNewWindows.Show()
                     AppGlobals.Forms.FrmNewWindows.Focus()
                 End If
-                IsClosingFromTray = True
+                PlayerWindowShown = True
             Else
                 ApplyViewState(StringTable.GetString(17532), channelInfo(1), channelInfo(3))
                 kryptonHeaderGroupRightTop.ValuesPrimary.Heading = channelName
@@ -172,7 +172,7 @@ Partial Friend Class MainForm
             End If
         Else
             ' This must run before the arguments and stream address are built, because both read
-            ' _chatUrl from it.
+            ' _randomSuffix from it.
             GetRandomSuffixNumber()
             ' CreateNoWindow only takes effect when UseShellExecute is False.
             _launcherProcess.StartInfo.UseShellExecute = False
@@ -181,7 +181,7 @@ Partial Friend Class MainForm
             _launcherProcess.StartInfo.FileName = StringTable.GetString(17572)
             ' Double quotes are removed from the address so it cannot close a quoted argument
             ' early and split the command line.
-            _launcherProcess.StartInfo.Arguments = StringTable.GetString(17600) & channelInfo(1).Replace("""", "") & StringTable.GetString(17610) & _chatUrl
+            _launcherProcess.StartInfo.Arguments = StringTable.GetString(17600) & channelInfo(1).Replace("""", "") & StringTable.GetString(17610) & _randomSuffix
             _launcherProcess.Start()
             FrmNewWindows.HelperIds.Add(_launcherProcess.Id)
             If TsPlayerNewWindows.Checked Then
@@ -189,17 +189,17 @@ Partial Friend Class MainForm
                 AppGlobals.Forms.FrmNewWindows.SourceMode = StringTable.GetString(17516)
                 ' This uses the same number that was passed to the helper, so the player and the
                 ' helper refer to one value.
-                AppGlobals.Forms.FrmNewWindows.StreamUrl = StringTable.GetString(17622) & _chatUrl
-                If IsClosingFromTray = True Then
-                    AppGlobals.Forms.FrmNewWindows.PlayStream(StringTable.GetString(17516), StringTable.GetString(17622) & _chatUrl, Nothing)
+                AppGlobals.Forms.FrmNewWindows.StreamUrl = StringTable.GetString(17622) & _randomSuffix
+                If PlayerWindowShown = True Then
+                    AppGlobals.Forms.FrmNewWindows.PlayStream(StringTable.GetString(17516), StringTable.GetString(17622) & _randomSuffix, Nothing)
                     AppGlobals.Forms.FrmNewWindows.Focus()
                 Else
                     AppGlobals.Forms.FrmNewWindows.Show()
                     AppGlobals.Forms.FrmNewWindows.Focus()
                 End If
-                IsClosingFromTray = True
+                PlayerWindowShown = True
             Else
-                ApplyViewState(StringTable.GetString(17516), StringTable.GetString(17622) & _chatUrl, Nothing)
+                ApplyViewState(StringTable.GetString(17516), StringTable.GetString(17622) & _randomSuffix, Nothing)
                 kryptonHeaderGroupRightTop.ValuesPrimary.Heading = channelName
                 kryptonHeaderGroupRightTop.ButtonSpecs(0).Enabled = ButtonEnabled.True
                 kryptonHeaderGroupRightTop.ButtonSpecs(1).Enabled = ButtonEnabled.True
@@ -208,8 +208,8 @@ Partial Friend Class MainForm
             End If
         End If
 
-        ' This runs for every category, so ExcludedNames must be set before the first launch.
-        If ExcludedNames.Contains(channelName) Then
+        ' This runs for every category, so FavoriteNames must be set before the first launch.
+        If FavoriteNames.Contains(channelName) Then
             BtnFavAdd.Checked = ButtonCheckState.Checked
         Else
             BtnFavAdd.Checked = ButtonCheckState.Unchecked
@@ -218,14 +218,15 @@ Partial Friend Class MainForm
 
     ''' <summary>
     ''' Picks a number from 1000 to 1999, since the upper bound is exclusive, and stores it as text
-    ''' in _chatUrl. For example 1534 becomes "1534", and it is converted back to Integer on return.
+    ''' in _randomSuffix. For example 1534 becomes "1534", and it is converted back to Integer on
+    ''' return.
     ''' </summary>
     Public Function GetRandomSuffixNumber() As Integer
         Randomize()
         Dim rnd = New Random()
 
-        _chatUrl = rnd.Next(1000, 2000)
+        _randomSuffix = rnd.Next(1000, 2000)
 
-        Return _chatUrl
+        Return _randomSuffix
     End Function
 End Class

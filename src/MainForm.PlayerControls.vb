@@ -63,13 +63,13 @@ Partial Friend Class MainForm
         Dim myStor, ViewkeySetter As nsAStringBase
         ' Any failure is ignored here, so this page event handler never throws.
         Try
-            If _geckoBrowser2.Url.AbsoluteUri.Contains("anime-plus") Then
+            If _geckoPlayer.Url.AbsoluteUri.Contains("anime-plus") Then
                 ' In VB an empty string equals Nothing, so both an unset and an empty status skip
                 ' the write.
-                If _idleStatus <> Nothing Then
+                If _storageValue <> Nothing Then
                     myStor = New nsAString("WebApp.Toplot")
-                    ViewkeySetter = New nsAString(_idleStatus)
-                    _geckoBrowser2.Window.DomWindow.GetLocalStorageAttribute().SetItem(myStor, ViewkeySetter)
+                    ViewkeySetter = New nsAString(_storageValue)
+                    _geckoPlayer.Window.DomWindow.GetLocalStorageAttribute().SetItem(myStor, ViewkeySetter)
                 End If
             End If
         Catch ex As Exception

@@ -25,9 +25,9 @@ Partial Friend Class MainForm
 
         Try
 
-            Dim LoadChannels As New StreamReader(OpenFileDialog1.FileName, System.Text.Encoding.UTF8)
-            Dim listText As String = LoadChannels.ReadToEnd()
-            LoadChannels.Close()
+            Dim listFile As New StreamReader(OpenFileDialog1.FileName, System.Text.Encoding.UTF8)
+            Dim listText As String = listFile.ReadToEnd()
+            listFile.Close()
 
             Dim CreateXmlStream As String = DecryptText(listText, StringTable.GetString(19154))
 
@@ -42,7 +42,7 @@ Partial Friend Class MainForm
                 AppGlobals.Forms.FrmLstPass.ExpectedPassword = _channelXml.SelectSingleNode("//reference/password/p1").InnerText.Trim
 
 
-                If _selectedChannel <> "en" Then
+                If SelectedLanguage <> "en" Then
 
                     AppGlobals.Forms.FrmLstPass.Label1.RightToLeft = RightToLeft.Yes
 
@@ -61,7 +61,7 @@ Partial Friend Class MainForm
                 AppGlobals.Forms.FrmLstPass.ShowDialog(Me)
 
 
-                If AlwaysOnTop = False Then
+                If PasswordAccepted = False Then
                     Return
                 End If
 
@@ -74,9 +74,9 @@ Partial Friend Class MainForm
             End If
 
             If _channelXml.SelectSingleNode("//reference/ref/r1").InnerText.Trim <> String.Empty And _channelXml.SelectSingleNode("//reference/ref/r1").InnerText.Trim <> "Null" Then
-                PendingChatUrl = _channelXml.SelectSingleNode("//reference/ref/r1").InnerText.Trim
+                _listChatUrl = _channelXml.SelectSingleNode("//reference/ref/r1").InnerText.Trim
 
-                UpdateBrowserTab(PendingChatUrl)
+                UpdateBrowserTab(_listChatUrl)
 
                 If kryptonSplitContainerVertical.FixedPanel = FixedPanel.None Then
                     TabControl1.SelectTab(1)
@@ -86,7 +86,7 @@ Partial Friend Class MainForm
 
                 UpdateBrowserTab(Nothing)
 
-                PendingChatUrl = Nothing
+                _listChatUrl = Nothing
 
             End If
 
@@ -96,7 +96,7 @@ Partial Friend Class MainForm
             LstChannels.Items.Clear()
 
             _channelNames.Clear()
-            LiveChannels.Clear()
+            AllChannelNames.Clear()
 
 
             ComboCategories.Items.Add(StringTable.GetString(17390))
@@ -107,7 +107,7 @@ Partial Friend Class MainForm
 
             For Each itemNode0 In _channelNodes
 
-                LiveChannels.Add(itemNode0("description").InnerText)
+                AllChannelNames.Add(itemNode0("description").InnerText)
 
                 numbCheck0 = 0
                 For countinside0 = 0 To ComboCategories.Items.Count - 1
@@ -127,20 +127,20 @@ Partial Friend Class MainForm
 
 
 
-            If File.Exists(ChannelsUrl) = True Then
+            If File.Exists(FavoritesPath) = True Then
 
-                ChannelsDocument.Load(ChannelsUrl)
+                FavoritesXml.Load(FavoritesPath)
 
-                _categoryNodes2 = ChannelsDocument.GetElementsByTagName("favorite")
+                FavoriteNodes = FavoritesXml.GetElementsByTagName("favorite")
 
-                ExcludedNames.Clear()
+                FavoriteNames.Clear()
 
                 Dim itemNode1 As XmlElement
-                For Each itemNode1 In _categoryNodes2
+                For Each itemNode1 In FavoriteNodes
 
-                    If LiveChannels.Contains(itemNode1("m0").InnerText) Then
+                    If AllChannelNames.Contains(itemNode1("m0").InnerText) Then
 
-                        ExcludedNames.Add(itemNode1("m0").InnerText)
+                        FavoriteNames.Add(itemNode1("m0").InnerText)
 
                     End If
 
@@ -151,7 +151,7 @@ Partial Friend Class MainForm
         Catch exc As Exception
 
 
-            If _selectedChannel <> "en" Then
+            If SelectedLanguage <> "en" Then
 
 
                 MessageBox.Show(CStr(ReadXmlValue(StringTable.GetString(19516))), Application.ProductName.ToString, MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, CType(ReadXmlValue(StringTable.GetString(110)), MessageBoxOptions))
@@ -168,9 +168,9 @@ Partial Friend Class MainForm
 
     Private Sub ShowUrlDialog(sender As Object, e As EventArgs) Handles TsOpenURL.Click
 
-        ChatFilter = Nothing
+        ListUrl = Nothing
 
-        If _selectedChannel <> "en" Then
+        If SelectedLanguage <> "en" Then
 
             AppGlobals.Forms.FrmUrl.Label1.RightToLeft = RightToLeft.Yes
 
@@ -199,8 +199,8 @@ Partial Friend Class MainForm
     Private Sub DownloadPlaylistWork(ByVal sender As System.Object,
         ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BgwList.DoWork
 
-        If ChatFilter <> Nothing Then
-            Dim urlText As String = ChatFilter.Trim
+        If ListUrl <> Nothing Then
+            Dim urlText As String = ListUrl.Trim
             Dim request As System.Net.HttpWebRequest
             request = DirectCast(System.Net.WebRequest.Create(urlText), System.Net.HttpWebRequest)
             Dim listReader = New IO.StreamReader(request.GetResponse().GetResponseStream)
@@ -229,12 +229,12 @@ Partial Friend Class MainForm
         _configDocument.XmlResolver = Nothing
         _configDocument.LoadXml(ChannelString)
 
-        _currentUrl = _configDocument.SelectSingleNode(StringTable.GetString(19746)).InnerText.Trim
+        _defaultPageUrl = _configDocument.SelectSingleNode(StringTable.GetString(19746)).InnerText.Trim
 
         If _configDocument.SelectSingleNode("//statue/s1").InnerText.Trim = "True" Then
-            _isLoading2 = True
+            _liveListEnabled = True
         Else
-            _isLoading2 = False
+            _liveListEnabled = False
         End If
 
         CheckStreamReader.Dispose()
@@ -251,7 +251,7 @@ Partial Friend Class MainForm
                 AppGlobals.Forms.FrmLstPass.ExpectedPassword = _channelXml.SelectSingleNode("//reference/password/p1").InnerText.Trim
 
 
-                If _selectedChannel <> "en" Then
+                If SelectedLanguage <> "en" Then
 
                     AppGlobals.Forms.FrmLstPass.Label1.RightToLeft = RightToLeft.Yes
 
@@ -270,7 +270,7 @@ Partial Friend Class MainForm
                 AppGlobals.Forms.FrmLstPass.ShowDialog(Me)
 
 
-                If AlwaysOnTop = False Then
+                If PasswordAccepted = False Then
                     Return
                 End If
 
@@ -285,9 +285,9 @@ Partial Friend Class MainForm
 
             If _channelXml.SelectSingleNode("//reference/ref/r1").InnerText.Trim <> String.Empty And _channelXml.SelectSingleNode("//reference/ref/r1").InnerText.Trim <> "Null" Then
 
-                PendingChatUrl = _channelXml.SelectSingleNode("//reference/ref/r1").InnerText.Trim
+                _listChatUrl = _channelXml.SelectSingleNode("//reference/ref/r1").InnerText.Trim
 
-                UpdateBrowserTab(PendingChatUrl)
+                UpdateBrowserTab(_listChatUrl)
 
                 If kryptonSplitContainerVertical.FixedPanel = FixedPanel.None Then
                     TabControl1.SelectTab(1)
@@ -296,7 +296,7 @@ Partial Friend Class MainForm
             Else
 
                 UpdateBrowserTab(Nothing)
-                PendingChatUrl = Nothing
+                _listChatUrl = Nothing
 
             End If
 
@@ -308,7 +308,7 @@ Partial Friend Class MainForm
             LstChannels.Items.Clear()
 
             _channelNames.Clear()
-            LiveChannels.Clear()
+            AllChannelNames.Clear()
 
 
             ComboCategories.Items.Add(StringTable.GetString(17390))
@@ -319,7 +319,7 @@ Partial Friend Class MainForm
 
             For Each itemNode0 In _channelNodes
 
-                LiveChannels.Add(itemNode0("description").InnerText)
+                AllChannelNames.Add(itemNode0("description").InnerText)
 
                 numbCheck0 = 0
                 For countinside0 = 0 To ComboCategories.Items.Count - 1
@@ -339,21 +339,21 @@ Partial Friend Class MainForm
 
 
 
-            If File.Exists(ChannelsUrl) = True Then
+            If File.Exists(FavoritesPath) = True Then
 
-                ChannelsDocument.Load(ChannelsUrl)
+                FavoritesXml.Load(FavoritesPath)
 
-                _categoryNodes2 = ChannelsDocument.GetElementsByTagName("favorite")
+                FavoriteNodes = FavoritesXml.GetElementsByTagName("favorite")
 
-                ExcludedNames.Clear()
+                FavoriteNames.Clear()
 
                 Dim itemNode1 As XmlElement
 
-                For Each itemNode1 In _categoryNodes2
+                For Each itemNode1 In FavoriteNodes
 
-                    If LiveChannels.Contains(itemNode1("m0").InnerText) Then
+                    If AllChannelNames.Contains(itemNode1("m0").InnerText) Then
 
-                        ExcludedNames.Add(itemNode1("m0").InnerText)
+                        FavoriteNames.Add(itemNode1("m0").InnerText)
 
                     End If
 
@@ -364,7 +364,7 @@ Partial Friend Class MainForm
         Catch exc As Exception
 
 
-            If _selectedChannel <> "en" Then
+            If SelectedLanguage <> "en" Then
 
 
                 MessageBox.Show(CStr(ReadXmlValue(StringTable.GetString(19516))), Application.ProductName.ToString, MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, CType(ReadXmlValue(StringTable.GetString(110)), MessageBoxOptions))
@@ -411,7 +411,7 @@ Partial Friend Class MainForm
 
         ApplyViewState(Nothing, Nothing, Nothing)
 
-        If _selectedChannel <> "en" Then
+        If SelectedLanguage <> "en" Then
             kryptonHeaderGroupRightTop.ValuesPrimary.Heading = CStr(ReadXmlValue(StringTable.GetString(14876)))
         Else
             kryptonHeaderGroupRightTop.ValuesPrimary.Heading = StringTable.GetString(6662)

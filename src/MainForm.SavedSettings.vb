@@ -36,14 +36,14 @@ Partial Class MainForm
             End While
         End If
 
-        ' _themeName is used as a folder. If the folder is missing it is created and no
+        ' _languageFolder is used as a folder. If the folder is missing it is created and no
         ' language entries are added on this run.
-        If Not Directory.Exists(_themeName) Then
-            Directory.CreateDirectory(_themeName)
+        If Not Directory.Exists(_languageFolder) Then
+            Directory.CreateDirectory(_languageFolder)
         Else
             ' Only the top folder is searched. Each matching file becomes one entry in both
             ' the main and the tray language menu.
-            Dim languageFiles As String() = Directory.GetFiles(_themeName, StringTable.aqd(12912), SearchOption.TopDirectoryOnly)
+            Dim languageFiles As String() = Directory.GetFiles(_languageFolder, StringTable.aqd(12912), SearchOption.TopDirectoryOnly)
             For Each languageFile As String In languageFiles
                 ' The menu text is the file name with its extension text removed, and the Tag
                 ' keeps the full path. The saved selection is compared with this text further
@@ -63,31 +63,31 @@ Partial Class MainForm
 
             ' SelectSingleNode returns Nothing when the node is absent, and reading InnerText
             ' then throws. Every node read from this file must therefore exist.
-            _selectedChannel = settingsDoc.SelectSingleNode(StringTable.aqd(12926)).InnerText.Trim()
+            SelectedLanguage = settingsDoc.SelectSingleNode(StringTable.aqd(12926)).InnerText.Trim()
             ' When the saved value equals StringTable.aqd(0), only the built-in English
             ' entries are checked and no language file is read.
-            If _selectedChannel = StringTable.aqd(0) Then
+            If SelectedLanguage = StringTable.aqd(0) Then
                 EnglishMenuItem.Checked = True
                 SysTryEnglish.Checked = True
             Else
                 SysTryEnglish.Checked = False
                 EnglishMenuItem.Checked = False
-                SettingsUrl = settingsDoc.SelectSingleNode(StringTable.aqd(12978)).InnerText.Trim()
+                SelectedLanguageFile = settingsDoc.SelectSingleNode(StringTable.aqd(12978)).InnerText.Trim()
                 ' If the saved language file is missing, the user is warned and the language
                 ' is reset to the StringTable.aqd(0) value. SaveSettings is then called with
                 ' that reset.
-                If File.Exists(SettingsUrl) Then
+                If File.Exists(SelectedLanguageFile) Then
                     ' Exactly one entry, the one whose text equals the saved value, ends up
                     ' checked. If none matches, all are unchecked.
                     For Each languageItem As ToolStripMenuItem In TsLanguage.DropDownItems
-                        If languageItem.Text = _selectedChannel Then
+                        If languageItem.Text = SelectedLanguage Then
                             languageItem.Checked = True
                         Else
                             languageItem.Checked = False
                         End If
                     Next
                     For Each trayLanguageItem As ToolStripMenuItem In SysTryLanguage.DropDownItems
-                        If trayLanguageItem.Text = _selectedChannel Then
+                        If trayLanguageItem.Text = SelectedLanguage Then
                             trayLanguageItem.Checked = True
                         Else
                             trayLanguageItem.Checked = False
@@ -178,8 +178,8 @@ Partial Class MainForm
                     TsCreateList.Text = CStr(ReadXmlValue(StringTable.aqd(15244)))
                 Else
                     MessageBox.Show(StringTable.aqd(13040), StringTable.aqd(13096), MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
-                    SettingsUrl = String.Empty
-                    _selectedChannel = StringTable.aqd(0)
+                    SelectedLanguageFile = String.Empty
+                    SelectedLanguage = StringTable.aqd(0)
                     EnglishMenuItem.Checked = True
                     SysTryEnglish.Checked = True
                     SaveSettings()
@@ -406,9 +406,9 @@ Partial Class MainForm
 
             ' CBool accepts "True", "False" or numeric text. Any other text throws
             ' InvalidCastException.
-            ChatOnline = CBool(settingsDoc.SelectSingleNode(StringTable.aqd(15336)).InnerText.Trim())
+            LoadChannels = CBool(settingsDoc.SelectSingleNode(StringTable.aqd(15336)).InnerText.Trim())
             LoadChat = CBool(settingsDoc.SelectSingleNode(StringTable.aqd(15404)).InnerText.Trim())
-            CheckUpdates = CBool(settingsDoc.SelectSingleNode(StringTable.aqd(15464)).InnerText.Trim())
+            CloseToTray = CBool(settingsDoc.SelectSingleNode(StringTable.aqd(15464)).InnerText.Trim())
 
             ' Offline, everything that plays or adds favourites is disabled. Both side panels
             ' are collapsed to their header strips.
@@ -469,7 +469,7 @@ Partial Class MainForm
                 ' With the StringTable.aqd(0) language, no language file was read, so fixed
                 ' strings are shown. Otherwise the text and options come from the language
                 ' file.
-                If _selectedChannel = StringTable.aqd(0) Then
+                If SelectedLanguage = StringTable.aqd(0) Then
                     MessageBox.Show(StringTable.aqd(168), StringTable.aqd(230), MessageBoxButtons.OK, MessageBoxIcon.Hand, MessageBoxDefaultButton.Button1)
                 Else
                     MessageBox.Show(CStr(ReadXmlValue(StringTable.aqd(18))), CStr(ReadXmlValue(StringTable.aqd(64))), MessageBoxButtons.OK, MessageBoxIcon.Hand, MessageBoxDefaultButton.Button1, CType(ReadXmlValue(StringTable.aqd(110)), MessageBoxOptions))
@@ -488,7 +488,7 @@ Partial Class MainForm
             ' This repeats the left-panel collapse of the offline branch. It runs only when
             ' online, so the two never both apply. `And` evaluates both sides, and the network
             ' is checked again at this point.
-            If Not ChatOnline And My.Computer.Network.IsAvailable Then
+            If Not LoadChannels And My.Computer.Network.IsAvailable Then
                 TsLoadChannelsTrue.Checked = False
                 TsLoadChannelsFalse.Checked = True
                 SysTryLoadChannelsTrue.Checked = False
@@ -519,9 +519,9 @@ Partial Class MainForm
             SaveSettings()
         End If
 
-        ' CheckUpdates is read from the settings file only when that file exists. Otherwise
+        ' CloseToTray is read from the settings file only when that file exists. Otherwise
         ' its current value decides these menu checks.
-        If Not CheckUpdates Then
+        If Not CloseToTray Then
             TsTry.Checked = False
             TsClose.Checked = True
             SysTryToTry.Checked = False

@@ -31,25 +31,25 @@ Partial Class MainForm
             ' Val reads only the leading number and returns 0 for empty or non-numeric text, so
             ' "3abc" gives 3. A zero makes the check on the next line compare against hourValue
             ' alone.
-            _idleSeconds = CInt(Val(configText))
+            _adHourOffset = CInt(Val(configText))
             ' The value parsed from the config is added to hourValue and compared with
             ' LastChecked.Hour. For example, hourValue 8 plus 3 keeps chat off and skips the ad
             ' reload while the hour is below 11.
-            If LastChecked.Hour < hourValue + _idleSeconds Then
-                ChatEnabled = False
+            If LastChecked.Hour < hourValue + _adHourOffset Then
+                AdsEnabled = False
             Else
                 LoadAdConfiguration()
-                ChatEnabled = True
+                AdsEnabled = True
             End If
         Else
-            ' On a day other than the stored one, the ad configuration is reloaded but ChatEnabled
+            ' On a day other than the stored one, the ad configuration is reloaded but AdsEnabled
             ' keeps whatever value it already had.
             LoadAdConfiguration()
         End If
 
         ProgLoad.Visible = False
 
-        If ChatOnline And AppGlobals.Computer.Network.IsAvailable Then
+        If LoadChannels And AppGlobals.Computer.Network.IsAvailable Then
             ProgLoad.Visible = True
             ' RunWorkerAsync throws InvalidOperationException while the worker is still running,
             ' so it is started only when idle.
@@ -57,7 +57,7 @@ Partial Class MainForm
                 BgwXml.RunWorkerAsync()
             End If
 
-            If _isLoading2 Then
+            If _liveListEnabled Then
                 KryptonHeaderGroup1.ValuesPrimary.Image = ImageList1.Images(1)
                 ' Repaints now, because this method runs on the UI thread before the worker
                 ' starts.

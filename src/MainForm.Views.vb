@@ -35,7 +35,7 @@ Partial Friend Class MainForm
             CallByName(_activeBrowser, StringTable.GetString(17660), CallType.Set, False)
         End If
         _ieBrowser.Dispose()
-        _geckoBrowser2.Dispose()
+        _geckoPlayer.Dispose()
         _videoPanel.Dispose()
         _overlayPanel.Dispose()
         _hideTimer.Dispose()
@@ -97,21 +97,21 @@ Partial Friend Class MainForm
                 kryptonHeaderGroupRightTop.Panel.Refresh()
                 _ieBrowser.Refresh()
             Case StringTable.GetString(17532)
-                _geckoBrowser2 = New GeckoWebBrowser
-                kryptonHeaderGroupRightTop.Panel.Controls.Add(_geckoBrowser2)
-                AddHandler _geckoBrowser2.DOMContentLoaded, AddressOf SaveStorageOnPageEvent
-                _geckoBrowser2.Dock = DockStyle.Fill
-                _geckoBrowser2.AllowDrop = False
-                _geckoBrowser2.Visible = True
+                _geckoPlayer = New GeckoWebBrowser
+                kryptonHeaderGroupRightTop.Panel.Controls.Add(_geckoPlayer)
+                AddHandler _geckoPlayer.DOMContentLoaded, AddressOf SaveStorageOnPageEvent
+                _geckoPlayer.Dock = DockStyle.Fill
+                _geckoPlayer.AllowDrop = False
+                _geckoPlayer.Visible = True
                 'Enlever Menu contextuel
-                _geckoBrowser2.NoDefaultContextMenu = True
-                _geckoBrowser2.Navigate(iframee)
+                _geckoPlayer.NoDefaultContextMenu = True
+                _geckoPlayer.Navigate(iframee)
                 ' Only this branch stores the extra argument. The other branches leave the earlier
                 ' value in place.
-                _idleStatus = ferme
-                _geckoBrowser2.BringToFront()
+                _storageValue = ferme
+                _geckoPlayer.BringToFront()
                 kryptonHeaderGroupRightTop.Panel.Refresh()
-                _geckoBrowser2.Refresh()
+                _geckoPlayer.Refresh()
             ' Matches an empty string as well as Nothing, because VB compares a Nothing string as
             ' equal to "". This branch restores the default page view.
             Case Nothing
@@ -131,7 +131,7 @@ Partial Friend Class MainForm
                         CallByName(_activeBrowser, StringTable.GetString(17660), CallType.Set, True)
                         CallByName(_activeBrowser, StringTable.GetString(17796), CallType.Set, True)
                         CallByName(_activeBrowser, StringTable.GetString(17844), CallType.Set, False)
-                        CallByName(_activeBrowser, StringTable.GetString(17908), CallType.Method, _currentUrl)
+                        CallByName(_activeBrowser, StringTable.GetString(17908), CallType.Method, _defaultPageUrl)
                         CallByName(_activeBrowser, StringTable.GetString(17928), CallType.Method)
                         kryptonHeaderGroupRightTop.Panel.Refresh()
                         CallByName(_activeBrowser, StringTable.GetString(17956), CallType.Method)
@@ -142,7 +142,7 @@ Partial Friend Class MainForm
                         CallByName(_activeBrowser, StringTable.GetString(17974), CallType.Set, False)
                         CallByName(_activeBrowser, StringTable.GetString(17660), CallType.Set, True)
                         CallByName(_activeBrowser, StringTable.GetString(17996), CallType.Set, True)
-                        CallByName(_activeBrowser, StringTable.GetString(17908), CallType.Method, _currentUrl)
+                        CallByName(_activeBrowser, StringTable.GetString(17908), CallType.Method, _defaultPageUrl)
                         CallByName(_activeBrowser, StringTable.GetString(17928), CallType.Method)
                         kryptonHeaderGroupRightTop.Panel.Refresh()
                         CallByName(_activeBrowser, StringTable.GetString(17956), CallType.Method)
@@ -162,23 +162,23 @@ Partial Friend Class MainForm
     ''' <param name="e">Adresse à convoquer</param>
     Friend Sub SetupChatBrowser(Optional e As String = Nothing)
 
-        _geckoBrowser.Dispose()
+        _chatBrowser.Dispose()
         TabGlobalChat.Controls.Clear()
         ' Also true for an empty string. The old browser is already disposed and the tab cleared,
         ' so an empty address leaves the tab blank.
         If e = Nothing Then
             Return
         End If
-        _geckoBrowser = New GeckoWebBrowser
-        TabGlobalChat.Controls.Add(_geckoBrowser)
-        _geckoBrowser.Dock = DockStyle.Fill
-        _geckoBrowser.Visible = True
-        _geckoBrowser.AllowDrop = False
-        _geckoBrowser.NoDefaultContextMenu = True
-        _geckoBrowser.Navigate(e)
+        _chatBrowser = New GeckoWebBrowser
+        TabGlobalChat.Controls.Add(_chatBrowser)
+        _chatBrowser.Dock = DockStyle.Fill
+        _chatBrowser.Visible = True
+        _chatBrowser.AllowDrop = False
+        _chatBrowser.NoDefaultContextMenu = True
+        _chatBrowser.Navigate(e)
         kryptonHeaderGroupRightBottom.Panel.Refresh()
         TabGlobalChat.Refresh()
-        _geckoBrowser.Refresh()
+        _chatBrowser.Refresh()
 
     End Sub
 
@@ -198,7 +198,7 @@ Partial Friend Class MainForm
         If TabControl1.TabPages.Count > 1 Then
             TabControl1.TabPages.RemoveAt(1)
         End If
-        _geckoChatBrowser.Dispose()
+        _listChatBrowser.Dispose()
         ' Also true for an empty string. The private tab and its browser are already gone, so an
         ' empty address just closes the private chat.
         If e = Nothing Then
@@ -206,17 +206,17 @@ Partial Friend Class MainForm
         End If
         Tpg = New TabPage
         Tpg.Text = _playlistName & StringTable.GetString(18040)
-        _geckoChatBrowser = New GeckoWebBrowser
-        Tpg.Controls.Add(_geckoChatBrowser)
-        _geckoChatBrowser.Dock = DockStyle.Fill
-        _geckoChatBrowser.AllowDrop = False
-        _geckoChatBrowser.Visible = True
-        _geckoChatBrowser.NoDefaultContextMenu = True
-        _geckoChatBrowser.Navigate(e)
+        _listChatBrowser = New GeckoWebBrowser
+        Tpg.Controls.Add(_listChatBrowser)
+        _listChatBrowser.Dock = DockStyle.Fill
+        _listChatBrowser.AllowDrop = False
+        _listChatBrowser.Visible = True
+        _listChatBrowser.NoDefaultContextMenu = True
+        _listChatBrowser.Navigate(e)
         TabControl1.TabPages.Add(Tpg)
         kryptonHeaderGroupRightBottom.Panel.Refresh()
         Tpg.Refresh()
-        _geckoChatBrowser.Refresh()
+        _listChatBrowser.Refresh()
 
     End Sub
 
@@ -227,7 +227,7 @@ Partial Friend Class MainForm
     Private Sub UpdateProcessState(sender As Object, e As EventArgs) Handles BtnClose.Click
         ' An empty view brings back the default browser page in place of the player.
         ApplyViewState(Nothing, Nothing, Nothing)
-        If _selectedChannel = StringTable.GetString(0) Then
+        If SelectedLanguage = StringTable.GetString(0) Then
             kryptonHeaderGroupRightTop.ValuesPrimary.Heading = StringTable.GetString(6662)
         Else
             kryptonHeaderGroupRightTop.ValuesPrimary.Heading = CStr(ReadXmlValue(StringTable.GetString(14876)))

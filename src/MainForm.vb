@@ -28,28 +28,28 @@ Partial Friend Class MainForm
     ''' </summary>
     Public Sub New()
         InitializeComponent()
-        _geckoBrowser = New Gecko.GeckoWebBrowser
-        _geckoChatBrowser = New Gecko.GeckoWebBrowser
-        _geckoBrowser2 = New Gecko.GeckoWebBrowser
+        _chatBrowser = New Gecko.GeckoWebBrowser
+        _listChatBrowser = New Gecko.GeckoWebBrowser
+        _geckoPlayer = New Gecko.GeckoWebBrowser
         _ieBrowser = New System.Windows.Forms.WebBrowser
         _videoPanel = New System.Windows.Forms.Panel
         _overlayPanel = New System.Windows.Forms.Panel
         _hideTimer = New System.Windows.Forms.Timer
         _channelXml = New System.Xml.XmlDocument
         _configDocument = New System.Xml.XmlDocument
-        ChannelsDocument = New System.Xml.XmlDocument
+        FavoritesXml = New System.Xml.XmlDocument
         _channelNames = New List(Of String)
-        LiveChannels = New List(Of String)
-        ExcludedNames = New List(Of String)
+        AllChannelNames = New List(Of String)
+        FavoriteNames = New List(Of String)
         _launcherProcess = New System.Diagnostics.Process
         _settingsFilePath = System.IO.Path.Combine(Application.StartupPath, "settings.xml")
-        ChannelsUrl = System.IO.Path.Combine(Application.StartupPath, "favorites.xml")
-        _themeName = System.IO.Path.Combine(Application.StartupPath, "lang")
-        _selectedChannel = StringTable.aqd(0)
+        FavoritesPath = System.IO.Path.Combine(Application.StartupPath, "favorites.xml")
+        _languageFolder = System.IO.Path.Combine(Application.StartupPath, "lang")
+        SelectedLanguage = StringTable.aqd(0)
         ArgbText = StringTable.aqd(9834)
-        ChatOnline = True
+        LoadChannels = True
         LoadChat = True
-        CheckUpdates = True
+        CloseToTray = True
     End Sub
 
     'Requerido por el Diseñador de Windows Forms
@@ -122,10 +122,10 @@ Partial Friend Class MainForm
     ''' This browser is not declared WithEvents, so no Handles clause can refer to it. Its events
     ''' must be attached with AddHandler and detached with RemoveHandler.
     ''' </summary>
-    Private _geckoBrowser As Gecko.GeckoWebBrowser
-    Private _currentUrl As String
+    Private _chatBrowser As Gecko.GeckoWebBrowser
+    Private _defaultPageUrl As String
     Private _activeBrowser As Object
-    Private _geckoChatBrowser As Gecko.GeckoWebBrowser
+    Private _listChatBrowser As Gecko.GeckoWebBrowser
     ''' <summary>
     ''' The player is also not declared WithEvents, so its events are attached with AddHandler
     ''' rather than Handles clauses.
@@ -134,22 +134,22 @@ Partial Friend Class MainForm
     Private _videoPanel As System.Windows.Forms.Panel
     Private _overlayPanel As System.Windows.Forms.Panel
     Private _isFullScreen As Boolean
-    Private _isMuted As Boolean
+    Private _isDetached As Boolean
     ''' <summary>
     ''' A Forms timer raises Tick on the UI thread through the message loop, so its handler may
     ''' change controls directly. It never fires while that thread is blocked.
     ''' </summary>
     Private _hideTimer As System.Windows.Forms.Timer
     Private _isCursorHidden As Boolean
-    Private _isLoading As Boolean
+    Private _isPointerOverVideo As Boolean
     Private _ieBrowser As System.Windows.Forms.WebBrowser
-    Private _geckoBrowser2 As Gecko.GeckoWebBrowser
-    Friend IsClosingFromTray As Boolean
-    Private _channelFilter As String
+    Private _geckoPlayer As Gecko.GeckoWebBrowser
+    Friend PlayerWindowShown As Boolean
+    Private _releaseVersion As String
     Private _betaVersion As String
     Private _channelXmlText As String
     Private _launcherProcess As System.Diagnostics.Process
-    Private _chatUrl As String
+    Private _randomSuffix As String
     Private _channelXml As System.Xml.XmlDocument
     Private _channelNodes As System.Xml.XmlNodeList
     Private _categoryNodes As System.Xml.XmlNodeList
@@ -160,32 +160,32 @@ Partial Friend Class MainForm
     Private _headerHeight As Integer
     Private _leftHeaderWidth As Integer
     Private _settingsFilePath As String
-    Friend ChannelsUrl As String
-    Friend ChannelsDocument As System.Xml.XmlDocument
-    Friend _categoryNodes2 As System.Xml.XmlNodeList
+    Friend FavoritesPath As String
+    Friend FavoritesXml As System.Xml.XmlDocument
+    Friend FavoriteNodes As System.Xml.XmlNodeList
     ''' <summary>
-    ''' LiveChannels and ExcludedNames are Friend, so other types may read or replace them. Both are
-    ''' made with the form.
+    ''' AllChannelNames and FavoriteNames are Friend, so other types may read or replace them. Both
+    ''' are made with the form.
     ''' </summary>
-    Friend LiveChannels As List(Of String)
-    Friend ExcludedNames As List(Of String)
-    Public _selectedChannel As String
-    Friend SettingsUrl As String
+    Friend AllChannelNames As List(Of String)
+    Friend FavoriteNames As List(Of String)
+    Public SelectedLanguage As String
+    Friend SelectedLanguageFile As String
     Friend ArgbText As String
-    Friend ChatOnline As Boolean
+    Friend LoadChannels As Boolean
     Friend LoadChat As Boolean
-    Friend CheckUpdates As Boolean
-    Private _themeName As String
-    Private _backgroundWorkPending As Boolean
-    Friend ChatFilter As String
-    Private PendingChatUrl As String
-    Friend AlwaysOnTop As Boolean
+    Friend CloseToTray As Boolean
+    Private _languageFolder As String
+    Private _updateCheckRequested As Boolean
+    Friend ListUrl As String
+    Private _listChatUrl As String
+    Friend PasswordAccepted As Boolean
     Private _favoritesFile As String
     Private _playlistName As String
     Friend _configDocument As System.Xml.XmlDocument
-    Private _currentChannelUrl As String
-    Private _currentChatUrl As String
-    Private _isLoading2 As Boolean
+    Private _adsBaseUrl As String
+    Private _adPageUrl As String
+    Private _liveListEnabled As Boolean
     ''' <summary>
     ''' An unset value is DateTime.MinValue, so any comparison against the current time treats it as
     ''' the oldest possible check.
@@ -194,10 +194,10 @@ Partial Friend Class MainForm
     ''' <summary>
     ''' This starts at zero, and the idle flag starts False.
     ''' </summary>
-    Private _idleSeconds As Integer
-    Friend ChatEnabled As Boolean
-    Private _isIdle As Boolean
-    Private _idleStatus As String
+    Private _adHourOffset As Integer
+    Friend AdsEnabled As Boolean
+    Private _adsPageLoaded As Boolean
+    Private _storageValue As String
 
     ''' <summary>
     ''' This asks User32 for the tick count of the last keyboard or mouse input in the session. The

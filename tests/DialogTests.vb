@@ -4,7 +4,7 @@ Public Class DialogTests
     <Fact>
     Public Sub PasswordDialogRefusesEmptyAndWrongAndClosesOnTheRightPassword()
         Dim main = StartMainForm()
-        main.AlwaysOnTop = False
+        main.PasswordAccepted = False
         Dim pass = App.AppGlobals.Forms.FrmLstPass
         pass.ExpectedPassword = "secret"
         pass.Show()
@@ -16,22 +16,22 @@ Public Class DialogTests
         Assert.Equal({Application.ProductName, App.StringTable.aqd(5526)}, Captions())
         Assert.Equal("", pass.TxtPassword.Text)
         Assert.True(pass.Visible)
-        Assert.False(main.AlwaysOnTop)
+        Assert.False(main.PasswordAccepted)
         pass.TxtPassword.Text = " secret "
         pass.BtnOK.PerformClick()
-        Assert.True(main.AlwaysOnTop)
+        Assert.True(main.PasswordAccepted)
         Assert.False(pass.Visible)
     End Sub
 
     <Fact>
     Public Sub PasswordDialogCancelLeavesTheListLocked()
         Dim main = StartMainForm()
-        main.AlwaysOnTop = False
+        main.PasswordAccepted = False
         Dim pass = App.AppGlobals.Forms.FrmLstPass
         pass.Show()
         pass.BtnCancel.PerformClick()
         Assert.False(pass.Visible)
-        Assert.False(main.AlwaysOnTop)
+        Assert.False(main.PasswordAccepted)
     End Sub
 
     <Fact>
@@ -45,7 +45,7 @@ Public Class DialogTests
         Pump()
         Assert.Equal({Application.ProductName}, Captions())
         Assert.True(url.Visible)
-        Assert.Null(main.ChatFilter)
+        Assert.Null(main.ListUrl)
         url.BtnCancel.PerformClick()
         Assert.Equal(DialogResult.Cancel, url.DialogResult)
         Assert.False(url.Visible)
@@ -54,10 +54,10 @@ Public Class DialogTests
     <Fact>
     Public Sub AListThatCannotBeFetchedIsReportedAndThePreviousOneIsNotShownAgain()
         Dim main = StartMainForm()
-        main._selectedChannel = "en"
+        main.SelectedLanguage = "en"
         CType(GetField(main, "_channelXml"), XmlDocument).LoadXml("<list><reference><password><p1>Null</p1></password><ref><r1>Null</r1></ref></reference>" &
             "<type><p2>Old</p2></type><channel><description>Nine</description><name>News</name></channel></list>")
-        main.ChatFilter = "http://127.0.0.1:1/list"
+        main.ListUrl = "http://127.0.0.1:1/list"
         Answer(DialogResult.OK)
         main.ProgLoad.Visible = True
         main.BgwList.RunWorkerAsync()

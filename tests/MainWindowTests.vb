@@ -151,8 +151,8 @@ Public Class MainWindowTests
         Assert.Empty(Dialogs)
         ' A newer release and beta, by version and not by text: both are offered, and declining
         ' both leaves the program running.
-        main._selectedChannel = App.StringTable.aqd(0)
-        SetField(main, "_channelFilter", "10.0.0.0")
+        main.SelectedLanguage = App.StringTable.aqd(0)
+        SetField(main, "_releaseVersion", "10.0.0.0")
         SetField(main, "_betaVersion", "10.0.0.0")
         Answer(DialogResult.Cancel)
         main.SysTryCheckUpdate.PerformClick()
@@ -176,11 +176,11 @@ Public Class MainWindowTests
     Public Sub FavouriteIsAddedFromTheListOnceAndShownInItsCategory()
         Dim main = WithChannels(StartMainForm(), "News")
         main.TsmFav.PerformClick()
-        Assert.Equal({"Nine"}, main.ExcludedNames)
+        Assert.Equal({"Nine"}, main.FavoriteNames)
         Assert.Contains("Nine", File.ReadAllText(FavoritesFile))
         Answer(DialogResult.OK)
         main.TsFav.PerformClick()
-        Assert.Equal({"Nine"}, main.ExcludedNames)
+        Assert.Equal({"Nine"}, main.FavoriteNames)
         Assert.Single(Dialogs.Where(Function(d) d.Contains("Nine" & App.StringTable.aqd(18704))))
         main.ComboCategories.SelectedItem = App.StringTable.aqd(10358)
         Assert.Equal({"Nine"}, main.LstChannels.Items.Cast(Of String))
@@ -193,17 +193,17 @@ Public Class MainWindowTests
         heading.ValuesPrimary.Heading = "Arte"
         main.BtnFavAdd.Checked = ButtonCheckState.Checked
         main.BtnFavAdd.PerformClick()
-        Assert.Equal({"Arte"}, main.ExcludedNames)
+        Assert.Equal({"Arte"}, main.FavoriteNames)
         Assert.True(File.Exists(FavoritesFile))
         main.BtnFavAdd.Checked = ButtonCheckState.Unchecked
         main.BtnFavAdd.PerformClick()
-        Assert.Empty(main.ExcludedNames)
+        Assert.Empty(main.FavoriteNames)
     End Sub
 
     <Fact>
     Public Sub EditingFavouritesDeletesTheChosenOne()
         Dim main = StartMainForm()
-        main.ExcludedNames.AddRange({"Nine", "Arte"})
+        main.FavoriteNames.AddRange({"Nine", "Arte"})
         File.WriteAllText(FavoritesFile, "<favorites />")
         Dim editor = App.AppGlobals.Forms.FrmEditFav
         Dim act As New Timer With {.Interval = 100}
@@ -216,7 +216,7 @@ Public Class MainWindowTests
                              End Sub
         act.Start()
         main.TsEditFavorites.PerformClick()
-        Assert.Equal({"Arte"}, main.ExcludedNames)
+        Assert.Equal({"Arte"}, main.FavoriteNames)
         Assert.Equal({"Arte"}, editor.LstChannels.Items.Cast(Of String))
     End Sub
 

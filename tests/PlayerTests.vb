@@ -29,9 +29,9 @@ Public Class PlayerTests
         Assert.False(main.PanelControls.Visible)
         Assert.Contains(GetField(main, "_ieBrowser"), panel.Panel.Controls.Cast(Of Object))
         main.ApplyViewState(App.StringTable.GetString(17532), "http://127.0.0.1/euro", "extra")
-        Dim gecko As Gecko.GeckoWebBrowser = GetField(main, "_geckoBrowser2")
+        Dim gecko As Gecko.GeckoWebBrowser = GetField(main, "_geckoPlayer")
         Assert.Equal("http://127.0.0.1/euro", gecko.Url.OriginalString)
-        Assert.Equal("extra", GetField(main, "_idleStatus"))
+        Assert.Equal("extra", GetField(main, "_storageValue"))
         Assert.True(CType(GetField(main, "_ieBrowser"), Control).IsDisposed)
     End Sub
 
@@ -85,14 +85,14 @@ Public Class PlayerTests
         For i = 1 To 50
             Dim port = main.GetRandomSuffixNumber()
             Assert.InRange(port, 1000, 1999)
-            Assert.Equal(CStr(port), GetField(main, "_chatUrl"))
+            Assert.Equal(CStr(port), GetField(main, "_randomSuffix"))
         Next
     End Sub
 
     <Fact>
     Public Sub PlayerWindowPlaysItsStartSourceAndItsControlsWork()
         Dim main = StartMainForm()
-        main.IsClosingFromTray = True
+        main.PlayerWindowShown = True
         Dim window = App.AppGlobals.Forms.FrmNewWindows
         window.SourceMode = "VLC"
         window.StreamUrl = "http://127.0.0.1/nine"
@@ -116,7 +116,7 @@ Public Class PlayerTests
         Dim movie As Panel = GetField(window, "SplitPrincipal")
         window.Close()
         Assert.True(movie.IsDisposed)
-        Assert.False(main.IsClosingFromTray)
+        Assert.False(main.PlayerWindowShown)
     End Sub
 
     <Fact>
@@ -138,7 +138,7 @@ Public Class PlayerTests
     <Fact>
     Public Sub LiveListPlayShowsTheAdWindowWhenAdsAreOnAndItClosesItself()
         Dim main = StartMainForm()
-        main.ChatEnabled = True
+        main.AdsEnabled = True
         Dim ads = App.AppGlobals.Forms.FrmAds
         ads.AdLength = 1
         ads.AdPosition = "10, 20"
