@@ -8,7 +8,7 @@ Partial Class MainForm
     ''' overrides. Then it ticks only the black menu entry, records the theme and saves. Each
     ''' AppGlobals.Forms entry used below is made on its first access if it does not exist yet.
     ''' </summary>
-    Private Sub ApplyPaletteColors2(e As Object, o As EventArgs) Handles TsThemeBlack.Click
+    Private Sub ApplyBlackTheme(sender As Object, e As EventArgs) Handles TsThemeBlack.Click
         ' Nothing for a Color structure is Color.Empty. Krypton treats an empty colour as unset,
         ' so each assignment below removes a custom override and lets the palette's own colour
         ' show. Any other value here would paint over the black palette.

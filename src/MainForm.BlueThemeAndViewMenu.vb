@@ -7,7 +7,7 @@ Partial Class MainForm
     ''' This switches the main form and its dialogs to the Office2010Blue palette. It then sets the
     ''' color overrides to Color.Empty so the palette's own colors apply again.
     ''' </summary>
-    Private Sub ApplyThemeColors(ByVal sender As Object, ByVal e As EventArgs) Handles TsThemeBlue.Click
+    Private Sub ApplyBlueTheme(ByVal sender As Object, ByVal e As EventArgs) Handles TsThemeBlue.Click
         Me.PaletteMode = ComponentFactory.Krypton.Toolkit.PaletteMode.Office2010Blue
         AppGlobals.Forms.FrmNewWindows.PaletteMode = ComponentFactory.Krypton.Toolkit.PaletteMode.Office2010Blue
         AppGlobals.Forms.FrmChat.PaletteMode = ComponentFactory.Krypton.Toolkit.PaletteMode.Office2010Blue
@@ -164,7 +164,7 @@ Partial Class MainForm
     ''' Nothing plays unless a channel is selected. The ads dialog below is still shown when
     ''' AdsEnabled is set, even with no selection.
     ''' </summary>
-    Private Sub RefreshSelectedChannel(ByVal sender As Object, ByVal e As EventArgs) Handles TsmPlay.Click, TsPlay.Click
+    Private Sub PlaySelectedChannel(ByVal sender As Object, ByVal e As EventArgs) Handles TsmPlay.Click, TsPlay.Click
         If Not LstChannels.SelectedItem = Nothing Then
             ' The header description is cleared before the channel window opens.
             kryptonHeaderGroupRightTop.ValuesPrimary.Description = Nothing
@@ -232,7 +232,7 @@ Partial Class MainForm
     ''' The first run, while FixedPanel is None, pins Panel2 and fixes the splitter. Later runs only
     ''' uncheck TsHChat, but still renavigate and show the chat form.
     ''' </summary>
-    Private Sub UpdateChatPanelLayout(ByVal sender As Object, ByVal e As EventArgs) Handles TsChatNewWindows.Click
+    Private Sub OpenChatWindow(ByVal sender As Object, ByVal e As EventArgs) Handles TsChatNewWindows.Click
 
         ' Layout is suspended so the panel, size and splitter changes apply as one update.
         kryptonSplitContainerVertical.SuspendLayout()

@@ -67,7 +67,7 @@ Partial Friend Class MainForm
         End If
     End Sub
 
-    Private Sub OnRightHeaderClicked(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnChannelDoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
         kryptonHeaderGroupRightTop.ValuesPrimary.Description = Nothing
 
         LaunchWindow(LstChannels.SelectedItem.ToString, False)

@@ -9,7 +9,7 @@ Partial Friend Class MainForm
     ''' borders and headers of this window, the other windows and the list highlights. It then picks
     ''' black or white text by brightness, marks the menu entry and saves the choice.
     ''' </summary>
-    Private Sub ApplyThemeColors2(ByVal sender As Object, ByVal e As EventArgs) Handles TsThemeCustom.Click
+    Private Sub ApplyCustomTheme(ByVal sender As Object, ByVal e As EventArgs) Handles TsThemeCustom.Click
         ' Reset clears the color left from the previous pick, so the dialog does not start from
         ' the last custom color.
         ColorDialog1.Reset()

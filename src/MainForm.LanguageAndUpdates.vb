@@ -127,13 +127,13 @@ Partial Friend Class MainForm
     Friend Sub FullTheme()
         SaveSettings()
         If ArgbText = StringTable.aqd(9966) Then
-            ApplyThemeColors(Nothing, Nothing)
+            ApplyBlueTheme(Nothing, Nothing)
         ElseIf ArgbText = StringTable.aqd(9924) Then
-            ApplyPaletteColors(Nothing, Nothing)
+            ApplySilverTheme(Nothing, Nothing)
         ElseIf ArgbText = StringTable.aqd(9880) Then
-            ApplyPaletteColors2(Nothing, Nothing)
+            ApplyBlackTheme(Nothing, Nothing)
         ElseIf ArgbText = StringTable.aqd(9834) Then
-            ApplyThemeColor(Nothing, Nothing)
+            ApplyDefaultTheme(Nothing, Nothing)
         End If
     End Sub
 

@@ -25,7 +25,7 @@ Partial Friend Class MainForm
 
 #Region "ToolStrip Results Option"
 
-    Private Sub AdjustSplitter(sender As Object, e As EventArgs) Handles ButtonSpecHeaderGroup3.Click
+    Private Sub ToggleLivePanel(sender As Object, e As EventArgs) Handles ButtonSpecHeaderGroup3.Click
         Dim tmpSize As Size
         Dim tmpMinSize As Integer
 
@@ -276,7 +276,7 @@ Partial Friend Class MainForm
 
 #Region "Video Layout"
 
-    Private Sub ApplyFullScreenLayout(sender As Object, e As EventArgs) Handles PicFullScreen.Click
+    Private Sub ToggleFullScreen(sender As Object, e As EventArgs) Handles PicFullScreen.Click
         ' Does nothing until a media player exists.
         If Not _mediaPlayer Is Nothing Then
             If _isFullScreen Then
@@ -309,7 +309,7 @@ Partial Friend Class MainForm
         End If
     End Sub
 
-    Private Sub ApplyDockedLayout(sender As Object, e As EventArgs)
+    Private Sub ToggleDetachedView(sender As Object, e As EventArgs)
         If Not _mediaPlayer Is Nothing Then
             ' Only applies outside full screen. _isDetached tracks whether the video is detached
             ' onto the form.
@@ -344,12 +344,12 @@ Partial Friend Class MainForm
         Dim info As LastInputInfo
 
         info = New LastInputInfo
-        ' The structure size goes in Horizontal before the call, which GetLastInputInfo requires.
-        info.Horizontal = Marshal.SizeOf(info)
+        ' The structure size goes in CbSize before the call, which GetLastInputInfo requires.
+        info.CbSize = Marshal.SizeOf(info)
         If GetLastInputInfo(info) Then
             ' Ticks are in milliseconds, so 3500 ms of idle gives 3.5 and meets the 3 second
             ' threshold.
-            If (Environment.TickCount - info.Vertical) / 1000 >= 3 Then
+            If (Environment.TickCount - info.DwTime) / 1000 >= 3 Then
                 ' Hides only while the pointer is over the play button, a state set by hover and
                 ' cleared on leave.
                 If _isPointerOverVideo Then

@@ -6,19 +6,19 @@ Partial Friend Class MainForm
     Inherits KryptonForm
 
     ''' <summary>
-    ''' This sets a hover hint; ClearLabelMessage clears it when the mouse leaves the label.
+    ''' This sets a hover hint; HideYouTubeLabel clears it when the mouse leaves the label.
     ''' </summary>
-    Private Sub ShowLabelMessage(e As Object, o As EventArgs) Handles YouTubeLabel.MouseHover
+    Private Sub ShowYouTubeLabel(sender As Object, e As EventArgs) Handles YouTubeLabel.MouseHover
         YouTubeLabel.Text = StringTable.GetString(2612)
     End Sub
-    Private Sub ClearLabelMessage(e As Object, o As EventArgs) Handles YouTubeLabel.MouseLeave
+    Private Sub HideYouTubeLabel(sender As Object, e As EventArgs) Handles YouTubeLabel.MouseLeave
         YouTubeLabel.Text = String.Empty
     End Sub
 
     ''' <summary>
     ''' Load Channels
     ''' </summary>
-    Private Sub UpdateLoadChannelsMenu(e As Object, o As EventArgs) Handles TsLoadChannelsTrue.Click, SysTryLoadChannelsTrue.Click
+    Private Sub SetLoadChannelsTrue(sender As Object, e As EventArgs) Handles TsLoadChannelsTrue.Click, SysTryLoadChannelsTrue.Click
         ' The toolbar and tray menus are kept in step, and each change is saved at once. This menu
         ' pair is stored in LoadChannels.
         TsLoadChannelsTrue.Checked = True
@@ -28,7 +28,7 @@ Partial Friend Class MainForm
         Me.LoadChannels = True
         SaveSettings()
     End Sub
-    Private Sub ClearLoadChannelsMenu(e As Object, o As EventArgs) Handles SysTryLoadChannelsFalse.Click, TsLoadChannelsFalse.Click
+    Private Sub SetLoadChannelsFalse(sender As Object, e As EventArgs) Handles SysTryLoadChannelsFalse.Click, TsLoadChannelsFalse.Click
         TsLoadChannelsTrue.Checked = False
         TsLoadChannelsFalse.Checked = True
         SysTryLoadChannelsTrue.Checked = False
@@ -40,7 +40,7 @@ Partial Friend Class MainForm
     ''' <summary>
     ''' Load Chat
     ''' </summary>
-    Private Sub UpdateLoadChatMenu(e As Object, o As EventArgs) Handles TsLoadChatTrue.Click, SysTryLoadChatTrue.Click
+    Private Sub SetLoadChatTrue(sender As Object, e As EventArgs) Handles TsLoadChatTrue.Click, SysTryLoadChatTrue.Click
         ' The toolbar and tray items are kept in step, and the choice is saved immediately.
         TsLoadChatTrue.Checked = True
         TsLoadChatFalse.Checked = False
@@ -49,7 +49,7 @@ Partial Friend Class MainForm
         Me.LoadChat = True
         SaveSettings()
     End Sub
-    Private Sub ClearLoadChatMenu(e As Object, o As EventArgs) Handles TsLoadChatFalse.Click, SysTryLoadChatFalse.Click
+    Private Sub SetLoadChatFalse(sender As Object, e As EventArgs) Handles TsLoadChatFalse.Click, SysTryLoadChatFalse.Click
         TsLoadChatTrue.Checked = False
         TsLoadChatFalse.Checked = True
         SysTryLoadChatTrue.Checked = False
@@ -61,7 +61,7 @@ Partial Friend Class MainForm
     ''' <summary>
     ''' Try on systray
     ''' </summary>
-    Private Sub UpdateTryCloseMenu(e As Object, o As EventArgs) Handles TsTry.Click, SysTryToTry.Click
+    Private Sub SetCloseToTray(sender As Object, e As EventArgs) Handles TsTry.Click, SysTryToTry.Click
         ' This tray choice is stored in CloseToTray, and both menus are kept in step.
         TsTry.Checked = True
         TsClose.Checked = False
@@ -74,7 +74,7 @@ Partial Friend Class MainForm
     ''' <summary>
     ''' Close on Systray
     ''' </summary>
-    Private Sub ClearTryCloseMenu(e As Object, o As EventArgs) Handles TsClose.Click, SysTryClose.Click
+    Private Sub SetCloseToExit(sender As Object, e As EventArgs) Handles TsClose.Click, SysTryClose.Click
         TsTry.Checked = False
         TsClose.Checked = True
         SysTryToTry.Checked = False
@@ -86,50 +86,50 @@ Partial Friend Class MainForm
     ''' <summary>
     ''' Process.Start with a web address opens it in the default browser.
     ''' </summary>
-    Private Sub OpenHomePage(e As Object, o As EventArgs) Handles FacebookLabel.Click
+    Private Sub OpenFacebookPage(sender As Object, e As EventArgs) Handles FacebookLabel.Click
         Process.Start(StringTable.GetString(18080))
     End Sub
 
     ''' <summary>
     ''' Twitter
     ''' </summary>
-    Private Sub OpenDocumentation(e As Object, o As EventArgs) Handles LblTwitter.Click
+    Private Sub OpenTwitterPage(sender As Object, e As EventArgs) Handles LblTwitter.Click
         Process.Start(StringTable.GetString(18154))
     End Sub
 
-    Private Sub OpenDownloads(e As Object, o As EventArgs) Handles GooglePlusLabel.Click
+    Private Sub OpenGooglePlusPage(sender As Object, e As EventArgs) Handles GooglePlusLabel.Click
         Process.Start(StringTable.GetString(18224))
     End Sub
 
-    Private Sub OpenFeedback(e As Object, o As EventArgs) Handles YouTubeLabel.Click
+    Private Sub OpenYouTubePage(sender As Object, e As EventArgs) Handles YouTubeLabel.Click
         Process.Start(StringTable.GetString(18332))
     End Sub
 
     ''' <summary>
     ''' Homepage
     ''' </summary>
-    Private Sub OpenReleaseNotes(e As Object, o As EventArgs) Handles SysTryHomePage.Click, TsHomePage.Click
+    Private Sub OpenHomePage(sender As Object, e As EventArgs) Handles SysTryHomePage.Click, TsHomePage.Click
         Process.Start(StringTable.GetString(18410))
     End Sub
 
     ''' <summary>
     ''' Contact
     ''' </summary>
-    Private Sub OpenTutorial(e As Object, o As EventArgs) Handles SysTryContact.Click, TsContact.Click
+    Private Sub OpenContactPage(sender As Object, e As EventArgs) Handles SysTryContact.Click, TsContact.Click
         Process.Start(StringTable.GetString(3272))
     End Sub
 
     ''' <summary>
     ''' Support
     ''' </summary>
-    Private Sub OpenSupportPage(e As Object, o As EventArgs) Handles TsSupport.Click, SysTrySupport.Click
+    Private Sub OpenSupportPage(sender As Object, e As EventArgs) Handles TsSupport.Click, SysTrySupport.Click
         Process.Start(StringTable.GetString(18458))
     End Sub
 
     ''' <summary>
     ''' Close application
     ''' </summary>
-    Private Sub StopRelatedProcesses(e As Object, o As EventArgs) Handles TsExit.Click, SysTryExit.Click
+    Private Sub ExitProgram(sender As Object, e As EventArgs) Handles TsExit.Click, SysTryExit.Click
         Dim prcTmp() As Process
         Dim prcTmp2 As Process
 
@@ -166,7 +166,7 @@ Partial Friend Class MainForm
     ''' The window is shown before its state is restored, so a window hidden to the tray reappears
     ''' and returns to the taskbar.
     ''' </summary>
-    Private Sub RestoreFromTray(e As Object, o As MouseEventArgs) Handles SysTry.MouseDoubleClick
+    Private Sub RestoreFromTray(sender As Object, e As MouseEventArgs) Handles SysTry.MouseDoubleClick
         Me.Show()
         Me.WindowState = FormWindowState.Normal
         Me.ShowInTaskbar = True
@@ -176,14 +176,14 @@ Partial Friend Class MainForm
     ''' <summary>
     ''' Show About Form
     ''' </summary>
-    Private Sub ShowAboutDialog(e As Object, o As EventArgs) Handles TsAbout.Click, SysTryAbout.Click
+    Private Sub ShowAboutDialog(sender As Object, e As EventArgs) Handles TsAbout.Click, SysTryAbout.Click
         FrmAbout.ShowDialog(Me)
     End Sub
 
     ''' <summary>
     ''' Check updates
     ''' </summary>
-    Private Sub RunWorkerIfIdle(e As Object, o As EventArgs) Handles TsCheckUpdates.Click, SysTryCheckUpdate.Click
+    Private Sub CheckForUpdates(sender As Object, e As EventArgs) Handles TsCheckUpdates.Click, SysTryCheckUpdate.Click
         ' RunWorkerAsync throws if the worker is already running, so a repeat click while a check
         ' is in progress is ignored. The pending flag is still set either way.
         If BacUpdate.IsBusy = False Then
@@ -192,12 +192,12 @@ Partial Friend Class MainForm
         Me._updateCheckRequested = True
     End Sub
 
-    Private Sub ShowMainWindow(e As Object, o As EventArgs) Handles SysTryShow.Click
+    Private Sub ShowMainWindow(sender As Object, e As EventArgs) Handles SysTryShow.Click
         Me.ShowInTaskbar = True
         Me.Show()
     End Sub
 
-    Private Sub ToggleFavoriteChannel(e As Object, o As EventArgs) Handles BtnFavAdd.Click
+    Private Sub ToggleFavoriteChannel(sender As Object, e As EventArgs) Handles BtnFavAdd.Click
         Dim localChannelName As String
         Dim favoritesNode As XmlNode
         Dim favoritesDocument As XmlDocument
@@ -290,7 +290,7 @@ Partial Friend Class MainForm
         End Using
     End Sub
 
-    Private Sub AddSelectedFavorite(e As Object, o As EventArgs) Handles TsmFav.Click, TsFav.Click
+    Private Sub AddSelectedFavorite(sender As Object, e As EventArgs) Handles TsmFav.Click, TsFav.Click
         Dim localChannelName As String
         Dim favoritesNode As XmlNode
         Dim favoritesDocument As XmlDocument
@@ -335,7 +335,7 @@ Partial Friend Class MainForm
     ''' <summary>
     ''' Edit Favorites
     ''' </summary>
-    Private Sub OpenFavoritesEditor(e As Object, o As EventArgs) Handles TsEditFavorites.Click
+    Private Sub OpenFavoritesEditor(sender As Object, e As EventArgs) Handles TsEditFavorites.Click
         If FavoriteNames.Count > 0 Then
             FrmEditFav.LstChannels.Items.Clear()
             ' The editor list is rebuilt from FavoriteNames on every open, so it always shows the
@@ -355,7 +355,7 @@ Partial Friend Class MainForm
         End If
     End Sub
 
-    Private Sub ResetSplitterDistance(e As Object, o As EventArgs)
+    Private Sub ResetSplitterDistance(sender As Object, e As EventArgs)
         ' Collapses the top panel to its smallest allowed height.
         kryptonSplitContainerHorizontal.SplitterDistance = kryptonSplitContainerHorizontal.Panel1MinSize
     End Sub

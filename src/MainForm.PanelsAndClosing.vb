@@ -18,7 +18,7 @@ Partial Friend Class MainForm
 
 #Region "Main Command Of ToolStrip Watcher & Search"
 
-    Private Sub ApplyLayout(sender As Object, e As EventArgs) Handles TsHChannels.Click, buttonSpecLeftRight.Click
+    Private Sub ToggleChannelsPanel(sender As Object, e As EventArgs) Handles TsHChannels.Click, buttonSpecLeftRight.Click
 
         BtnSearch.Checked = ComponentFactory.Krypton.Toolkit.ButtonCheckState.Unchecked
 
@@ -81,7 +81,7 @@ Partial Friend Class MainForm
 
     End Sub
 
-    Private Sub ApplyChatLayout(sender As Object, e As EventArgs) Handles TsHChat.Click, buttonSpecUpDown.Click
+    Private Sub ToggleChatPanel(sender As Object, e As EventArgs) Handles TsHChat.Click, buttonSpecUpDown.Click
 
         Me.kryptonSplitContainerVertical.SuspendLayout()
 

@@ -82,7 +82,7 @@ Partial Friend Class MainForm
 
 
 #Region "Window Control Event Helper"
-    Private Sub UpdateHeaderText(sender As Object, e As EventArgs) Handles BtnReplay.Click
+    Private Sub ReplayChannel(sender As Object, e As EventArgs) Handles BtnReplay.Click
         If kryptonHeaderGroupRightTop.Text = "FENTANEX.NET V" Then
             Return
         End If
@@ -97,8 +97,8 @@ Partial Friend Class MainForm
 #End Region
 
     Friend Structure LastInputInfo
-        Public Horizontal As Integer
-        Public Vertical As Integer
+        Public CbSize As Integer
+        Public DwTime As Integer
     End Structure
 
 End Class

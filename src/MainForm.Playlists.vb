@@ -383,7 +383,7 @@ Partial Friend Class MainForm
     End Sub
 
 
-    Private Sub UpdateHeaderButtons(sender As Object, e As EventArgs) Handles BtnFullScreen.Click
+    Private Sub OpenInPlayerWindow(sender As Object, e As EventArgs) Handles BtnFullScreen.Click
 
         Dim heading As String = kryptonHeaderGroupRightTop.ValuesPrimary.Heading
 

@@ -20,7 +20,7 @@ Partial Class MainForm
 
         ' The handlers go on the inner ListBox of each Krypton list, so a double-click on an
         ' item reaches them.
-        AddHandler LstChannels.ListBox.DoubleClick, AddressOf OnRightHeaderClicked
+        AddHandler LstChannels.ListBox.DoubleClick, AddressOf OnChannelDoubleClick
         AddHandler LstLive.ListBox.DoubleClick, AddressOf OnLiveItemClick
 
         ' When the network is up, this blocks until the secondary worker has finished.

@@ -66,7 +66,7 @@ Partial Class MainForm
     ''' Switches every window to Office2007Silver, clears their custom colours, checks only the
     ''' Silver menu item, then saves and redraws.
     ''' </summary>
-    Private Sub ApplyPaletteColors(ByVal sender As Object, ByVal e As EventArgs) Handles TsThemeSilver.Click
+    Private Sub ApplySilverTheme(ByVal sender As Object, ByVal e As EventArgs) Handles TsThemeSilver.Click
         Dim ResetColor As Color = Color.Empty
 
         Me.PaletteMode = PaletteMode.Office2007Silver

@@ -122,7 +122,7 @@ Partial Class MainForm
     ''' Switches this form and every shared form to the ProfessionalSystem palette, drops the
     ''' per-form color overrides, and then saves the settings.
     ''' </summary>
-    Private Sub ApplyThemeColor(sender As Object, e As EventArgs) Handles TsThemeDefault.Click
+    Private Sub ApplyDefaultTheme(sender As Object, e As EventArgs) Handles TsThemeDefault.Click
         Dim themeColor As Color
 
         ' themeColor is never assigned, so every assignment below writes Color.Empty. Krypton

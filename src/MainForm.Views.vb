@@ -18,9 +18,9 @@ Partial Friend Class MainForm
     ''' <summary>
     ''' Sert à afficher la chaine sur le panel de droite (lecteur vidéo ou navigateur)
     ''' </summary>
-    ''' <param name="e">Champs maison pour définir le(s) paramètre(s)</param>
-    ''' <param name="iframee">Adresse à afficher</param>
-    Friend Sub ApplyViewState(e As String, Optional iframee As String = Nothing, Optional ferme As String = Nothing)
+    ''' <param name="mode">Champs maison pour définir le(s) paramètre(s)</param>
+    ''' <param name="address">Adresse à afficher</param>
+    Friend Sub ApplyViewState(mode As String, Optional address As String = Nothing, Optional storageValue As String = Nothing)
         Dim mediaUri As Uri
         Dim vlcFolder As DirectoryInfo
 
@@ -42,7 +42,7 @@ Partial Friend Class MainForm
         PanelControls.Visible = False
         kryptonHeaderGroupRightTop.Panel.Refresh()
 
-        Select Case e
+        Select Case mode
             Case StringTable.GetString(17516)
                 _videoPanel = New Panel
                 _overlayPanel = New Panel
@@ -59,8 +59,8 @@ Partial Friend Class MainForm
                 ' The transparent overlay sits above the video panel, so it receives the click,
                 ' double-click and hover events bound below.
                 _overlayPanel.BringToFront()
-                AddHandler _overlayPanel.DoubleClick, AddressOf ApplyFullScreenLayout
-                AddHandler _overlayPanel.Click, AddressOf ApplyDockedLayout
+                AddHandler _overlayPanel.DoubleClick, AddressOf ToggleFullScreen
+                AddHandler _overlayPanel.Click, AddressOf ToggleDetachedView
                 AddHandler _hideTimer.Tick, AddressOf HideIdleCursor
                 AddHandler _overlayPanel.MouseLeave, AddressOf OnMouseLeaveVideo
                 AddHandler _overlayPanel.MouseHover, AddressOf OnMouseEnterVideo
@@ -70,7 +70,7 @@ Partial Friend Class MainForm
                 ' video has nowhere to draw.
                 _mediaPlayer.VideoHostControlHandle = _videoPanel.Handle
                 ' Throws if the address is Nothing or not an absolute URI.
-                mediaUri = New Uri(iframee)
+                mediaUri = New Uri(address)
                 _mediaPlayer.SetMedia(mediaUri)
                 ' Every 100 ms the timer calls HideIdleCursor while the video is shown.
                 _hideTimer.Interval = 100
@@ -92,7 +92,7 @@ Partial Friend Class MainForm
                 _ieBrowser.Visible = True
                 _ieBrowser.ScriptErrorsSuppressed = True
                 _ieBrowser.IsWebBrowserContextMenuEnabled = False
-                _ieBrowser.Navigate(iframee)
+                _ieBrowser.Navigate(address)
                 _ieBrowser.BringToFront()
                 kryptonHeaderGroupRightTop.Panel.Refresh()
                 _ieBrowser.Refresh()
@@ -105,10 +105,10 @@ Partial Friend Class MainForm
                 _geckoPlayer.Visible = True
                 'Enlever Menu contextuel
                 _geckoPlayer.NoDefaultContextMenu = True
-                _geckoPlayer.Navigate(iframee)
+                _geckoPlayer.Navigate(address)
                 ' Only this branch stores the extra argument. The other branches leave the earlier
                 ' value in place.
-                _storageValue = ferme
+                _storageValue = storageValue
                 _geckoPlayer.BringToFront()
                 kryptonHeaderGroupRightTop.Panel.Refresh()
                 _geckoPlayer.Refresh()
@@ -159,14 +159,14 @@ Partial Friend Class MainForm
     ''' <summary>
     ''' Sert à afficher la page du Chat Global
     ''' </summary>
-    ''' <param name="e">Adresse à convoquer</param>
-    Friend Sub SetupChatBrowser(Optional e As String = Nothing)
+    ''' <param name="address">Adresse à convoquer</param>
+    Friend Sub SetupChatBrowser(Optional address As String = Nothing)
 
         _chatBrowser.Dispose()
         TabGlobalChat.Controls.Clear()
         ' Also true for an empty string. The old browser is already disposed and the tab cleared,
         ' so an empty address leaves the tab blank.
-        If e = Nothing Then
+        If address = Nothing Then
             Return
         End If
         _chatBrowser = New GeckoWebBrowser
@@ -175,7 +175,7 @@ Partial Friend Class MainForm
         _chatBrowser.Visible = True
         _chatBrowser.AllowDrop = False
         _chatBrowser.NoDefaultContextMenu = True
-        _chatBrowser.Navigate(e)
+        _chatBrowser.Navigate(address)
         kryptonHeaderGroupRightBottom.Panel.Refresh()
         TabGlobalChat.Refresh()
         _chatBrowser.Refresh()
@@ -189,8 +189,8 @@ Partial Friend Class MainForm
     ''' <summary>
     ''' Sert à afficher la page du Chat Privé dans un onglet
     ''' </summary>
-    ''' <param name="e">Adresse à convoquer</param>
-    Friend Sub UpdateBrowserTab(Optional e As String = Nothing)
+    ''' <param name="address">Adresse à convoquer</param>
+    Friend Sub UpdateBrowserTab(Optional address As String = Nothing)
         Dim Tpg As TabPage
 
         ' The private tab is always added last, after the first tab. Removing index 1 drops it and
@@ -201,7 +201,7 @@ Partial Friend Class MainForm
         _listChatBrowser.Dispose()
         ' Also true for an empty string. The private tab and its browser are already gone, so an
         ' empty address just closes the private chat.
-        If e = Nothing Then
+        If address = Nothing Then
             Return
         End If
         Tpg = New TabPage
@@ -212,7 +212,7 @@ Partial Friend Class MainForm
         _listChatBrowser.AllowDrop = False
         _listChatBrowser.Visible = True
         _listChatBrowser.NoDefaultContextMenu = True
-        _listChatBrowser.Navigate(e)
+        _listChatBrowser.Navigate(address)
         TabControl1.TabPages.Add(Tpg)
         kryptonHeaderGroupRightBottom.Panel.Refresh()
         Tpg.Refresh()
@@ -224,7 +224,7 @@ Partial Friend Class MainForm
 
 #Region "Arrêt du lecteur"
 
-    Private Sub UpdateProcessState(sender As Object, e As EventArgs) Handles BtnClose.Click
+    Private Sub StopPlayer(sender As Object, e As EventArgs) Handles BtnClose.Click
         ' An empty view brings back the default browser page in place of the player.
         ApplyViewState(Nothing, Nothing, Nothing)
         If SelectedLanguage = StringTable.GetString(0) Then
