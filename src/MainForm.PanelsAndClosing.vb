@@ -39,12 +39,12 @@ Partial Friend Class MainForm
             ' Saved here so that reopening the list restores the width the user left it at.
             _leftHeaderWidth = kryptonHeaderGroupLeft.Width
 
-            Dim CSG As Size = kryptonHeaderGroupLeft.PreferredSize
-            Dim PSH As Integer = CSG.Height - 35
+            Dim headerSize As Size = kryptonHeaderGroupLeft.PreferredSize
+            Dim collapsedSize As Integer = headerSize.Height - 35
             ' The minimum is lowered before the distance is set, so the smaller distance is not
             ' refused by the old 250 minimum. For example, a preferred height of 300 gives 265.
-            Me.kryptonSplitContainerHorizontal.Panel1MinSize = PSH
-            Me.kryptonSplitContainerHorizontal.SplitterDistance = PSH
+            Me.kryptonSplitContainerHorizontal.Panel1MinSize = collapsedSize
+            Me.kryptonSplitContainerHorizontal.SplitterDistance = collapsedSize
 
             kryptonHeaderGroupLeft.HeaderPositionPrimary = ComponentFactory.Krypton.Toolkit.VisualOrientation.Right
             Me.kryptonHeaderGroupLeft.ButtonSpecs(0).Visible = False
@@ -93,10 +93,10 @@ Partial Friend Class MainForm
 
             ' Saved so that reopening the chat restores this height.
             _headerHeight = kryptonHeaderGroupRightBottom.Height
-            Dim CSG As Size = kryptonHeaderGroupRightBottom.PreferredSize
-            Dim PSH As Integer = CSG.Height - 10
+            Dim headerSize As Size = kryptonHeaderGroupRightBottom.PreferredSize
+            Dim collapsedSize As Integer = headerSize.Height - 10
 
-            Me.kryptonSplitContainerVertical.Panel2MinSize = PSH
+            Me.kryptonSplitContainerVertical.Panel2MinSize = collapsedSize
             ' This asks for the full height, and Panel2MinSize keeps only the header strip
             ' visible.
             Me.kryptonSplitContainerVertical.SplitterDistance = Me.kryptonSplitContainerVertical.Height
@@ -206,9 +206,9 @@ Partial Friend Class MainForm
                 SysTry.Dispose()
 
                 ' This ends every running process with this name, not only processes started here.
-                For Each BFF As Process In Process.GetProcessesByName(StringTable.aqd(12892))
+                For Each proc As Process In Process.GetProcessesByName(StringTable.aqd(12892))
 
-                    BFF.Kill()
+                    proc.Kill()
 
                 Next
 

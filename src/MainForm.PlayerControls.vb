@@ -60,16 +60,16 @@ Partial Friend Class MainForm
 
 
     Private Sub SaveStorageOnPageEvent(sender As Object, e As DomEventArgs)
-        Dim myStor, ViewkeySetter As nsAStringBase
+        Dim storageKey, storageItem As nsAStringBase
         ' Any failure is ignored here, so this page event handler never throws.
         Try
             If _geckoPlayer.Url.AbsoluteUri.Contains("anime-plus") Then
                 ' In VB an empty string equals Nothing, so both an unset and an empty status skip
                 ' the write.
                 If _storageValue <> Nothing Then
-                    myStor = New nsAString("WebApp.Toplot")
-                    ViewkeySetter = New nsAString(_storageValue)
-                    _geckoPlayer.Window.DomWindow.GetLocalStorageAttribute().SetItem(myStor, ViewkeySetter)
+                    storageKey = New nsAString("WebApp.Toplot")
+                    storageItem = New nsAString(_storageValue)
+                    _geckoPlayer.Window.DomWindow.GetLocalStorageAttribute().SetItem(storageKey, storageItem)
                 End If
             End If
         Catch ex As Exception

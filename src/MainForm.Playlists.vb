@@ -29,11 +29,11 @@ Partial Friend Class MainForm
             Dim listText As String = listFile.ReadToEnd()
             listFile.Close()
 
-            Dim CreateXmlStream As String = DecryptText(listText, StringTable.GetString(19154))
+            Dim listXml As String = DecryptText(listText, StringTable.GetString(19154))
 
 
             _channelXml.XmlResolver = Nothing
-            _channelXml.LoadXml(CreateXmlStream)
+            _channelXml.LoadXml(listXml)
 
 
 
@@ -220,14 +220,14 @@ Partial Friend Class MainForm
         ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BgwGetSettings.DoWork
 
         Dim CheckRequest As System.Net.HttpWebRequest
-        Dim ChannelString As String
+        Dim configXml As String
 
         CheckRequest = DirectCast(System.Net.WebRequest.Create("https://updates.example/links.xml"), System.Net.HttpWebRequest)
         Dim CheckStreamReader = New IO.StreamReader(CheckRequest.GetResponse().GetResponseStream)
-        ChannelString = CheckStreamReader.ReadToEnd
+        configXml = CheckStreamReader.ReadToEnd
 
         _configDocument.XmlResolver = Nothing
-        _configDocument.LoadXml(ChannelString)
+        _configDocument.LoadXml(configXml)
 
         _defaultPageUrl = _configDocument.SelectSingleNode(StringTable.GetString(19746)).InnerText.Trim
 
