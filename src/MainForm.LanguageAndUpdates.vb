@@ -70,7 +70,6 @@ Partial Friend Class MainForm
             SaveSettings()
         Else
             settingsDocument = New XmlDocument
-            settingsDocument = New XmlDocument
             settingsDocument.XmlResolver = Nothing
             settingsDocument.Load(SelectedLanguageFile)
             value = settingsDocument.SelectSingleNode(xpath).InnerText.Trim

@@ -13,7 +13,6 @@ Partial Class MainForm
         ' empty, nothing changes.
         If TxtSearch.Text <> String.Empty Then
             Dim AllLists = New List(Of String)()
-            AllLists.Clear()
             For Each Item As String In _channelNames
                 ' The search runs over _channelNames, the names loaded by the last category pick,
                 ' not over every XML node. So a search only finds channels in the current

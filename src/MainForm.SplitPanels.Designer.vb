@@ -20,14 +20,4 @@ Partial Friend Class MainForm
     Private WithEvents kryptonHeaderGroupRightBottom As KryptonHeaderGroup
     Private WithEvents buttonSpecUpDown As ComponentFactory.Krypton.Toolkit.ButtonSpecHeaderGroup
 
-    ''' <summary>
-    ''' Both workers raise ProgressChanged and RunWorkerCompleted on the thread that called
-    ''' RunWorkerAsync, so their handlers can touch controls only when that call was made on the UI
-    ''' thread.
-    ''' </summary>
-    Friend WithEvents updateWorker As System.ComponentModel.BackgroundWorker
-    Friend WithEvents xmlWorker As System.ComponentModel.BackgroundWorker
-    Friend WithEvents contextMenuHeading1 As ComponentFactory.Krypton.Toolkit.KryptonContextMenuHeading
-    Friend WithEvents contextMenuColorColumns1 As ComponentFactory.Krypton.Toolkit.KryptonContextMenuColorColumns
-
 End Class
