@@ -272,7 +272,7 @@ Partial Class FrmAbout
         Me.Label4.TabIndex = 36
         Me.Label4.Text = StringTable.aqd(2870)
         '
-        'AboutForm
+        'FrmAbout
         '
         Me.AcceptButton = Me.BtnOK
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)

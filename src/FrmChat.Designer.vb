@@ -85,7 +85,7 @@ Partial Class FrmChat
         Me.WebLstChat.TabIndex = 2
         Me.WebLstChat.UseHttpActivityObserver = False
         '
-        'ChatForm
+        'FrmChat
         '
         Me.AllowButtonSpecToolTips = True
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)

@@ -58,7 +58,7 @@ Partial Class FrmEditFav
         Me.TsDelete.Size = New System.Drawing.Size(164, 22)
         Me.TsDelete.Text = "Supprimer"
         '
-        'ChannelsForm
+        'FrmEditFav
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font

@@ -59,7 +59,7 @@ Partial Class FrmLstPass
         Me.Label1.TabIndex = 4
         Me.Label1.Text = StringTable.aqd(5016)
         '
-        'PasswordForm
+        'FrmLstPass
         '
         Me.AcceptButton = Me.BtnOK
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)

@@ -127,7 +127,7 @@ Partial Class FrmNewWindows
         Me.ImgControls.Images.SetKeyName(4, "Mini_Screen.png")
         Me.ImgControls.Images.SetKeyName(5, "Full_screen_pantalla_completa.png")
         '
-        'PlayerForm
+        'FrmNewWindows
         '
         Me.AllowButtonSpecToolTips = True
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)

@@ -15,11 +15,11 @@ Class FrmNewWindows
     Private FullScreen As Boolean
     Private TimerPause As New Timer
     Private AutoHide As Boolean
-    Private VolumeClicked As Boolean
+    Private PointerOverControls As Boolean
 
     Private FlashPlayer As New WebBrowser
     Private GeckoPlayer As New Gecko.GeckoWebBrowser
-    Private urlFlash As String
+    Private channelName As String
 
     ''' <summary>The process ids of the stream helpers this program started for the player.</summary>
     Friend Shared HelperIds As New List(Of Integer)
@@ -61,7 +61,7 @@ Class FrmNewWindows
 
     End Sub
 
-    Private Sub PlayerForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub FrmNewWindows_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         PlayStream(SourceMode, StreamUrl, Nothing)
     End Sub
 
@@ -159,7 +159,7 @@ Class FrmNewWindows
                 .Visible = True
                 .NoDefaultContextMenu = True
                 .Navigate(urlVideo)
-                urlFlash = NameCanal
+                channelName = NameCanal
                 .Refresh()
             End With
             Me.Refresh()
@@ -253,11 +253,11 @@ Class FrmNewWindows
     ''' timer hides the panel only while this flag is set.
     ''' </summary>
     Private Sub PictureControlsEnter(ByVal sender As Object, ByVal e As EventArgs) Handles PicPlayPause.MouseHover, PicMute.MouseHover, PicFullScreen.MouseHover, SoundTrack.MouseHover, PanelControls.MouseHover
-        VolumeClicked = True
+        PointerOverControls = True
     End Sub
 
     Private Sub PictureControlsLeave(ByVal sender As Object, ByVal e As EventArgs) Handles PicPlayPause.MouseLeave, PicMute.MouseLeave, PicFullScreen.MouseLeave, SoundTrack.MouseLeave, PanelControls.MouseLeave
-        VolumeClicked = False
+        PointerOverControls = False
     End Sub
 
 #End Region
@@ -278,7 +278,7 @@ Class FrmNewWindows
             ' them.
             If (Environment.TickCount - LastInput.DwTime) / 1000 >= 3 Then
 
-                If VolumeClicked Then
+                If PointerOverControls Then
                     ' AutoHide keeps the Hide and Show calls paired. The cursor's display count
                     ' would otherwise drift with each 100 ms tick.
                     If Not AutoHide Then
@@ -343,14 +343,14 @@ Class FrmNewWindows
             ' Only pages whose address contains "vod" get the channel name, stored under the local
             ' storage key "liAfichage".
             If GeckoPlayer.Url.AbsoluteUri.Contains("vod") Then
-                Dim uri As Gecko.nsAStringBase = New Gecko.nsAString("liAfichage")
+                Dim storageKey As Gecko.nsAStringBase = New Gecko.nsAString("liAfichage")
                 ' VB compares Nothing as an empty string, so both Nothing and "" skip the write.
-                If (urlFlash <> Nothing) Then
+                If (channelName <> Nothing) Then
 
 
-                    Dim uriFlash As Gecko.nsAStringBase = New Gecko.nsAString(urlFlash)
+                    Dim storageItem As Gecko.nsAStringBase = New Gecko.nsAString(channelName)
 
-                    GeckoPlayer.Window.DomWindow.GetLocalStorageAttribute().SetItem(uri, uriFlash)
+                    GeckoPlayer.Window.DomWindow.GetLocalStorageAttribute().SetItem(storageKey, storageItem)
                 End If
             End If
         Catch ex As Exception

@@ -225,7 +225,7 @@ Partial Class FrmSettings
         Me.BtnClose.Text = "اغلاق Close"
         Me.BtnClose.UseVisualStyleBackColor = True
         '
-        'SettingsForm
+        'FrmSettings
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font

@@ -8,7 +8,7 @@ Partial Class FrmSettings
 
 
 
-    Private Sub SettingForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub FrmSettings_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         langFiles = Directory.GetFiles(langFolder, "*.*", SearchOption.TopDirectoryOnly)
 

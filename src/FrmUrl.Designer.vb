@@ -60,7 +60,7 @@ Partial Class FrmUrl
         Me.BtnCancel.TabIndex = 2
         Me.BtnCancel.Values.Text = StringTable.aqd(4950)
         '
-        'UrlDialog
+        'FrmUrl
         '
         Me.AcceptButton = Me.BtnOK
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
