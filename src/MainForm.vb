@@ -192,7 +192,7 @@ Partial Friend Class MainForm
     ''' </summary>
     Friend LastChecked As DateTime
     ''' <summary>
-    ''' This starts at zero, and the idle flag starts False.
+    ''' This starts at zero, and the ads page flag starts False.
     ''' </summary>
     Private _adHourOffset As Integer
     Friend AdsEnabled As Boolean
