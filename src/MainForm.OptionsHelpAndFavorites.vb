@@ -133,8 +133,8 @@ Partial Friend Class MainForm
         Dim prcTmp() As Process
         Dim prcTmp2 As Process
 
-        ' An exception here is swallowed and skips the later steps, but the End statement after the
-        ' Try still stops the application.
+        ' An exception here is swallowed and skips the later steps; the Catch still releases the
+        ' tray icon, since Mono's shutdown hangs on a shown one, and End stops the application.
         Try
             ApplyViewState(Nothing, Nothing, Nothing)
             SetupChatBrowser(Nothing)
@@ -158,6 +158,8 @@ Partial Friend Class MainForm
                 arrayCount = arrayCount + 1
             End While
         Catch ex As Exception
+            SysTry.Visible = False
+            SysTry.Dispose()
         End Try
         End
     End Sub
